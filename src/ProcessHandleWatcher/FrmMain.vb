@@ -1,0 +1,935 @@
+Imports Microsoft.VisualBasic.FileIO.FileSystem
+Imports System.Text
+Imports System.Net
+Imports System.Threading
+Imports System.ComponentModel
+Imports System.Globalization
+Imports Microsoft.Win32
+
+Namespace ProcessHandleWatcher
+Public Class FrmMain
+
+    Private ReadOnly ExitCode As Integer = A0
+    Private ReadOnly AppDataFolder As String = AppStateModule.StatusText & PathAppData
+    Private ReadOnly WebSiteUrl As String = AppStateModule.StatusText & WebSiteUrlAddress
+    Private LatestVersion As String
+    Private sb As New StringBuilder
+    Private PsTrotPIDs As New ObjectModel.Collection(Of IntPtr)
+
+    ''' <summary>
+    ''' FormClosed disposes the form, and this handler then ends the whole process. End stops it at
+    ''' once, so nothing after this point runs.
+    ''' </summary>
+    Private Sub FrmMain_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        Application.Exit()
+        End
+    End Sub
+
+    Private Sub FrmMain_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
+
+    Private Sub [Exit](ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+
+        Me.Visible = False
+
+        Try
+            ' Closing a form removes it from OpenForms, so the loop walks down from the end so
+            ' that no index shifts. This form is skipped because it is already closing.
+            For OpenFormNumber As Integer = My.Application.OpenForms.Count - 1 To 0 Step -1
+                If Not My.Application.OpenForms.Item(OpenFormNumber) Is Me Then
+                    My.Application.OpenForms.Item(OpenFormNumber).Close()
+                End If
+            Next
+
+            Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
+                LogFile.WriteLine("")
+                LogFile.WriteLine("Program Close Requested by User = " & AppStateModule.RetryCount.ToString(CultureInfo.CurrentCulture) & " . Program Waiting SubSystem State = " & LookupTables.Phase.ToString(CultureInfo.CurrentCulture))
+                LogFile.WriteLine("Program Exit at " & Now.ToString(CultureInfo.CurrentCulture))
+                LogFile.WriteLine("Bye Bye ;-)")
+                LogFile.WriteLine("**********")
+            End Using
+        Catch ex As Exception
+            ' A failure while writing the exit error is swallowed so that closing still goes
+            ' ahead.
+            Try
+                Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
+                    LogFile.WriteLine("")
+                    LogFile.WriteLine("Add Exit Error at " & Now.ToString(CultureInfo.CurrentCulture))
+                    LogFile.WriteLine("On Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("Bye Bye ;-)")
+                    LogFile.WriteLine("**********")
+                End Using
+            Catch
+            End Try
+        End Try
+
+    End Sub
+
+    Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+
+        Dim PsTrotProcess As String = String.Empty
+        Dim JavaVersion As String = String.Empty
+
+        Try
+
+            Me.Visible = False
+            Icon = ImageResources.GetIcon01()
+            NotifyIcon1.Icon = ImageResources.GetIcon01()
+            NotifyIcon1.Text = TextResources.GetString32() & " - " & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
+
+            ' CounterC records the last step reached, and the error handlers write it to the log.
+            AppStateModule.CounterC = 101
+            If CheckFiles() = False Then
+                Close()
+                Exit Sub
+            End If
+
+            AppStateModule.CounterC = 104
+            If Options.Current.Password = String.Empty Then
+                ' The login dialog repeats until it returns Yes. On a retry the "UserName - "
+                ' prefix is removed from the name box so that it does not stack up.
+                Do
+                    FrmLogin.ShowDialog()
+                    If FrmLogin.DialogResult <> DialogResult.Yes Then
+                        FrmLogin.Login_User_Name.Text = FrmLogin.Login_User_Name.Text.Replace(Options.Current.UserName & " - ", String.Empty)
+                    End If
+                Loop Until FrmLogin.DialogResult = DialogResult.Yes
+                FrmLogin.Dispose()
+            Else
+                AppStateModule.IsRegistered = True
+            End If
+
+            AppStateModule.CounterC = 105
+            Dim StartWorker As Integer = 0
+            If NativeMethods.CheckRunnedBefore(StartWorker, 0) Then
+                UpdateWorker.RunWorkerAsync()
+            End If
+
+            ' The client's log must already exist. Otherwise an error is shown and the program
+            ' closes before any timer starts.
+            If Not My.Computer.FileSystem.FileExists(AppDataFolder) Then
+                FrmTxtError.Error_List_Figure.Image = SystemIcons.Exclamation.ToBitmap
+                FrmTxtError.Error_List_Txt.Text = EnErr & " = " & AppDataFolder & " !" & vbCrLf & vbCrLf & Messages.GetText10()
+                FrmTxtError.ShowDialog()
+                Me.Close()
+                Exit Sub
+            End If
+
+            Try
+                If Not My.Computer.FileSystem.DirectoryExists(AppStateModule.ApplicationDataPath) Then
+                    My.Computer.FileSystem.CreateDirectory(AppStateModule.ApplicationDataPath)
+                End If
+                ' Only a label for the log header: "-x86" on a 64-bit OS, empty otherwise.
+                If Environment.Is64BitOperatingSystem Then
+                    JavaVersion = "-x86"
+                Else
+                    JavaVersion = String.Empty
+                End If
+                If Environment.Is64BitProcess Then
+                    PsTrotProcess = "/x64"
+                Else
+                    PsTrotProcess = "/x86"
+                End If
+
+                If Not My.Computer.FileSystem.FileExists(AppStateModule.ApplicationDataPath & PathLogFile) Then
+                    Using LogFile As IO.StreamWriter = IO.File.CreateText(AppStateModule.ApplicationDataPath & PathLogFile)
+                        LogFile.WriteLine("Application Start")
+                        LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
+                        LogFile.WriteLine("----------")
+                        LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
+                        LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & Options.Current.ShowOdds.ToString() & " - OverWrite Draws = " & Options.Current.AddDraws.ToString)
+                    End Using
+                Else
+                    ' At 102400 bytes (100 KB) the log rolls over. The old archive is deleted and
+                    ' the current log is renamed to ArcLogFile. RenameFile takes a bare file name,
+                    ' not a path.
+                    If My.Computer.FileSystem.GetFileInfo(AppStateModule.ApplicationDataPath & PathLogFile).Length > 102400 Then
+                        If My.Computer.FileSystem.FileExists(AppStateModule.ApplicationDataPath & ArcLogFile) Then
+                            My.Computer.FileSystem.DeleteFile(AppStateModule.ApplicationDataPath & ArcLogFile)
+                        End If
+                        My.Computer.FileSystem.RenameFile(AppStateModule.ApplicationDataPath & PathLogFile, ArcLogFile)
+                        Using LogFile As IO.StreamWriter = IO.File.CreateText(AppStateModule.ApplicationDataPath & PathLogFile)
+                            LogFile.WriteLine("Application Start")
+                            LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
+                            LogFile.WriteLine("----------")
+                            LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
+                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & Options.Current.ShowOdds.ToString & " - OverWrite Draws = " & Options.Current.AddDraws.ToString)
+                        End Using
+                    Else
+                        Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
+                            LogFile.WriteLine("Application Start")
+                            LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
+                            LogFile.WriteLine("----------")
+                            LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
+                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & Options.Current.ShowOdds.ToString & " - OverWrite Draws = " & Options.Current.AddDraws.ToString)
+                        End Using
+                    End If
+                End If
+            Catch ex As Exception
+                FrmTxtError.Error_List_Figure.Image = SystemIcons.Information.ToBitmap
+                FrmTxtError.Error_List_Txt.Text = EnInfo & " " & Messages.GetText13()
+                FrmTxtError.ShowDialog()
+                Close()
+                Exit Sub
+            End Try
+
+        Catch ex As Exception
+
+            If Not My.Computer.FileSystem.DirectoryExists(AppStateModule.ApplicationDataPath) Then
+                My.Computer.FileSystem.CreateDirectory(AppStateModule.ApplicationDataPath)
+            End If
+            If Not My.Computer.FileSystem.FileExists(AppStateModule.ApplicationDataPath & PathLogFile) Then
+                Using LogFile As IO.StreamWriter = IO.File.CreateText(AppStateModule.ApplicationDataPath & PathLogFile)
+                    LogFile.WriteLine("Application Load Error")
+                    LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & JavaVersion)
+                    LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & PsTrotProcess)
+                    LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
+                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                End Using
+            Else
+                Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
+                    LogFile.WriteLine("Application Load Error")
+                    LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & JavaVersion)
+                    LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & PsTrotProcess)
+                    LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
+                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                End Using
+            End If
+
+        End Try
+
+        SyncTimer.Start()
+        LogTimer.Start()
+
+        ' The odds file is loaded once now. TemporaryTimer then reloads it every 15 s when its
+        ' write time changes.
+        If Options.Current.ShowOdds Then
+            If GetMyOddsFromFile() Then
+                LookupTables.IsActive = True
+            Else
+                LookupTables.IsActive = False
+            End If
+            TemporaryTimer.Start()
+        End If
+
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Close()
+    End Sub
+
+    ''' <summary>
+    ''' SyncTimer, LogTimer and TemporaryTimer all have SynchronizingObject set to this form, so
+    ''' their Elapsed handlers run on the UI thread and can touch forms directly. Any Sleep in them
+    ''' blocks the UI.
+    ''' </summary>
+    Private Sub SyncTimer_Elapsed(ByVal sender As Object, ByVal EventArgs As System.Timers.ElapsedEventArgs) Handles SyncTimer.Elapsed
+
+        ProgramConnection()
+
+    End Sub
+
+    Private Sub ProgramConnection()
+
+        Dim PsTrotTemp As Integer, PsTrotLoop As Integer
+        Dim PsTrotFound As Boolean
+
+        Dim CheckSub As Integer = 0
+        If NativeMethods.CheckRunnedBefore(CheckSub, 0) = False Then
+            Exit Sub
+        End If
+
+        Try
+
+            AppStateModule.CounterC = 141
+
+            ' The ID list is replaced on every tick, and each ID is matched against HandleSlots 1
+            ' to 24. A slot holding IntPtr.Zero is free.
+            PsTrotPIDs = AppStateModule.GetAllPaddockIDs()
+
+            If AppStateModule.CounterA = 0 Then
+                Exit Sub
+            End If
+
+            ' When the count equals Level there is nothing new, so the tick ends before any slot
+            ' is scanned.
+            If PsTrotPIDs.Count = LookupTables.Level Then
+                Exit Sub
+            End If
+
+            ' More expected than found, allowing CounterB of slack, sends control to ProExit,
+            ' which closes displays whose handle repeats an earlier slot.
+            If LookupTables.Level > PsTrotPIDs.Count + AppStateModule.CounterB Then
+                AppStateModule.CounterC = 143
+                ProExit()
+                Exit Sub
+            End If
+            If PsTrotPIDs.Count = 0 Then
+                Exit Sub
+            End If
+
+            If AppStateModule.IsTrialExpired = False Then
+                Select Case LookupTables.Level
+                    Case ExitSubSystem
+                        AppStateModule.IsTrialExpired = False
+                    Case RaceEndSubSystem
+                        AppStateModule.IsTrialExpired = False
+                    Case Else
+                        Exit Sub
+                End Select
+            End If
+
+            ' When more than three new IDs are waiting, SyncTimer is stopped so that no further
+            ' tick starts while this loop sleeps and shows dialogs. The Finally block starts it
+            ' again.
+            If PsTrotPIDs.Count - LookupTables.Level > 3 Then
+                SyncTimer.Stop()
+            End If
+
+            For PsTrotTemp = 0 To PsTrotPIDs.Count - 1
+
+                ' Free slots are skipped, and the scan stops at the first occupied slot that
+                ' already holds this ID.
+                For PsTrotLoop = 1 To 24
+                    If AppStateModule.HandleSlots(PsTrotLoop) = IntPtr.Zero Then
+                        Continue For
+                    End If
+                    PsTrotFound = False
+                    If AppStateModule.HandleSlots(PsTrotLoop) = PsTrotPIDs(PsTrotTemp) Then
+                        PsTrotFound = True
+                        Exit For
+                    End If
+                Next
+
+                AppStateModule.CounterC = 146
+
+                If PsTrotFound Then
+                Else
+                    AppStateModule.WindowHandle = PsTrotPIDs(PsTrotTemp)
+                    If AppStateModule.IsTrialExpired = False Then
+                        Select Case LookupTables.Level
+                            Case ExitSubSystem, RaceEndSubSystem
+                                AppStateModule.IsTrialExpired = False
+                            Case Else
+                                Exit Sub
+                        End Select
+                    End If
+                    If AppStateModule.IsRegistered = False Then
+                        FrmLogin.ShowDialog()
+                        FrmLogin.Dispose()
+                    End If
+
+                    ' Levels from A0 to IsoletoSyncCode end the tick before a slot is filled.
+                    ' Higher levels set IsRegistered and go on.
+                    If LookupTables.IsReady = False Then
+                        Select Case LookupTables.Level
+                            Case A0 To IsoletoSyncCode
+                                Exit Sub
+                            Case Else
+                                AppStateModule.IsRegistered = True
+                        End Select
+                    End If
+
+                    ' An unmatched ID goes into the first free slot, and that slot's display is
+                    ' shown. With all 24 slots taken nothing is shown, because this loop never
+                    ' passes 25 to ShowMyPadocks.
+                    For TempLoop = 1 To 24
+                        If AppStateModule.HandleSlots(TempLoop) = IntPtr.Zero Then
+                            AppStateModule.HandleSlots(TempLoop) = PsTrotPIDs(PsTrotTemp)
+                            AppStateModule.CounterC = 148
+                            ShowMyPadocks(TempLoop)
+                            Exit For
+                        End If
+                    Next
+                End If
+
+                ' Gives each newly shown display 50 ms before the next ID. The sleep runs on the
+                ' UI thread.
+                Thread.Sleep(50)
+                If AppStateModule.IsTrialExpired = False Then
+                    ' ExitCode is A0, so a Level above A0 shows an error and closes the program
+                    ' while IsTrialExpired is False.
+                    If ExitCode < LookupTables.Level Then
+                        FrmTxtError.Error_List_Figure.Image = SystemIcons.Error.ToBitmap
+                        FrmTxtError.Error_List_Txt.Text = BigErr & " " & Messages.GetText18()
+                        FrmTxtError.ShowDialog()
+                        Close()
+                        Exit Sub
+                    End If
+                End If
+            Next
+
+        Catch ex As Exception
+
+            Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
+                LogFile.WriteLine("")
+                LogFile.WriteLine("Add Connection Error at " & Now.ToString(CultureInfo.CurrentCulture))
+                LogFile.WriteLine("On Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+            End Using
+
+        Finally
+
+            ' Runs on every exit path, including the early returns above, so polling always
+            ' resumes.
+            If Not SyncTimer.Enabled Then
+                SyncTimer.Start()
+            End If
+
+        End Try
+
+    End Sub
+
+    Private Shared Sub ProExit()
+
+        ' Only a later slot that repeats an earlier slot's handle has its display closed, so slot
+        ' 1 is never closed here. The slot entry itself is not cleared in this method.
+        For TempLoop As Integer = 1 To 23
+            If AppStateModule.HandleSlots(TempLoop) <> IntPtr.Zero Then
+                For CompLoop As Integer = TempLoop + 1 To 24
+                    If AppStateModule.HandleSlots(CompLoop) = AppStateModule.HandleSlots(TempLoop) Then
+                        Select Case CompLoop
+
+                            Case 2
+                                FrmHnd2.Close()
+                            Case 3
+                                FrmHnd3.Close()
+                            Case 4
+                                FrmHnd4.Close()
+                            Case 5
+                                FrmHnd5.Close()
+                            Case 6
+                                FrmHnd6.Close()
+                            Case 7
+                                FrmHnd7.Close()
+                            Case 8
+                                FrmHnd8.Close()
+                            Case 9
+                                FrmHnd9.Close()
+                            Case 10
+                                FrmHnd10.Close()
+                            Case 11
+                                FrmHnd11.Close()
+                            Case 12
+                                FrmHnd12.Close()
+                            Case 13
+                                FrmHnd13.Close()
+                            Case 14
+                                FrmHnd14.Close()
+                            Case 15
+                                FrmHnd15.Close()
+                            Case 16
+                                FrmHnd16.Close()
+                            Case 17
+                                FrmHnd17.Close()
+                            Case 18
+                                FrmHnd18.Close()
+                            Case 19
+                                FrmHnd19.Close()
+                            Case 20
+                                FrmHnd20.Close()
+                            Case 21
+                                FrmHnd21.Close()
+                            Case 22
+                                FrmHnd22.Close()
+                            Case 23
+                                FrmHnd23.Close()
+                            Case 24
+                                FrmHnd24.Close()
+
+                        End Select
+                    End If
+                Next
+            End If
+        Next
+
+    End Sub
+
+    ''' <summary>
+    ''' Slot N maps to FrmHndN. Case 25 shows a notice, and the Static flag limits it to once per
+    ''' process.
+    ''' </summary>
+    Private Sub ShowMyPadocks(ByVal PadockNumber As Integer)
+        Static IsStopAdded As Boolean
+        Select Case PadockNumber
+            Case 1
+                FrmHnd1.Show()
+            Case 2
+                FrmHnd2.Show()
+            Case 3
+                FrmHnd3.Show()
+            Case 4
+                FrmHnd4.Show()
+            Case 5
+                FrmHnd5.Show()
+            Case 6
+                FrmHnd6.Show()
+            Case 7
+                FrmHnd7.Show()
+            Case 8
+                FrmHnd8.Show()
+            Case 9
+                FrmHnd9.Show()
+            Case 10
+                FrmHnd10.Show()
+            Case 11
+                FrmHnd11.Show()
+            Case 12
+                FrmHnd12.Show()
+            Case 13
+                FrmHnd13.Show()
+            Case 14
+                FrmHnd14.Show()
+            Case 15
+                FrmHnd15.Show()
+            Case 16
+                FrmHnd16.Show()
+            Case 17
+                FrmHnd17.Show()
+            Case 18
+                FrmHnd18.Show()
+            Case 19
+                FrmHnd19.Show()
+            Case 20
+                FrmHnd20.Show()
+            Case 21
+                FrmHnd21.Show()
+            Case 22
+                FrmHnd22.Show()
+            Case 23
+                FrmHnd23.Show()
+            Case 24
+                FrmHnd24.Show()
+            Case 25
+
+                If IsStopAdded = False Then
+                    IsStopAdded = True
+                    FrmTxtError.Error_List_Figure.Image = SystemIcons.Information.ToBitmap
+                    FrmTxtError.Error_List_Txt.Text = Messages.GetText12()
+                    FrmTxtError.ShowDialog()
+                End If
+
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' With True_False set, the result is always True. Otherwise only ExitSubSystem gives True, and
+    ''' any other value gives False.
+    ''' </summary>
+    Private Shared Function CheckRunnedBefore(ByVal ReturnValue As String, ByVal True_False As Boolean) As Boolean
+        If True_False = False Then
+            Select Case ReturnValue
+                Case ExitSubSystem
+                    Return True
+                Case A0
+                    Return False
+                Case RaceEndSubSystem
+                    Return False
+            End Select
+            Return False
+        Else
+            Return True
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Although named SessionExit, this handles the Register item. The dialog is shown only when it
+    ''' is not already visible, and the menu items are re-enabled after it closes.
+    ''' </summary>
+    Private Sub SessionExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RegisterToolStripMenuItem.Click
+        SessionExit()
+        If Not FrmSessionPassword.Visible Then
+            FrmSessionPassword.ShowDialog()
+            FrmSessionPassword.Dispose()
+        End If
+        EnableMenuItems()
+    End Sub
+
+    Private Sub InfoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InfoToolStripMenuItem.Click
+        SessionExit()
+        If Not FrmTxtInfo.Visible Then
+            FrmTxtInfo.Show()
+        End If
+    End Sub
+
+    Private Sub CloseMainForm()
+        Close()
+    End Sub
+
+    ''' <summary>
+    ''' Every listed file must exist beside the executable. The first missing one is reported, and
+    ''' Load then closes the program.
+    ''' </summary>
+    Private Shared Function CheckFiles() As Boolean
+        Dim MyFiles() As String = {"color icons.dll", _
+                                    "de-CH.dll", _
+                                    "de.dll", _
+                                    "El-GR.dll", _
+                                    "el.dll", _
+                                    "en-GB.dll", _
+                                    "en-US.dll", _
+                                    "en.dll", _
+                                    "es.dll"}
+        For IcoNum As Integer = 0 To MyFiles.Length - 1
+            If My.Computer.FileSystem.FileExists(Application.StartupPath & SBySign & MyFiles(IcoNum)) = False Then
+                FrmTxtError.Error_List_Figure.Image = SystemIcons.Exclamation.ToBitmap
+                FrmTxtError.Error_List_Txt.Text = Messages.GetText08() & MyFiles(IcoNum)
+                FrmTxtError.ShowDialog()
+                Return False
+            End If
+        Next
+        Return True
+    End Function
+
+    Private Sub HelpToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HelpToolStripMenuItem.Click
+
+        Dim Hlpx As String
+        Select Case Options.Current.Lang
+            Case BElanguage
+                Hlpx = BElanguage
+            Case ELlanguage
+                Hlpx = ELlanguage
+            Case Else
+                Hlpx = UsLanguageI
+        End Select
+
+        ' The help file is at StartupPath\<lang>\<lang>.chm. Languages other than the two matched
+        ' fall back to UsLanguageI.
+        Help.ShowHelp(Me, Application.StartupPath & SBySign & Hlpx & SBySign & Hlpx & ".chm", HelpNavigator.Topic, "HowToUse.htm")
+
+    End Sub
+
+    Private Sub StopSyncTimer()
+        SyncTimer.Stop()
+    End Sub
+
+    Private Sub UpdateWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles UpdateWorker.DoWork
+        Try
+            ' Runs on a worker thread. A failure leaves LatestVersion as Nothing, so no update
+            ' prompt follows.
+            Dim Request As WebRequest = WebRequest.Create("https://updates.example/version.txt")
+            Dim response As WebResponse = Request.GetResponse()
+            Using dataStream As IO.Stream = response.GetResponseStream()
+                Dim reader As New IO.StreamReader(dataStream)
+                LatestVersion = reader.ReadToEnd()
+            End Using
+        Catch ex As Exception
+            LatestVersion = Nothing
+        End Try
+    End Sub
+
+    Private Sub UpdateWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles UpdateWorker.RunWorkerCompleted
+        ' In VB, a Nothing string compares equal to an empty one, so an empty reply is skipped as
+        ' well.
+        If LatestVersion <> Nothing Then
+            ' Both versions must be whole numbers once BgSign is removed from ProductVersion and
+            ' the reply is trimmed. CInt throws otherwise, and this handler has no Try.
+            Dim myCurrentAppVer As Integer = CInt(Application.ProductVersion.Replace(BgSign, String.Empty))
+            Dim myLatestAppVer As Integer = CInt(LatestVersion.Trim)
+            If myLatestAppVer > myCurrentAppVer Then
+                FrmUpdateInfo.ShowDialog()
+                If FrmUpdateInfo.DialogResult = DialogResult.OK Then
+                    ' OK on the update dialog closes the program. Any other answer disposes the
+                    ' dialog and carries on.
+                    Close()
+                Else
+                    FrmUpdateInfo.Dispose()
+                End If
+            End If
+            ' Cleared so that a later run of the worker starts from Nothing.
+            LatestVersion = Nothing
+        End If
+    End Sub
+
+    Private Sub OptionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsToolStripMenuItem.Click
+        SessionExit()
+        FrmSetings.Show()
+    End Sub
+
+    Private Sub LogTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles LogTimer.Elapsed
+        Dim myLength As Long, myFileStream As IO.FileStream, ByteCounter As Integer
+        Dim FileSeeks As Boolean
+
+        ' Static, so this is set once, on the first tick, to the log's length at that moment. Text
+        ' already in the log then is never forwarded; only text added later reaches the displays.
+        Static FileLenght As Long = My.Computer.FileSystem.GetFileInfo(AppDataFolder).Length
+
+        ' While Level is 0 no log text is read, and the offset stays where it was.
+        If LookupTables.Level = 0 Then
+            Exit Sub
+        End If
+
+        FileSeeks = False
+        ' sb is a field reused by every tick, so it is cleared first to keep earlier text from
+        ' being sent again.
+        sb.Clear()
+
+        Do
+            Try
+                myFileStream = Nothing
+                Try
+                    AppStateModule.CounterC = 431
+                    ' The client keeps writing the log, so it is opened read-only with ReadWrite
+                    ' sharing. FileLenght is the byte offset already forwarded, and only the text
+                    ' past it is read.
+                    myFileStream = New IO.FileStream(AppDataFolder, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                    myLength = myFileStream.Length
+                    If myLength > FileLenght Then
+                        myFileStream.Seek(FileLenght, IO.SeekOrigin.Begin)
+                    Else
+                        ' Same length means nothing new, so the tick ends without touching the
+                        ' displays.
+                        If myLength = FileLenght Then
+                            Exit Sub
+                        End If
+                        ' Three 100 ms sleeps on the UI thread, about 300 ms in all, before the
+                        ' file at WebSiteUrl is checked.
+                        For ByteCounter = 1 To 3
+                            Thread.Sleep(100)
+                        Next
+                        If IO.File.Exists(WebSiteUrl) Then
+                            AppStateModule.CounterC = 432
+                            Dim ArcStream As IO.FileStream = Nothing
+                            Try
+                                ArcStream = New IO.FileStream(WebSiteUrl, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                                If ArcStream.Length > FileLenght Then
+                                    ArcStream.Seek(FileLenght, IO.SeekOrigin.Begin)
+                                    Using mySR As New IO.StreamReader(ArcStream)
+                                        ' The reader now owns and disposes the stream, so the
+                                        ' local is cleared to keep the Finally from disposing it a
+                                        ' second time.
+                                        ArcStream = Nothing
+                                        sb.Append(mySR.ReadToEnd())
+                                    End Using
+                                End If
+                            Finally
+                                If ArcStream IsNot Nothing Then
+                                    ArcStream.Dispose()
+                                End If
+                            End Try
+                            ' Rewinds to the start of the new log so all of it is read after the
+                            ' tail of the file at WebSiteUrl.
+                            FileLenght = 0
+                            myFileStream.Seek(0, IO.SeekOrigin.Begin)
+                        Else
+                            ' The log shrank but there is no file at WebSiteUrl, so the offset is
+                            ' kept and the same check runs on the next tick.
+                            Exit Sub
+                        End If
+                    End If
+                    AppStateModule.CounterC = 435
+                    Using HlpIO As New IO.StreamReader(myFileStream)
+                        ' Ownership passes to HlpIO here, for the same reason as ArcStream above.
+                        myFileStream = Nothing
+                        sb.Append(HlpIO.ReadToEnd())
+                    End Using
+                Finally
+                    If myFileStream IsNot Nothing Then
+                        myFileStream.Dispose()
+                    End If
+                End Try
+                FileSeeks = True
+            Catch ex As IO.IOException
+                ' An IO error leaves FileSeeks False, so the Do loop opens the file again in this
+                ' same tick. Any other exception logs and ends the tick with the offset unchanged.
+                FileSeeks = False
+                Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
+                    LogFile.WriteLine("")
+                    LogFile.WriteLine("Add Log Read Error at " & Now.ToString(CultureInfo.CurrentCulture))
+                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                End Using
+            Catch ex As Exception
+                Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
+                    LogFile.WriteLine("")
+                    LogFile.WriteLine("Add Log Read Error at " & Now.ToString(CultureInfo.CurrentCulture))
+                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                End Using
+                Exit Sub
+            End Try
+        Loop Until FileSeeks
+
+        ' The offset moves only after a read succeeds, so a failed tick reads the same range again
+        ' next time.
+        FileLenght = myLength
+        AppStateModule.CounterC = 439
+        If sb.Length = 0 Then
+            Exit Sub
+        End If
+        SendToPaddocks(sb.ToString)
+
+    End Sub
+
+    ''' <summary>
+    ''' Every occupied slot gets the same text, in slot order 1 to 24.
+    ''' </summary>
+    Private Shared Sub SendToPaddocks(ByVal LogText As String)
+        If AppStateModule.HandleSlots(1) <> IntPtr.Zero Then
+            FrmHnd1.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(2) <> IntPtr.Zero Then
+            FrmHnd2.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(3) <> IntPtr.Zero Then
+            FrmHnd3.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(4) <> IntPtr.Zero Then
+            FrmHnd4.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(5) <> IntPtr.Zero Then
+            FrmHnd5.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(6) <> IntPtr.Zero Then
+            FrmHnd6.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(7) <> IntPtr.Zero Then
+            FrmHnd7.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(8) <> IntPtr.Zero Then
+            FrmHnd8.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(9) <> IntPtr.Zero Then
+            FrmHnd9.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(10) <> IntPtr.Zero Then
+            FrmHnd10.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(11) <> IntPtr.Zero Then
+            FrmHnd11.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(12) <> IntPtr.Zero Then
+            FrmHnd12.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(13) <> IntPtr.Zero Then
+            FrmHnd13.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(14) <> IntPtr.Zero Then
+            FrmHnd14.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(15) <> IntPtr.Zero Then
+            FrmHnd15.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(16) <> IntPtr.Zero Then
+            FrmHnd16.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(17) <> IntPtr.Zero Then
+            FrmHnd17.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(18) <> IntPtr.Zero Then
+            FrmHnd18.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(19) <> IntPtr.Zero Then
+            FrmHnd19.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(20) <> IntPtr.Zero Then
+            FrmHnd20.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(21) <> IntPtr.Zero Then
+            FrmHnd21.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(22) <> IntPtr.Zero Then
+            FrmHnd22.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(23) <> IntPtr.Zero Then
+            FrmHnd23.AddLogText(LogText)
+        End If
+        If AppStateModule.HandleSlots(24) <> IntPtr.Zero Then
+            FrmHnd24.AddLogText(LogText)
+        End If
+    End Sub
+
+    Private Sub NotifyIcon1_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles NotifyIcon1.MouseClick
+        ' The right button is left to the NotifyIcon's context menu. A left click toggles the
+        ' popup, and its timer is stopped before the popup closes.
+        If e.Button = MouseButtons.Right Then
+            Exit Sub
+        End If
+        Dim IsShown As Boolean = FrmPopup.Visible
+        If Not IsShown Then
+            FrmPopup.Show()
+        Else
+            FrmPopup.PopupTimer.Stop()
+            FrmPopup.Close()
+        End If
+    End Sub
+
+    Private Sub NewLogFileWindow(ByVal sender As Object, ByVal e As EventArgs) Handles LogFileToolStripMenuItem.Click
+        Process.Start("explorer.exe", AppStateModule.ApplicationDataPath)
+    End Sub
+
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As CancelEventArgs) Handles ContextMenuStrip1.Opening
+        ' Levels 0 and 1 let the menu open. Any other level shows an error and closes the program.
+        If Not LookupTables.IsReady Then
+            Select Case LookupTables.Level
+                Case 0, 1
+                    AppStateModule.IsTrialExpired = LookupTables.IsReady
+                Case Else
+                    FrmTxtError.Error_List_Figure.Image = SystemIcons.Error.ToBitmap
+                    FrmTxtError.Error_List_Txt.Text = BigErr & ": " & Messages.GetText18()
+                    FrmTxtError.ShowDialog()
+                    Close()
+                    Exit Sub
+            End Select
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The button hides the form instead of closing it, so the tray icon and the timers keep
+    ''' running.
+    ''' </summary>
+    Private Sub HasClosedCorrectly(ByVal sender As Object, ByVal e As EventArgs) Handles HelpButton.Click
+        WindowState = FormWindowState.Minimized
+        Me.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Indices 0, 4 and 7 are Register, Info and Options in the designer order of
+    ''' ContextMenuStrip1. Reordering the menu changes which items these refer to.
+    ''' </summary>
+    Private Sub SessionExit()
+        For ItemNumber As Integer = 0 To ContextMenuStrip1.Items.Count - 1
+            Select Case ItemNumber
+                Case 0, 4, 7
+                    ContextMenuStrip1.Items(ItemNumber).Enabled = False
+            End Select
+        Next
+    End Sub
+
+    Private Sub FrmMain_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+        ' When the two values differ, a message is shown and the program closes as soon as the
+        ' form is first shown.
+        If LookupTables.ElapsedTicks <> LookupTables.ExecutableSize Then
+            LookupTables.ShowIntegrityMessage("The program files have been changed.")
+            Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Re-enables the same three items that SessionExit disables. The two lists must stay the same.
+    ''' </summary>
+    Friend Sub EnableMenuItems()
+        For ItemNumber As Integer = 0 To ContextMenuStrip1.Items.Count - 1
+            Select Case ItemNumber
+                Case 0, 4, 7
+                    ContextMenuStrip1.Items(ItemNumber).Enabled = True
+            End Select
+        Next
+    End Sub
+
+    Private Sub TemporaryTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles TemporaryTimer.Elapsed
+        ' Static, and set 10 minutes in the past, so on the first tick the file's write time
+        ' almost surely differs and the file is loaded.
+        Static FileData As Date = Now.AddMinutes(-10)
+        Dim myFileInfo As IO.FileInfo = New IO.FileInfo(AppStateModule.StatusText & PathMyOdds)
+        If myFileInfo.LastWriteTime = FileData Then
+            Exit Sub
+        Else
+            FileData = myFileInfo.LastWriteTime
+            If GetMyOddsFromFile() Then
+                LookupTables.IsActive = True
+            Else
+                LookupTables.IsActive = False
+            End If
+        End If
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,308 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+
+Namespace ProcessHandleWatcher
+Partial Public Class FrmPanel1
+    Inherits Form
+
+    Private ReadOnly WindowHandle As IntPtr
+    Private ReadOnly LogSuffix As String
+
+    Private CaptureWidth As Integer
+    Private ThresholdLevel As Integer
+    Private StartSeat As Integer
+    Private SeatTwo As Integer
+    Private SeatThree As Integer
+
+    Private AlertRaised As Boolean
+    Private _potAmount As Double
+    Private _panelState As AppStateModule.IntBounds
+    Private _originalWindowStyle As IntPtr
+    Private StoppedFlag As Boolean
+
+
+    Private Sub HandleFormClosing(sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If StoppedFlag Then Return
+        Try
+            Visible = False
+
+            LookupTables.Level -= 1
+            If AlertRaised Then AppStateModule.CounterB -= 1
+            MyServices.GetPanels().GetTrayMenu().GetTrayIcon().Text = TextResources.GetString32() & StringTable.GetString(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
+            GetPositionTimer().Stop()
+            GetDelayTimer().Stop()
+            GetSoundTimer().Stop()
+
+            If GetGroupCardsWorker().IsBusy Then
+                Do
+                    Application.DoEvents()
+                Loop Until Not GetGroupCardsWorker().IsBusy
+            End If
+        Catch ex As Exception
+            Using sw As StreamWriter = New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.GetString(-2064311377), True)
+                sw.WriteLine(StringTable.GetString(-2064314684) & LogSuffix)
+                sw.WriteLine(StringTable.GetString(-2064311656) & DateAndTime.Now.ToString(CultureInfo.CurrentCulture))
+                sw.WriteLine(StringTable.GetString(-2064314732) & AppStateModule.CounterC & StringTable.GetString(-2064311688) & AppStateModule.CounterD & StringTable.GetString(-2064311688) & AppStateModule.CounterE & StringTable.GetString(-2064311696) & LookupTables.Level & StringTable.GetString(-2064311699) & ex.Message.ToString())
+            End Using
+            Return
+        Finally
+            StoppedFlag = True
+        End Try
+    End Sub
+
+    Private Sub HandleTick(sender As Object, e As EventArgs) Handles MyBase.Load
+        Opacity = 0
+        LookupTables.Level += 1
+        MyServices.GetPanels().GetTrayMenu().GetTrayIcon().Text = TextResources.GetString32() & StringTable.GetString(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
+        _originalWindowStyle = NativeMethods.SetWindowLong(Handle, -8, WindowHandle)
+
+        If Not AppStateModule.IsTrialExpired Then
+            Dim cnt As Integer = LookupTables.Level
+
+            Select Case cnt
+                Case CInt(StringTable.GetString(-2064313169)), CInt(StringTable.GetString(-2064312015))
+                    AppStateModule.IsTrialExpired = LookupTables.IsReady
+                Case Else
+                    ShowErrorAndClose()
+                    Return
+            End Select
+        End If
+
+        Dim executableLength As Long = LookupTables.ExecutableSize
+
+        Select Case executableLength
+            Case LookupTables.ElapsedTicks
+                LookupTables.ElapsedTicks = LookupTables.ExecutableSize
+            Case Else
+                HandleIntegrityFailure()
+                Return
+        End Select
+
+        If AppStateModule.IsTrialExpired AndAlso Not AppStateModule.HasValidLicense() Then
+            MyServices.GetPanels().GetInfoDialog().GetIconPicture().Image = SystemIcons.Exclamation.ToBitmap()
+            MyServices.GetPanels().GetInfoDialog().GetMessageBox().Text = Messages.GetText27()
+            MyServices.GetPanels().GetInfoDialog().ShowDialog()
+            Options.GetInstance().Password = String.Empty
+            Options.GetInstance().Save()
+            CloseWithoutLicense()
+            Return
+        End If
+
+        GetHandLabel().Text = ResourceHolder.GetStatusText()
+
+        If Not NativeMethods.GetClientRect(WindowHandle, _panelState) Then
+            Thread.Sleep(10)
+            If Not NativeMethods.GetClientRect(WindowHandle, _panelState) Then
+                NativeMethods.SetWindowLong(Handle, -8, _originalWindowStyle)
+                Close()
+            End If
+        End If
+
+        UpdateOddsFromText(False)
+        _potAmount = (_panelState.Right - _panelState.Left) / 800
+        UpdateWindowSize()
+        If LookupTables.Level > LookupTables.Phase Then LookupTables.Phase = LookupTables.Level
+        StartSeat = 1
+        SeatTwo = 2
+        SeatThree = 2
+        ClearDisplay()
+
+        If GetDelayLabel().Width > 36 Then
+            Me.Size = New Size(256, 67)
+            GetTopPanel().Location = New Point(35, 0)
+            GetTopPanel().Size = New Size(218, 17)
+            GetSidePanel().Location = New Point(35, 16)
+            GetSidePanel().Size = New Size(218, 17)
+            GetMiddlePanel().Location = New Point(35, 32)
+            GetMiddlePanel().Size = New Size(218, 17)
+            GetBottomPanel().Location = New Point(35, 48)
+            GetBottomPanel().Size = New Size(218, 17)
+            GetDelayLabel().Location = New Point(0, 0)
+            GetDelayLabel().Size = New Size(35, 33)
+            GetCard1Picture().Location = New Point(-1, -2)
+            GetCard1Picture().Size = New Size(35, 20)
+            GetCard2Picture().Location = New Point(34, -3)
+            GetCard2Picture().Size = New Size(35, 20)
+            GetPlateLabel().Location = New Point(93, -3)
+            GetPlateLabel().Size = New Size(37, 19)
+            GetGroupLabel().Location = New Point(68, -3)
+            GetGroupLabel().Size = New Size(27, 19)
+            GetHandLabel().Location = New Point(-1, -3)
+            GetHandLabel().Size = New Size(224, 19)
+            GetColorLabel().Location = New Point(172, -3)
+            GetColorLabel().Size = New Size(45, 19)
+            GetStraightLabel().Location = New Point(128, -3)
+            GetStraightLabel().Size = New Size(45, 19)
+            GetPotLabel().Location = New Point(-1, -3)
+            GetPotLabel().Size = New Size(81, 19)
+            GetBetLabel().Location = New Point(79, -3)
+            GetBetLabel().Size = New Size(77, 19)
+            GetPercentLabel().Location = New Point(155, -3)
+            GetPercentLabel().Size = New Size(62, 19)
+            GetOddsCalcLabel().Location = New Point(-1, -3)
+            GetOddsCalcLabel().Size = New Size(160, 19)
+            GetOddsPercentLabel().Location = New Point(155, -3)
+            GetOddsPercentLabel().Size = New Size(62, 19)
+        End If
+
+        Thread.Sleep(200)
+    End Sub
+
+    Private Sub CheckOddsAndShow(sender As Object, e As EventArgs) Handles Me.Shown
+
+        If Not AppStateModule.VerifyWindowHandle(WindowHandle) Then AppStateModule.VerifyWindowHandle(WindowHandle)
+
+        Dim nxthwnd As IntPtr = NativeMethods.WindowFromPoint(Left - 2, Top - 2)
+
+        If nxthwnd <> WindowHandle Then
+            If Not AppStateModule.VerifyWindowHandle(nxthwnd) Then
+                AppStateModule.VerifyWindowHandle(nxthwnd)
+            End If
+        End If
+
+        Dim oddsrect As New AppStateModule.IntBounds
+        If Options.GetInstance().ShowOdds Then
+
+            If Not NativeMethods.GetWindowRect(WindowHandle, oddsrect) Then
+
+                Exit Sub
+
+            End If
+            If oddsrect.Right - oddsrect.Left < 100 Then
+                If Not NativeMethods.GetWindowRect(WindowHandle, oddsrect) Then
+                    Exit Sub
+                End If
+            End If
+            CaptureWidth = oddsrect.Right - oddsrect.Left
+
+            Select Case CaptureWidth
+                Case 0, 615 To 865
+
+                Case Else
+                    If Not LookupTables.IsDirty Then
+                        LookupTables.IsDirty = True
+                        MyServices.GetPanels().GetInfoDialog().GetIconPicture().Image = SystemIcons.Information.ToBitmap()
+                        MyServices.GetPanels().GetInfoDialog().GetMessageBox().Text = Messages.GetText24() & CaptureWidth
+                        MyServices.GetPanels().GetInfoDialog().ShowDialog()
+
+                    End If
+            End Select
+
+        End If
+        Opacity = 100
+        GetSoundTimer().Start()
+        GetPositionTimer().Start()
+    End Sub
+
+    Private Sub UpdateOddsFromText(e As Boolean)
+        If ContainsErrorMarker() Then
+            ThresholdLevel = 99000
+        Else
+            Dim txt As String = AppStateModule.ReadWindowText(WindowHandle)
+            txt = txt.Replace("$"c, "€"c).Replace(","c, "."c)
+            If txt.Contains(StringTable.GetString(-2064314753)) AndAlso txt.Contains(StringTable.GetString(-2064314761)) Then
+                txt = txt.Replace(StringTable.GetString(-2064314761), String.Empty).Substring(txt.IndexOf(StringTable.GetString(-2064314753), StringComparison.Ordinal))
+                txt = txt.Substring(0, txt.IndexOf(StringTable.GetString(-2064311688), StringComparison.Ordinal))
+                Dim num As Double
+                If Double.TryParse(txt, NumberStyles.Any, NumberFormatInfo.InvariantInfo, num) Then
+                    ThresholdLevel = CInt(num * 100D)
+                Else
+                    ThresholdLevel = 0
+                End If
+            Else
+                ThresholdLevel = 0
+            End If
+        End If
+        If ThresholdLevel = 0 Then
+            If e Then ThresholdLevel = 90000
+        End If
+    End Sub
+
+    Private Function ContainsErrorMarker() As Boolean
+
+        Dim windowText As String = AppStateModule.ReadWindowText(WindowHandle)
+        If windowText.Contains(StringTable.GetString(-2064314772)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064314791)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064314802)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064314824)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064314840)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064314854)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064314857)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064314879)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064315918)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064315924)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064315949)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064315962)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064315984)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064315995)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064316009)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064316031)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064316048)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064316069)) Then Return True
+        If windowText.Contains(StringTable.GetString(-2064316086)) Then Return True
+        Return False
+
+    End Function
+
+    Private Shared Function DetectLayoutIndex(rows As String()) As Integer
+        If rows(0).Contains(StringTable.GetString(-2064316092)) AndAlso rows(1).Contains(StringTable.GetString(-2064316092)) AndAlso rows(2).Contains(StringTable.GetString(-2064316106)) AndAlso rows(4).Contains(StringTable.GetString(-2064316128)) AndAlso rows(5).Contains(StringTable.GetString(-2064316128)) AndAlso rows(6).Contains(StringTable.GetString(-2064316142)) AndAlso rows(8).Contains(StringTable.GetString(-2064316148)) Then
+            Return 14
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316162)) AndAlso rows(1).Contains(StringTable.GetString(-2064316181)) AndAlso rows(3).Contains(StringTable.GetString(-2064316188)) AndAlso rows(4).Contains(StringTable.GetString(-2064316188)) AndAlso rows(5).Contains(StringTable.GetString(-2064316207)) AndAlso rows(6).Contains(StringTable.GetString(-2064316181)) AndAlso rows(8).Contains(StringTable.GetString(-2064316222)) Then
+            Return 13
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316225)) AndAlso rows(1).Contains(StringTable.GetString(-2064316222)) AndAlso rows(4).Contains(StringTable.GetString(-2064316222)) AndAlso rows(5).Contains(StringTable.GetString(-2064316222)) AndAlso rows(6).Contains(StringTable.GetString(-2064316248)) AndAlso rows(7).Contains(StringTable.GetString(-2064316251)) AndAlso rows(8).Contains(StringTable.GetString(-2064316225)) Then
+            Return 12
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316266)) AndAlso rows(1).Contains(StringTable.GetString(-2064316266)) AndAlso rows(3).Contains(StringTable.GetString(-2064316266)) AndAlso rows(5).Contains(StringTable.GetString(-2064316266)) AndAlso rows(6).Contains(StringTable.GetString(-2064316275)) AndAlso rows(7).Contains(StringTable.GetString(-2064316275)) AndAlso rows(8).Contains(StringTable.GetString(-2064316296)) Then
+            Return 11
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316297)) AndAlso rows(1).Contains(StringTable.GetString(-2064316317)) AndAlso rows(2).Contains(StringTable.GetString(-2064316317)) AndAlso rows(4).Contains(StringTable.GetString(-2064316317)) AndAlso rows(5).Contains(StringTable.GetString(-2064316317)) AndAlso rows(7).Contains(StringTable.GetString(-2064316317)) AndAlso rows(8).Contains(StringTable.GetString(-2064316317)) Then
+            Return 10
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316341)) AndAlso rows(4).Contains(StringTable.GetString(-2064316345)) AndAlso rows(5).Contains(StringTable.GetString(-2064316365)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+            Return 9
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316341)) AndAlso rows(4).Contains(StringTable.GetString(-2064316321)) AndAlso rows(5).Contains(StringTable.GetString(-2064316341)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+            Return 8
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316297)) AndAlso rows(1).Contains(StringTable.GetString(-2064316365)) AndAlso rows(3).Contains(StringTable.GetString(-2064316369)) AndAlso rows(4).Contains(StringTable.GetString(-2064316317)) AndAlso rows(5).Contains(StringTable.GetString(-2064316317)) AndAlso rows(6).Contains(StringTable.GetString(-2064316389)) AndAlso rows(8).Contains(StringTable.GetString(-2064316389)) Then
+            Return 7
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316393)) AndAlso rows(4).Contains(StringTable.GetString(-2064316413)) AndAlso rows(5).Contains(StringTable.GetString(-2064316341)) AndAlso rows(6).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+            Return 6
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316297)) AndAlso rows(1).Contains(StringTable.GetString(-2064316393)) AndAlso rows(3).Contains(StringTable.GetString(-2064316413)) AndAlso rows(4).Contains(StringTable.GetString(-2064316341)) AndAlso rows(5).Contains(StringTable.GetString(-2064316365)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064315393)) Then
+            Return 5
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316369)) AndAlso rows(1).Contains(StringTable.GetString(-2064315414)) AndAlso rows(2).Contains(StringTable.GetString(-2064315414)) AndAlso rows(3).Contains(StringTable.GetString(-2064315418)) AndAlso rows(5).Contains(StringTable.GetString(-2064315438)) AndAlso rows(6).Contains(StringTable.GetString(-2064316297)) AndAlso rows(8).Contains(StringTable.GetString(-2064316369)) Then
+            Return 4
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316365)) AndAlso rows(4).Contains(StringTable.GetString(-2064315414)) AndAlso rows(5).Contains(StringTable.GetString(-2064316365)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+            Return 3
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(2).Contains(StringTable.GetString(-2064316365)) AndAlso rows(4).Contains(StringTable.GetString(-2064316369)) AndAlso rows(6).Contains(StringTable.GetString(-2064316389)) AndAlso rows(7).Contains(StringTable.GetString(-2064316393)) AndAlso rows(8).Contains(StringTable.GetString(-2064316297)) Then
+            Return 2
+        End If
+        Return 0
+    End Function
+
+    Private Shared Function DetectScreenKind(rows As String()) As String
+        If rows(3).Contains(StringTable.GetString(-2064316321)) AndAlso rows(4).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+            Return StringTable.GetString(-2064315442)
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316365)) AndAlso rows(1).Contains(StringTable.GetString(-2064316365)) AndAlso rows(8).Contains(StringTable.GetString(-2064316345)) Then
+            Return StringTable.GetString(-2064315450)
+        End If
+        If rows(0).Contains(StringTable.GetString(-2064316393)) AndAlso rows(3).Contains(StringTable.GetString(-2064315458)) AndAlso rows(4).Contains(StringTable.GetString(-2064315478)) Then
+            Return StringTable.GetString(-2064315482)
+        End If
+        If rows(3).Contains(StringTable.GetString(-2064316296)) AndAlso rows(4).Contains(StringTable.GetString(-2064316275)) AndAlso rows(5).Contains(StringTable.GetString(-2064315490)) Then
+            Return StringTable.GetString(-2064315499)
+        End If
+        Return StringTable.GetString(-2064315507)
+    End Function
+
+End Class
+End Namespace

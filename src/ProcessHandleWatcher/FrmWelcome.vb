@@ -1,0 +1,56 @@
+Imports System.Timers
+
+Namespace ProcessHandleWatcher
+Public Class FrmWelcome
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+
+        Me.DialogResult = System.Windows.Forms.DialogResult.Yes
+        Me.Close()
+
+    End Sub
+
+    Private Sub FormClosed1(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+
+        My.Forms.MainForm.MenuItem_Stats.Enabled = True
+        My.Forms.MainForm.MenuItem_NewVers.Enabled = True
+        My.Forms.MainForm.MenuItem_Settings.Enabled = True
+        My.Forms.MainForm.MenuItem_Language.Enabled = True
+    End Sub
+
+    Private Sub FrmWelcome_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        Me.PictureBox1.Image = ImageResources.GetIcon02().ToBitmap()
+        Me.Label3.Text &= My.Settings.UserName & TextResources.GetString54()
+        AppStateModule.IsRegistered = True
+        ' These four menu items stay disabled while this form is open; FormClosed enables them
+        ' again.
+        My.Forms.MainForm.MenuItem_Stats.Enabled = False
+        My.Forms.MainForm.MenuItem_NewVers.Enabled = False
+        My.Forms.MainForm.MenuItem_Settings.Enabled = False
+        My.Forms.MainForm.MenuItem_Language.Enabled = False
+
+    End Sub
+
+    ''' <summary>
+    ''' Runs once a second on the form's thread because SynchronizingObject is Me. iTime starts at
+    ''' 3, so the button shows 2, then 1, and at 0 the timer stops and the button is enabled.
+    ''' </summary>
+    Private Sub Timer1_Elapsed(sender As Object, e As ElapsedEventArgs) Handles Timer1.Elapsed
+
+        Static iTime As System.Int32 = 3
+
+        iTime -= 1
+
+        Me.Button1.Text = TextResources.GetString51() + iTime.ToString(Globalization.CultureInfo.CurrentCulture) + TextResources.GetString51()
+
+        If iTime = 0 Then
+
+            Me.Timer1.Stop()
+            Me.Button1.Enabled = True
+            Me.Button1.Text = ResourceHolder.sADD_0
+
+        End If
+
+    End Sub
+End Class
+End Namespace
