@@ -86,13 +86,13 @@ Public Class FrmMain
             End If
 
             AppStateModule.CounterC = 104
-            If Options.Current.Password = String.Empty Then
+            If My.Settings.Password = String.Empty Then
                 ' The login dialog repeats until it returns Yes. On a retry the "UserName - "
                 ' prefix is removed from the name box so that it does not stack up.
                 Do
                     FrmLogin.ShowDialog()
                     If FrmLogin.DialogResult <> DialogResult.Yes Then
-                        FrmLogin.Login_User_Name.Text = FrmLogin.Login_User_Name.Text.Replace(Options.Current.UserName & " - ", String.Empty)
+                        FrmLogin.Login_User_Name.Text = FrmLogin.Login_User_Name.Text.Replace(My.Settings.UserName & " - ", String.Empty)
                     End If
                 Loop Until FrmLogin.DialogResult = DialogResult.Yes
                 FrmLogin.Dispose()
@@ -102,7 +102,7 @@ Public Class FrmMain
 
             AppStateModule.CounterC = 105
             Dim StartWorker As Integer = 0
-            If NativeMethods.CheckRunnedBefore(StartWorker, 0) Then
+            If CheckRunnedBefore(StartWorker, 0) Then
                 UpdateWorker.RunWorkerAsync()
             End If
 
@@ -138,7 +138,7 @@ Public Class FrmMain
                         LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                         LogFile.WriteLine("----------")
                         LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-                        LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & Options.Current.ShowOdds.ToString() & " - OverWrite Draws = " & Options.Current.AddDraws.ToString)
+                        LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & My.Settings.ShowOdds.ToString() & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
                     End Using
                 Else
                     ' At 102400 bytes (100 KB) the log rolls over. The old archive is deleted and
@@ -154,7 +154,7 @@ Public Class FrmMain
                             LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                             LogFile.WriteLine("----------")
                             LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & Options.Current.ShowOdds.ToString & " - OverWrite Draws = " & Options.Current.AddDraws.ToString)
+                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & My.Settings.ShowOdds.ToString & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
                         End Using
                     Else
                         Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
@@ -162,7 +162,7 @@ Public Class FrmMain
                             LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                             LogFile.WriteLine("----------")
                             LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & Options.Current.ShowOdds.ToString & " - OverWrite Draws = " & Options.Current.AddDraws.ToString)
+                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & My.Settings.ShowOdds.ToString & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
                         End Using
                     End If
                 End If
@@ -204,7 +204,7 @@ Public Class FrmMain
 
         ' The odds file is loaded once now. TemporaryTimer then reloads it every 15 s when its
         ' write time changes.
-        If Options.Current.ShowOdds Then
+        If My.Settings.ShowOdds Then
             If GetMyOddsFromFile() Then
                 LookupTables.IsActive = True
             Else
@@ -236,7 +236,7 @@ Public Class FrmMain
         Dim PsTrotFound As Boolean
 
         Dim CheckSub As Integer = 0
-        If NativeMethods.CheckRunnedBefore(CheckSub, 0) = False Then
+        If CheckRunnedBefore(CheckSub, 0) = False Then
             Exit Sub
         End If
 
@@ -391,51 +391,51 @@ Public Class FrmMain
                         Select Case CompLoop
 
                             Case 2
-                                FrmHnd2.Close()
+                                FrmPanel2.Close()
                             Case 3
-                                FrmHnd3.Close()
+                                FrmPanel3.Close()
                             Case 4
-                                FrmHnd4.Close()
+                                FrmPanel4.Close()
                             Case 5
-                                FrmHnd5.Close()
+                                FrmPanel5.Close()
                             Case 6
-                                FrmHnd6.Close()
+                                FrmPanel6.Close()
                             Case 7
-                                FrmHnd7.Close()
+                                FrmPanel7.Close()
                             Case 8
-                                FrmHnd8.Close()
+                                FrmPanel8.Close()
                             Case 9
-                                FrmHnd9.Close()
+                                FrmPanel9.Close()
                             Case 10
-                                FrmHnd10.Close()
+                                FrmPanel10.Close()
                             Case 11
-                                FrmHnd11.Close()
+                                FrmPanel11.Close()
                             Case 12
-                                FrmHnd12.Close()
+                                FrmPanel12.Close()
                             Case 13
-                                FrmHnd13.Close()
+                                FrmPanel13.Close()
                             Case 14
-                                FrmHnd14.Close()
+                                FrmPanel14.Close()
                             Case 15
-                                FrmHnd15.Close()
+                                FrmPanel15.Close()
                             Case 16
-                                FrmHnd16.Close()
+                                FrmPanel16.Close()
                             Case 17
-                                FrmHnd17.Close()
+                                FrmPanel17.Close()
                             Case 18
-                                FrmHnd18.Close()
+                                FrmPanel18.Close()
                             Case 19
-                                FrmHnd19.Close()
+                                FrmPanel19.Close()
                             Case 20
-                                FrmHnd20.Close()
+                                FrmPanel20.Close()
                             Case 21
-                                FrmHnd21.Close()
+                                FrmPanel21.Close()
                             Case 22
-                                FrmHnd22.Close()
+                                FrmPanel22.Close()
                             Case 23
-                                FrmHnd23.Close()
+                                FrmPanel23.Close()
                             Case 24
-                                FrmHnd24.Close()
+                                FrmPanel24.Close()
 
                         End Select
                     End If
@@ -453,53 +453,53 @@ Public Class FrmMain
         Static IsStopAdded As Boolean
         Select Case PadockNumber
             Case 1
-                FrmHnd1.Show()
+                FrmPanel1.Show()
             Case 2
-                FrmHnd2.Show()
+                FrmPanel2.Show()
             Case 3
-                FrmHnd3.Show()
+                FrmPanel3.Show()
             Case 4
-                FrmHnd4.Show()
+                FrmPanel4.Show()
             Case 5
-                FrmHnd5.Show()
+                FrmPanel5.Show()
             Case 6
-                FrmHnd6.Show()
+                FrmPanel6.Show()
             Case 7
-                FrmHnd7.Show()
+                FrmPanel7.Show()
             Case 8
-                FrmHnd8.Show()
+                FrmPanel8.Show()
             Case 9
-                FrmHnd9.Show()
+                FrmPanel9.Show()
             Case 10
-                FrmHnd10.Show()
+                FrmPanel10.Show()
             Case 11
-                FrmHnd11.Show()
+                FrmPanel11.Show()
             Case 12
-                FrmHnd12.Show()
+                FrmPanel12.Show()
             Case 13
-                FrmHnd13.Show()
+                FrmPanel13.Show()
             Case 14
-                FrmHnd14.Show()
+                FrmPanel14.Show()
             Case 15
-                FrmHnd15.Show()
+                FrmPanel15.Show()
             Case 16
-                FrmHnd16.Show()
+                FrmPanel16.Show()
             Case 17
-                FrmHnd17.Show()
+                FrmPanel17.Show()
             Case 18
-                FrmHnd18.Show()
+                FrmPanel18.Show()
             Case 19
-                FrmHnd19.Show()
+                FrmPanel19.Show()
             Case 20
-                FrmHnd20.Show()
+                FrmPanel20.Show()
             Case 21
-                FrmHnd21.Show()
+                FrmPanel21.Show()
             Case 22
-                FrmHnd22.Show()
+                FrmPanel22.Show()
             Case 23
-                FrmHnd23.Show()
+                FrmPanel23.Show()
             Case 24
-                FrmHnd24.Show()
+                FrmPanel24.Show()
             Case 25
 
                 If IsStopAdded = False Then
@@ -584,7 +584,7 @@ Public Class FrmMain
     Private Sub HelpToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HelpToolStripMenuItem.Click
 
         Dim Hlpx As String
-        Select Case Options.Current.Lang
+        Select Case My.Settings.Lang
             Case BElanguage
                 Hlpx = BElanguage
             Case ELlanguage
@@ -607,7 +607,7 @@ Public Class FrmMain
         Try
             ' Runs on a worker thread. A failure leaves LatestVersion as Nothing, so no update
             ' prompt follows.
-            Dim Request As WebRequest = WebRequest.Create("https://updates.example/version.txt")
+            Dim Request As WebRequest = WebRequest.Create(My.Settings.UpdateServer)
             Dim response As WebResponse = Request.GetResponse()
             Using dataStream As IO.Stream = response.GetResponseStream()
                 Dim reader As New IO.StreamReader(dataStream)
@@ -643,7 +643,7 @@ Public Class FrmMain
 
     Private Sub OptionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsToolStripMenuItem.Click
         SessionExit()
-        FrmSetings.Show()
+        FrmOpzioni.Show()
     End Sub
 
     Private Sub LogTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles LogTimer.Elapsed
@@ -764,76 +764,76 @@ Public Class FrmMain
     ''' </summary>
     Private Shared Sub SendToPaddocks(ByVal LogText As String)
         If AppStateModule.HandleSlots(1) <> IntPtr.Zero Then
-            FrmHnd1.AddLogText(LogText)
+            FrmPanel1.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(2) <> IntPtr.Zero Then
-            FrmHnd2.AddLogText(LogText)
+            FrmPanel2.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(3) <> IntPtr.Zero Then
-            FrmHnd3.AddLogText(LogText)
+            FrmPanel3.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(4) <> IntPtr.Zero Then
-            FrmHnd4.AddLogText(LogText)
+            FrmPanel4.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(5) <> IntPtr.Zero Then
-            FrmHnd5.AddLogText(LogText)
+            FrmPanel5.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(6) <> IntPtr.Zero Then
-            FrmHnd6.AddLogText(LogText)
+            FrmPanel6.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(7) <> IntPtr.Zero Then
-            FrmHnd7.AddLogText(LogText)
+            FrmPanel7.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(8) <> IntPtr.Zero Then
-            FrmHnd8.AddLogText(LogText)
+            FrmPanel8.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(9) <> IntPtr.Zero Then
-            FrmHnd9.AddLogText(LogText)
+            FrmPanel9.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(10) <> IntPtr.Zero Then
-            FrmHnd10.AddLogText(LogText)
+            FrmPanel10.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(11) <> IntPtr.Zero Then
-            FrmHnd11.AddLogText(LogText)
+            FrmPanel11.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(12) <> IntPtr.Zero Then
-            FrmHnd12.AddLogText(LogText)
+            FrmPanel12.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(13) <> IntPtr.Zero Then
-            FrmHnd13.AddLogText(LogText)
+            FrmPanel13.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(14) <> IntPtr.Zero Then
-            FrmHnd14.AddLogText(LogText)
+            FrmPanel14.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(15) <> IntPtr.Zero Then
-            FrmHnd15.AddLogText(LogText)
+            FrmPanel15.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(16) <> IntPtr.Zero Then
-            FrmHnd16.AddLogText(LogText)
+            FrmPanel16.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(17) <> IntPtr.Zero Then
-            FrmHnd17.AddLogText(LogText)
+            FrmPanel17.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(18) <> IntPtr.Zero Then
-            FrmHnd18.AddLogText(LogText)
+            FrmPanel18.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(19) <> IntPtr.Zero Then
-            FrmHnd19.AddLogText(LogText)
+            FrmPanel19.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(20) <> IntPtr.Zero Then
-            FrmHnd20.AddLogText(LogText)
+            FrmPanel20.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(21) <> IntPtr.Zero Then
-            FrmHnd21.AddLogText(LogText)
+            FrmPanel21.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(22) <> IntPtr.Zero Then
-            FrmHnd22.AddLogText(LogText)
+            FrmPanel22.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(23) <> IntPtr.Zero Then
-            FrmHnd23.AddLogText(LogText)
+            FrmPanel23.AddLogText(LogText)
         End If
         If AppStateModule.HandleSlots(24) <> IntPtr.Zero Then
-            FrmHnd24.AddLogText(LogText)
+            FrmPanel24.AddLogText(LogText)
         End If
     End Sub
 
@@ -843,12 +843,12 @@ Public Class FrmMain
         If e.Button = MouseButtons.Right Then
             Exit Sub
         End If
-        Dim IsShown As Boolean = FrmPopup.Visible
+        Dim IsShown As Boolean = FrmStats.Visible
         If Not IsShown Then
-            FrmPopup.Show()
+            FrmStats.Show()
         Else
-            FrmPopup.PopupTimer.Stop()
-            FrmPopup.Close()
+            FrmStats.Timer1.Stop()
+            FrmStats.Close()
         End If
     End Sub
 
@@ -931,5 +931,28 @@ Public Class FrmMain
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' Loads the odds file: a line for each number of outs, "outs two-cards one-card", with the
+    ''' chances of hitting in hundredths of a percent; lines starting with # are comments. A missing
+    ''' file or a line that cannot be read gives False and leaves the odds in use unchanged.
+    ''' </summary>
+    Private Shared Function GetMyOddsFromFile() As Boolean
+        Dim TwoCards As Double() = CType(LookupTables.StepValuesA.Clone(), Double())
+        Dim OneCard As Double() = CType(LookupTables.StepValuesB.Clone(), Double())
+        Try
+            For Each OddsLine As String In IO.File.ReadAllLines(AppStateModule.StatusText & PathMyOdds)
+                If OddsLine.Trim.Length = 0 OrElse OddsLine.StartsWith("#", StringComparison.Ordinal) Then Continue For
+                Dim Fields As String() = OddsLine.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+                Dim Outs As Integer = Integer.Parse(Fields(0), CultureInfo.InvariantCulture)
+                TwoCards(Outs) = Double.Parse(Fields(1), CultureInfo.InvariantCulture)
+                OneCard(Outs) = Double.Parse(Fields(2), CultureInfo.InvariantCulture)
+            Next
+        Catch ex As Exception
+            Return False
+        End Try
+        LookupTables.StepValuesA = TwoCards
+        LookupTables.StepValuesB = OneCard
+        Return True
+    End Function
 End Class
 End Namespace

@@ -5,7 +5,7 @@ Public Class FrmOpzioni
     ''' Every close path ends here: OK, Cancel, the tamper check in Load and the title-bar button.
     ''' </summary>
     Private Sub FrmOpzioni_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        MyServices.Forms.Poker.DisposeOpzioni()
+        My.Forms.FrmMain.EnableMenuItems()
     End Sub
 
     Private Sub FrmOpzioni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -19,7 +19,7 @@ Public Class FrmOpzioni
 
         ' Only 2, 4 and 6 have their own radio. Any other stored value shows "no sounds", and OK
         ' then saves it as 0.
-        Select Case Options.Istanza.MainSound
+        Select Case My.Settings.MainSound
             Case 2
                 Me.OptTopPair.Checked = True
             Case 4
@@ -30,23 +30,23 @@ Public Class FrmOpzioni
                 Me.OptNoSounds.Checked = True
         End Select
 
-        Me.ChkMonsterDraw.Checked = Options.Istanza.SoundIfMonster
+        Me.ChkMonsterDraw.Checked = My.Settings.SoundIfMonster
 
         ' Both radios come from one Boolean, so exactly one of the pair is checked.
-        Me.OptRpeatRiactivated.Checked = Options.Istanza.RepeatSound
-        Me.OptRepeatImproved.Checked = Not Options.Istanza.RepeatSound
+        Me.OptRpeatRiactivated.Checked = My.Settings.RepeatSound
+        Me.OptRepeatImproved.Checked = Not My.Settings.RepeatSound
 
-        Me.ChkPair.Checked = Options.Istanza.BuzzPair
-        Me.ChkStraight.Checked = Options.Istanza.BuzzStraight
-        Me.ChkFlush.Checked = Options.Istanza.BuzzFlush
-        Me.chkColorDeck.Checked = Options.Istanza.ColorDeck4
-        Me.ChkShowOdds.Checked = Options.Istanza.ShowOdds
+        Me.ChkPair.Checked = My.Settings.BuzzPair
+        Me.ChkStraight.Checked = My.Settings.BuzzStraight
+        Me.ChkFlush.Checked = My.Settings.BuzzFlush
+        Me.chkColorDeck.Checked = My.Settings.ColorDeck4
+        Me.ChkShowOdds.Checked = My.Settings.ShowOdds
         ' The same one-Boolean rule applies to the buzz pair.
-        Me.OptBuzzREactivated.Checked = Options.Istanza.RepeatBuzz
-        Me.OptBuzzChanged.Checked = Not Options.Istanza.RepeatBuzz
+        Me.OptBuzzREactivated.Checked = My.Settings.RepeatBuzz
+        Me.OptBuzzChanged.Checked = Not My.Settings.RepeatBuzz
 
         ' Any value other than 0 or 1 shows panel option 2, and OK saves it as 2.
-        Select Case Options.Istanza.ShowPanel
+        Select Case My.Settings.ShowPanel
             Case 0
                 Me.OptPanel0.Checked = True
             Case 1
@@ -56,10 +56,10 @@ Public Class FrmOpzioni
             Case Else
                 Me.OptPanel2.Checked = True
         End Select
-        Me.ChkBrackets.Checked = Options.Istanza.Brackets
-        Me.chkAddDraws.Checked = Options.Istanza.AddDraws
+        Me.ChkBrackets.Checked = My.Settings.Brackets
+        Me.chkAddDraws.Checked = My.Settings.AddDraws
         ' Unknown values show option 0 and are saved back as 0.
-        Select Case Options.Istanza.HandStrength
+        Select Case My.Settings.HandStrength
             Case 1
                 Me.OptHoleCards1.Checked = True
             Case 2
@@ -69,31 +69,31 @@ Public Class FrmOpzioni
         End Select
 
         ' Any unknown code shows English, and OK saves it as "ENG".
-        If Options.Istanza.Lang = "ITA" Then
+        If My.Settings.Lang = "ITA" Then
             Me.optIta.Checked = True
-        ElseIf Options.Istanza.Lang = "FRA" Then
+        ElseIf My.Settings.Lang = "FRA" Then
             Me.optFra.Checked = True
-        ElseIf Options.Istanza.Lang = CStr(HW.Dizionario.Esp) Then
+        ElseIf My.Settings.Lang = CStr(HW.Dizionario.Esp) Then
             Me.optEsp.Checked = True
-        ElseIf Options.Istanza.Lang = CStr(HW.Dizionario.Rus) Then
+        ElseIf My.Settings.Lang = CStr(HW.Dizionario.Rus) Then
             Me.optRus.Checked = True
         Else 'Use English for default
             Me.optEng.Checked = True
         End If
 
         ' Only 0 means letters. Any other value shows numbers and is saved back as 1.
-        If Options.Istanza.PosDisplay = 0 Then
+        If My.Settings.PosDisplay = 0 Then
             Me.optLetters.Checked = True
         Else
             Me.OptNumbers.Checked = True
         End If
 
-        Me.cmbSuperBuzzs.Text = Options.Istanza.SuperBuzzs.ToString(Globalization.CultureInfo.CurrentCulture)
+        Me.cmbSuperBuzzs.Text = My.Settings.SuperBuzzs.ToString(Globalization.CultureInfo.CurrentCulture)
 
-        Me.txtSuperBB.Text = Options.Istanza.SuperBB.ToString(Globalization.CultureInfo.CurrentCulture)
+        Me.txtSuperBB.Text = My.Settings.SuperBB.ToString(Globalization.CultureInfo.CurrentCulture)
 
         ' 13 selects KK. Every other value selects AA, which OK saves as 14.
-        Select Case Options.Istanza.AlertCards
+        Select Case My.Settings.AlertCards
             Case 13
                 Me.optKK.Checked = True
             Case Else
@@ -119,7 +119,7 @@ Public Class FrmOpzioni
             LookupTables.ReportTampering("")
             Me.Close()
 
-            MyServices.Forms.Poker.Close()
+            My.Forms.FrmMain.Close()
 
         End If
         Me.BtnCancel.Select() 'Focus
@@ -133,87 +133,87 @@ Public Class FrmOpzioni
 
         'Aggiorno le opzioni e salvo 
         If Me.OptTopPair.Checked Then
-            Options.Istanza.MainSound = 2
+            My.Settings.MainSound = 2
         ElseIf Me.OptDoppia.Checked Then
-            Options.Istanza.MainSound = 4
+            My.Settings.MainSound = 4
         ElseIf Me.OptTris.Checked Then
-            Options.Istanza.MainSound = 6
+            My.Settings.MainSound = 6
         Else
-            Options.Istanza.MainSound = 0
+            My.Settings.MainSound = 0
         End If
 
-        Options.Istanza.SoundIfMonster = Me.ChkMonsterDraw.Checked
-        Options.Istanza.RepeatSound = Me.OptRpeatRiactivated.Checked
-        Options.Istanza.BuzzPair = Me.ChkPair.Checked
-        Options.Istanza.BuzzStraight = Me.ChkStraight.Checked
-        Options.Istanza.BuzzFlush = Me.ChkFlush.Checked
-        Options.Istanza.RepeatBuzz = Me.OptBuzzREactivated.Checked
+        My.Settings.SoundIfMonster = Me.ChkMonsterDraw.Checked
+        My.Settings.RepeatSound = Me.OptRpeatRiactivated.Checked
+        My.Settings.BuzzPair = Me.ChkPair.Checked
+        My.Settings.BuzzStraight = Me.ChkStraight.Checked
+        My.Settings.BuzzFlush = Me.ChkFlush.Checked
+        My.Settings.RepeatBuzz = Me.OptBuzzREactivated.Checked
         If Me.OptPanel0.Checked Then
-            Options.Istanza.ShowPanel = 0
+            My.Settings.ShowPanel = 0
         ElseIf Me.OptPanel1.Checked Then
-            Options.Istanza.ShowPanel = 1
+            My.Settings.ShowPanel = 1
         Else
-            Options.Istanza.ShowPanel = 2
+            My.Settings.ShowPanel = 2
         End If
-        Options.Istanza.Brackets = Me.ChkBrackets.Checked
-        Options.Istanza.AddDraws = Me.chkAddDraws.Checked
+        My.Settings.Brackets = Me.ChkBrackets.Checked
+        My.Settings.AddDraws = Me.chkAddDraws.Checked
         If Me.OptHoleCards1.Checked Then
-            Options.Istanza.HandStrength = 1
+            My.Settings.HandStrength = 1
         ElseIf Me.OptHoleCards2.Checked Then
-            Options.Istanza.HandStrength = 2
+            My.Settings.HandStrength = 2
         Else
-            Options.Istanza.HandStrength = 0
+            My.Settings.HandStrength = 0
         End If
-        Options.Istanza.ColorDeck4 = Me.chkColorDeck.Checked
-        Options.Istanza.ShowOdds = Me.ChkShowOdds.Checked
+        My.Settings.ColorDeck4 = Me.chkColorDeck.Checked
+        My.Settings.ShowOdds = Me.ChkShowOdds.Checked
 
         ' Ho compiuto il check? false|true
         If Me.ChkShowOdds.Checked Then
             ' Il timer delle odds è attivo? false|True
-            If Not MyServices.Forms.Poker.tmOdds.Enabled Then
+            If Not My.Forms.FrmMain.TemporaryTimer.Enabled Then
                 ' Ora non è attivo ma deve essere attivo
-                MyServices.Forms.Poker.tmOdds.Start()
+                My.Forms.FrmMain.TemporaryTimer.Start()
             End If
         Else
             ' Non ho compiuto il check
-            MyServices.Forms.Poker.tmOdds.Stop()
+            My.Forms.FrmMain.TemporaryTimer.Stop()
         End If
 
         If Me.optIta.Checked Then
-            Options.Istanza.Lang = "ITA"
+            My.Settings.Lang = "ITA"
         ElseIf Me.optFra.Checked Then
-            Options.Istanza.Lang = "FRA"
+            My.Settings.Lang = "FRA"
         ElseIf Me.optEsp.Checked Then
-            Options.Istanza.Lang = CStr(HW.Dizionario.Esp)
+            My.Settings.Lang = CStr(HW.Dizionario.Esp)
         ElseIf Me.optRus.Checked Then
-            Options.Istanza.Lang = CStr(HW.Dizionario.Rus)
+            My.Settings.Lang = CStr(HW.Dizionario.Rus)
         Else
-            Options.Istanza.Lang = "ENG"
+            My.Settings.Lang = "ENG"
         End If
 
         If Me.optLetters.Checked Then
-            Options.Istanza.PosDisplay = 0
+            My.Settings.PosDisplay = 0
         Else
-            Options.Istanza.PosDisplay = 1
+            My.Settings.PosDisplay = 1
         End If
 
         ' CInt needs numeric text in both controls. txtSuperBB is kept numeric by its TextChanged
         ' handler. CInt rounds halves to even, so 2.5 becomes 2 and 3.5 becomes 4.
-        Options.Istanza.SuperBuzzs = CInt(Me.cmbSuperBuzzs.Text)
+        My.Settings.SuperBuzzs = CInt(Me.cmbSuperBuzzs.Text)
 
-        Options.Istanza.SuperBB = CInt(Me.txtSuperBB.Text)
+        My.Settings.SuperBB = CInt(Me.txtSuperBB.Text)
 
         ' This is the reverse of the mapping in Load: AA gives 14 and KK gives 13.
         Select Case optAA.Checked
             Case True
-                Options.Istanza.AlertCards = 14
+                My.Settings.AlertCards = 14
             Case Else
-                Options.Istanza.AlertCards = 13
+                My.Settings.AlertCards = 13
         End Select
 
         ' Every field is assigned before Save, so a partial set is never written. Close then
         ' raises FormClosed.
-        Options.Istanza.Save()
+        My.Settings.Save()
 
         Me.Close()
 
@@ -294,7 +294,7 @@ Public Class FrmOpzioni
 
         ' The language radios translate the UI as soon as one is checked, before anything is
         ' saved. Cancel re-applies the saved language to undo that preview.
-        LookupTables.Traduci(Options.Istanza.Lang)
+        LookupTables.Traduci(My.Settings.Lang)
         Me.Close()
     End Sub
 
@@ -326,9 +326,9 @@ Public Class FrmOpzioni
         ' Help files exist here only for ITA, FRA and ENG, so Spanish and Russian open the English
         ' file. The choice uses the saved language, not the radio checked now. For example, ITA
         ' opens StartupPath\Help\ITA\ITAPSHandWatcher.chm.
-        If Options.Istanza.Lang = "ITA" Then
+        If My.Settings.Lang = "ITA" Then
             LangDir = "ITA"
-        ElseIf Options.Istanza.Lang = "FRA" Then
+        ElseIf My.Settings.Lang = "FRA" Then
             LangDir = "FRA"
         Else
             LangDir = "ENG"
@@ -379,12 +379,12 @@ Public Class FrmOpzioni
         ' An empty box is not numeric, so clearing the box shows the message. Restoring the saved
         ' SuperBB re-fires TextChanged with numeric text, so the handler does not loop.
         If Not IsNumeric(Me.txtSuperBB.Text) Then
-            MyServices.Forms.FrmMsg.pbx_Icona_.Image = System.Drawing.SystemIcons.Information.ToBitmap()
-            MyServices.Forms.FrmMsg.lbl_MainMsg_.Text = Messages.GetText17()
+            My.Forms.FrmTxtError.Error_List_Figure.Image = System.Drawing.SystemIcons.Information.ToBitmap()
+            My.Forms.FrmTxtError.Error_List_Txt.Text = Messages.GetText17()
 
-            MyServices.Forms.FrmMsg.ShowDialog()
+            My.Forms.FrmTxtError.ShowDialog()
 
-            Me.txtSuperBB.Text = Options.Istanza.SuperBB.ToString(Globalization.CultureInfo.CurrentCulture)
+            Me.txtSuperBB.Text = My.Settings.SuperBB.ToString(Globalization.CultureInfo.CurrentCulture)
 
             Me.txtSuperBB.SelectAll()
         End If

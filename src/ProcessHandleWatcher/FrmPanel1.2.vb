@@ -1,5 +1,5 @@
 Imports System.Globalization
-Namespace ProcessHandleWatcher
+Namespace PsHndWtchr
 Partial Public Class FrmPanel1
     Inherits Form
 
@@ -412,19 +412,19 @@ Partial Public Class FrmPanel1
     ''' is written back, then this panel is closed, and the main window is closed last.
     ''' </summary>
     Private Sub ShowErrorAndClose()
-        MyServices.co().ox().vo().Image = SystemIcons.Error.ToBitmap
+        My.Forms.FrmTxtError.Error_List_Figure.Image = SystemIcons.Error.ToBitmap
         ' The message is a fixed prefix followed by the text from Messages.
-        MyServices.co().ox().vq().Text = StringTable.ly(-2064302940) & Messages.GetText18()
+        My.Forms.FrmTxtError.Error_List_Txt.Text = StringTable.ly(-2064302940) & Messages.GetText18()
         ' ShowDialog blocks until the user dismisses it. The panel and the main window stay open
         ' and unchanged while the error is on screen.
-        MyServices.co().ox().ShowDialog()
+        My.Forms.FrmTxtError.ShowDialog()
         ' Writes back the value saved in _originalWindowStyle while this panel's handle still
         ' exists, which is before Close below.
-        NativeMethods.lh(Handle, -8, _originalWindowStyle)
+        NativeMethods.SetWindowLong(Handle, -8, _originalWindowStyle)
         Close()
         ' The main window is closed after this panel, so the whole program shuts down after the
         ' error.
-        MyServices.co().ow().Close()
+        My.Forms.FrmMain.Close()
     End Sub
 End Class
 End Namespace

@@ -7,7 +7,7 @@ Imports System.Drawing.Imaging
 Imports System.Runtime.InteropServices
 
 
-Namespace ProcessHandleWatcher
+Namespace PsHndWtchr
 Partial Public Class FrmPanel1
     Inherits Form
 
@@ -35,9 +35,9 @@ Partial Public Class FrmPanel1
                     ' before the modal dialog opens.
                     If Not LookupTables.IsDirty Then
                         LookupTables.IsDirty = True
-                        MyServices.GetForms().GetNoticeForm().GetIconBox().Image = SystemIcons.Information.ToBitmap
-                        MyServices.GetForms().GetNoticeForm().GetMessageLabel().Text = Messages.GetText24() & Me.CaptureWidth
-                        MyServices.GetForms().GetNoticeForm().ShowDialog()
+                        My.Forms.FrmTxtError.Error_List_Figure.Image = SystemIcons.Information.ToBitmap
+                        My.Forms.FrmTxtError.Error_List_Txt.Text = Messages.GetText24() & Me.CaptureWidth
+                        My.Forms.FrmTxtError.ShowDialog()
                     End If
                     Return
             End Select
@@ -58,13 +58,13 @@ Partial Public Class FrmPanel1
                     Return
                 End If
                 Dim cutWidth, cutHeight As Integer
-                If LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312777)) Then
+                If LookupTables.ProfileName.Contains(StringTable.ly(-2064312777)) Then
                     cutWidth = 84
                     cutHeight = 19
-                ElseIf LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312794)) Then
+                ElseIf LookupTables.ProfileName.Contains(StringTable.ly(-2064312794)) Then
                     cutWidth = 74
                     cutHeight = 17
-                ElseIf LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312816)) Then
+                ElseIf LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
                     cutWidth = 84
                     cutHeight = 19
                 Else
@@ -103,7 +103,7 @@ Partial Public Class FrmPanel1
             Dim lines(e.Height - 1) As String
             Dim intbytesperpixel = -1
             Dim intnumofstars = 0
-            If LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312816)) Then
+            If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
                 For y = 0 To e.Height - 1
                     sb.Clear()
                     For x = 0 To e.Width - 1
@@ -184,11 +184,11 @@ Partial Public Class FrmPanel1
             Me.ProcessLines(strcolums)
         Catch ex As Exception
             ' Appends to the same log file that ProcessLines writes to.
-            Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.Lookup(-2064311377), True)
-                sw.WriteLine(StringTable.Lookup(-2064314684) & Me.LogSuffix)
-                sw.WriteLine(StringTable.Lookup(-2064302960) & MyServices.GetApplication().Info.Version.ToString)
-                sw.WriteLine(StringTable.Lookup(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.Lookup(-2064302961) & AppStateModule.CounterC & StringTable.Lookup(-2064311688) & AppStateModule.CounterD & StringTable.Lookup(-2064311688) & AppStateModule.CounterE & StringTable.Lookup(-2064311699) & ex.Message.ToString)
+            Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
+                sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
+                sw.WriteLine(StringTable.ly(-2064302960) & My.Application.Info.Version.ToString)
+                sw.WriteLine(StringTable.ly(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
+                sw.WriteLine(StringTable.ly(-2064302961) & AppStateModule.CounterC & StringTable.ly(-2064311688) & AppStateModule.CounterD & StringTable.ly(-2064311688) & AppStateModule.CounterE & StringTable.ly(-2064311699) & ex.Message.ToString)
             End Using
             Return False
         End Try
@@ -214,20 +214,20 @@ Partial Public Class FrmPanel1
         Dim strPrice As String = Nothing
         Select Case Me.CaptureWidth
             Case 615 To 728
-                If LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312816)) Then
+                If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
                     strPrice = ParseTokensSecondary(strPriceArea)
                 Else
                     strPrice = ParseTokensPrimary(strPriceArea)
                 End If
             Case 729 To 865
-                If LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312816)) Then
+                If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
                     strPrice = DecodeSegmentsB(strPriceArea)
                 Else
                     strPrice = DecodeSegmentsA(strPriceArea)
                 End If
             Case Else
-                Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.Lookup(-2064311377), True)
-                    sw.WriteLine(StringTable.Lookup(-2064302989) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture))
+                Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
+                    sw.WriteLine(StringTable.ly(-2064302989) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture))
                 End Using
                 Return
         End Select
@@ -236,62 +236,62 @@ Partial Public Class FrmPanel1
         ' A decoder that matched no glyph returns Nothing, which throws here; the exception
         ' reaches the Catch in WriteAsciiFrame and is logged. Only one unknown marker is dropped:
         ' at the start, or failing that, at the end.
-        If strPrice.StartsWith(StringTable.Lookup(-2064315733), StringComparison.Ordinal) Then
+        If strPrice.StartsWith(StringTable.ly(-2064315733), StringComparison.Ordinal) Then
             strPrice = strPrice.Remove(0, 1)
-        ElseIf strPrice.EndsWith(StringTable.Lookup(-2064315733), StringComparison.Ordinal) Then
+        ElseIf strPrice.EndsWith(StringTable.ly(-2064315733), StringComparison.Ordinal) Then
             strPrice = strPrice.Remove(strPrice.Length - 1, 1)
         End If
         ' Any remaining unknown marker makes the reading count as failed, so the amount is zeroed
         ' and the raw text logged.
-        If Not strPrice.Contains(StringTable.Lookup(-2064315733)) Then
+        If Not strPrice.Contains(StringTable.ly(-2064315733)) Then
             ' Depending on ProfilePath, one of the two narrow marks is removed. In the second case
             ' commas also become dots, because parsing below uses the invariant culture.
             Select Case LookupTables.ProfilePath
-                Case StringTable.Lookup(-2064312555)
-                    strPrice = strPrice.Replace(StringTable.Lookup(-2064311718), String.Empty)
-                Case StringTable.Lookup(-2064311718)
-                    strPrice = strPrice.Replace(StringTable.Lookup(-2064312555), String.Empty).Replace(","c, "."c)
+                Case StringTable.ly(-2064312555)
+                    strPrice = strPrice.Replace(StringTable.ly(-2064311718), String.Empty)
+                Case StringTable.ly(-2064311718)
+                    strPrice = strPrice.Replace(StringTable.ly(-2064312555), String.Empty).Replace(","c, "."c)
             End Select
             ' NumberStyles.Any with InvariantInfo accepts comma group separators, so "1,250"
             ' parses as 1250.
             If Double.TryParse(strPrice, NumberStyles.Any, NumberFormatInfo.InvariantInfo, Me.ParsedValue) Then
-                If Not strPrice.Contains(StringTable.Lookup(-2064312555)) Then
-                    GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.Lookup(-2064313169), CultureInfo.CurrentCulture)
+                If Not strPrice.Contains(StringTable.ly(-2064312555)) Then
+                    GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
                 Else
                     If Me.ParsedValue >= 1000 Then
-                        GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.Lookup(-2064313169), CultureInfo.CurrentCulture)
+                        GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
                     Else
-                        GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.Lookup(-2064303015), CultureInfo.CurrentCulture)
+                        GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.ly(-2064303015), CultureInfo.CurrentCulture)
                     End If
                 End If
             Else
                 Me.ParsedValue = 0
                 GetPotLabel().Text = TextResources.GetString31() & TextResources.GetString13()
-                Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.Lookup(-2064311377), True)
-                    sw.WriteLine(StringTable.Lookup(-2064314684) & Me.LogSuffix)
-                    sw.WriteLine(StringTable.Lookup(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
-                    sw.WriteLine(StringTable.Lookup(-2064303020) & LookupTables.ProfileName & StringTable.Lookup(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.Lookup(-2064318229) & LookupTables.LastPosition.X.ToString(CultureInfo.CurrentCulture) & StringTable.Lookup(-2064318229) & LookupTables.LastPosition.Y.ToString(CultureInfo.CurrentCulture) & StringTable.Lookup(-2064303063) & strPrice)
+                Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
+                    sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
+                    sw.WriteLine(StringTable.ly(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
+                    sw.WriteLine(StringTable.ly(-2064303020) & LookupTables.ProfileName & StringTable.ly(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.X.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.Y.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064303063) & strPrice)
                 End Using
             End If
         Else
             Me.ParsedValue = 0
             GetPotLabel().Text = TextResources.GetString31() & TextResources.GetString13()
-            Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.Lookup(-2064311377), True)
-                sw.WriteLine(StringTable.Lookup(-2064314684) & Me.LogSuffix)
-                sw.WriteLine(StringTable.Lookup(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.Lookup(-2064303020) & LookupTables.ProfileName & StringTable.Lookup(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.Lookup(-2064318229) & LookupTables.LastPosition.X.ToString(CultureInfo.CurrentCulture) & StringTable.Lookup(-2064318229) & LookupTables.LastPosition.Y.ToString(CultureInfo.CurrentCulture) & StringTable.Lookup(-2064303063) & strPrice)
+            Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
+                sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
+                sw.WriteLine(StringTable.ly(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
+                sw.WriteLine(StringTable.ly(-2064303020) & LookupTables.ProfileName & StringTable.ly(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.X.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.Y.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064303063) & strPrice)
             End Using
         End If
         ' Whole numbers and values of 1000 or more use one format; fractions below 1000 use the
         ' other.
         If Me.ScoreB >= 1000 OrElse Me.ScoreB = Math.Truncate(Me.ScoreB) Then
-            GetBetLabel().Text = TextResources.GetString04() & Me.ScoreB.ToString(StringTable.Lookup(-2064313169), CultureInfo.CurrentCulture)
+            GetBetLabel().Text = TextResources.GetString04() & Me.ScoreB.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
         Else
-            GetBetLabel().Text = TextResources.GetString04() & Me.ScoreB.ToString(StringTable.Lookup(-2064303015), CultureInfo.CurrentCulture)
+            GetBetLabel().Text = TextResources.GetString04() & Me.ScoreB.ToString(StringTable.ly(-2064303015), CultureInfo.CurrentCulture)
         End If
         If Me.ParsedValue <> 0 Then
             ' Share of ScoreB in the total: ScoreB 20 and ParsedValue 80 give 20 / 100 = 0.2.
-            GetPercentLabel().Text = (Me.ScoreB / (Me.ParsedValue + Me.ScoreB)).ToString(StringTable.Lookup(-2064303074), CultureInfo.CurrentCulture)
+            GetPercentLabel().Text = (Me.ScoreB / (Me.ParsedValue + Me.ScoreB)).ToString(StringTable.ly(-2064303074), CultureInfo.CurrentCulture)
         Else
             GetPercentLabel().Text = TextResources.GetString13()
         End If
@@ -308,10 +308,10 @@ Partial Public Class FrmPanel1
     End Sub
 
     Private Shared Function FindFieldRows(ByVal e As String()) As String()
-        If LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312816)) Then
+        If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
             For i = 0 To e.Length - 4
-                If e(i).Contains(StringTable.Lookup(-2064303094)) AndAlso e(i + 1).Contains(StringTable.Lookup(-2064303094)) Then
-                    Dim startpos = e(i).IndexOf(StringTable.Lookup(-2064303094), StringComparison.Ordinal)
+                If e(i).Contains(StringTable.ly(-2064303094)) AndAlso e(i + 1).Contains(StringTable.ly(-2064303094)) Then
+                    Dim startpos = e(i).IndexOf(StringTable.ly(-2064303094), StringComparison.Ordinal)
                     ' Takes every column from i + 2 to the end, each cut to 13 characters starting
                     ' at the row where the pattern was found. With 40 columns and a match at i =
                     ' 5, that is columns 7 to 39, 33 entries. The loop bound leaves at least two.
@@ -325,8 +325,8 @@ Partial Public Class FrmPanel1
             Next
         Else
             For ii = 0 To e.Length - 4
-                If e(ii).Contains(StringTable.Lookup(-2064302082)) AndAlso e(ii + 1).Contains(StringTable.Lookup(-2064302082)) Then
-                    Dim intStart = e(ii).IndexOf(StringTable.Lookup(-2064302082), StringComparison.Ordinal)
+                If e(ii).Contains(StringTable.ly(-2064302082)) AndAlso e(ii + 1).Contains(StringTable.ly(-2064302082)) Then
+                    Dim intStart = e(ii).IndexOf(StringTable.ly(-2064302082), StringComparison.Ordinal)
                     ' As above, but cut to 12 characters.
                     Dim strRows(e.Length - ii - 3) As String
                     For i4 = 0 To strRows.Length - 1
@@ -361,12 +361,12 @@ Partial Public Class FrmPanel1
                 ' A glyph two columns wide is checked only for the two narrow marks. If neither
                 ' matches, it falls through to the full pattern checks.
                 If intindex - positionreading = 2 Then
-                    If e(positionreading).Contains(StringTable.Lookup(-2064302099)) Then
-                        strPrice += StringTable.Lookup(-2064311718)
+                    If e(positionreading).Contains(StringTable.ly(-2064302099)) Then
+                        strPrice += StringTable.ly(-2064311718)
                         positionreading = intindex
                         Continue Do
-                    ElseIf e(positionreading).Contains(StringTable.Lookup(-2064302114)) Then
-                        strPrice += StringTable.Lookup(-2064312555)
+                    ElseIf e(positionreading).Contains(StringTable.ly(-2064302114)) Then
+                        strPrice += StringTable.ly(-2064312555)
                         positionreading = intindex
                         Continue Do
                     End If
@@ -375,40 +375,40 @@ Partial Public Class FrmPanel1
                 ' match wins, so a new pattern placed after a broader one is never reached.
                 ' Offsets such as +5 can read past the current glyph into later columns. Near the
                 ' end they can leave the array, and that exception is logged by WriteAsciiFrame.
-                If e(positionreading) = StringTable.Lookup(-2064302136) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302136) Then
-                    strPrice += StringTable.Lookup(-2064313169)
+                If e(positionreading) = StringTable.ly(-2064302136) AndAlso e(positionreading + 5) = StringTable.ly(-2064302136) Then
+                    strPrice += StringTable.ly(-2064313169)
                     positionreading = intindex
                 ElseIf intindex - positionreading = 4 Then
-                    strPrice += StringTable.Lookup(-2064312015)
+                    strPrice += StringTable.ly(-2064312015)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302145) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302174) Then
-                    strPrice += StringTable.Lookup(-2064313245)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302145) AndAlso e(positionreading + 5) = StringTable.ly(-2064302174) Then
+                    strPrice += StringTable.ly(-2064313245)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302191) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302204) Then
-                    strPrice += StringTable.Lookup(-2064312661)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302191) AndAlso e(positionreading + 5) = StringTable.ly(-2064302204) Then
+                    strPrice += StringTable.ly(-2064312661)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302229) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302242) Then
-                    strPrice += StringTable.Lookup(-2064312669)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302229) AndAlso e(positionreading + 5) = StringTable.ly(-2064302242) Then
+                    strPrice += StringTable.ly(-2064312669)
                     positionreading = intindex
-                ElseIf e(positionreading) = StringTable.Lookup(-2064302259) AndAlso e(positionreading + 2) = StringTable.Lookup(-2064302288) Then
-                    strPrice += StringTable.Lookup(-2064312677)
+                ElseIf e(positionreading) = StringTable.ly(-2064302259) AndAlso e(positionreading + 2) = StringTable.ly(-2064302288) Then
+                    strPrice += StringTable.ly(-2064312677)
                     positionreading = intindex
-                ElseIf e(positionreading) = StringTable.Lookup(-2064302297) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302326) Then
-                    strPrice += StringTable.Lookup(-2064312685)
+                ElseIf e(positionreading) = StringTable.ly(-2064302297) AndAlso e(positionreading + 5) = StringTable.ly(-2064302326) Then
+                    strPrice += StringTable.ly(-2064312685)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302343) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302356) Then
-                    strPrice += StringTable.Lookup(-2064317968)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302343) AndAlso e(positionreading + 5) = StringTable.ly(-2064302356) Then
+                    strPrice += StringTable.ly(-2064317968)
                     positionreading = intindex
-                ElseIf e(positionreading) = StringTable.Lookup(-2064302204) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302204) Then
-                    strPrice += StringTable.Lookup(-2064318137)
+                ElseIf e(positionreading) = StringTable.ly(-2064302204) AndAlso e(positionreading + 5) = StringTable.ly(-2064302204) Then
+                    strPrice += StringTable.ly(-2064318137)
                     positionreading = intindex
-                ElseIf e(positionreading) = StringTable.Lookup(-2064302381) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302394) Then
-                    strPrice += StringTable.Lookup(-2064318195)
+                ElseIf e(positionreading) = StringTable.ly(-2064302381) AndAlso e(positionreading + 5) = StringTable.ly(-2064302394) Then
+                    strPrice += StringTable.ly(-2064318195)
                     positionreading = intindex
                 Else
                     ' Any glyph with no matching pattern leaves this marker. ProcessLines treats
                     ' it as a misread unless it is the first or last character.
-                    strPrice += StringTable.Lookup(-2064315733)
+                    strPrice += StringTable.ly(-2064315733)
                     positionreading = intindex
                 End If
             End If
@@ -432,48 +432,48 @@ Partial Public Class FrmPanel1
                     intindex += 1
                 Loop While e(intindex).Trim <> String.Empty
                 If intindex - positionreading = 2 Then
-                    If e(positionreading).Contains(StringTable.Lookup(-2064302099)) Then
-                        strPrice += StringTable.Lookup(-2064311718)
+                    If e(positionreading).Contains(StringTable.ly(-2064302099)) Then
+                        strPrice += StringTable.ly(-2064311718)
                         positionreading = intindex
                         Continue Do
-                    ElseIf e(positionreading).Contains(StringTable.Lookup(-2064302114)) Then
-                        strPrice += StringTable.Lookup(-2064312555)
+                    ElseIf e(positionreading).Contains(StringTable.ly(-2064302114)) Then
+                        strPrice += StringTable.ly(-2064312555)
                         positionreading = intindex
                         Continue Do
                     End If
                 End If
-                If e(positionreading + 1) = StringTable.Lookup(-2064302411) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302439) Then
-                    strPrice += StringTable.Lookup(-2064313169)
+                If e(positionreading + 1) = StringTable.ly(-2064302411) AndAlso e(positionreading + 5) = StringTable.ly(-2064302439) Then
+                    strPrice += StringTable.ly(-2064313169)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302451) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302479) Then
-                    strPrice += StringTable.Lookup(-2064312015)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302451) AndAlso e(positionreading + 5) = StringTable.ly(-2064302479) Then
+                    strPrice += StringTable.ly(-2064312015)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302491) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064302519) Then
-                    strPrice += StringTable.Lookup(-2064313245)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302491) AndAlso e(positionreading + 5) = StringTable.ly(-2064302519) Then
+                    strPrice += StringTable.ly(-2064313245)
                     positionreading = intindex
-                ElseIf e(positionreading + 2) = StringTable.Lookup(-2064302531) AndAlso e(positionreading + 4) = StringTable.Lookup(-2064302559) Then
-                    strPrice += StringTable.Lookup(-2064312661)
+                ElseIf e(positionreading + 2) = StringTable.ly(-2064302531) AndAlso e(positionreading + 4) = StringTable.ly(-2064302559) Then
+                    strPrice += StringTable.ly(-2064312661)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302571) AndAlso e(positionreading + 4) = StringTable.Lookup(-2064303623) Then
-                    strPrice += StringTable.Lookup(-2064312669)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302571) AndAlso e(positionreading + 4) = StringTable.ly(-2064303623) Then
+                    strPrice += StringTable.ly(-2064312669)
                     positionreading = intindex
-                ElseIf e(positionreading) = StringTable.Lookup(-2064303635) AndAlso e(positionreading + 2) = StringTable.Lookup(-2064303663) Then
-                    strPrice += StringTable.Lookup(-2064312677)
+                ElseIf e(positionreading) = StringTable.ly(-2064303635) AndAlso e(positionreading + 2) = StringTable.ly(-2064303663) Then
+                    strPrice += StringTable.ly(-2064312677)
                     positionreading = intindex
-                ElseIf e(positionreading) = StringTable.Lookup(-2064303675) AndAlso e(positionreading + 6) = StringTable.Lookup(-2064303703) Then
-                    strPrice += StringTable.Lookup(-2064312685)
+                ElseIf e(positionreading) = StringTable.ly(-2064303675) AndAlso e(positionreading + 6) = StringTable.ly(-2064303703) Then
+                    strPrice += StringTable.ly(-2064312685)
                     positionreading = intindex
-                ElseIf e(positionreading + 1) = StringTable.Lookup(-2064302491) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064303715) Then
-                    strPrice += StringTable.Lookup(-2064317968)
+                ElseIf e(positionreading + 1) = StringTable.ly(-2064302491) AndAlso e(positionreading + 5) = StringTable.ly(-2064303715) Then
+                    strPrice += StringTable.ly(-2064317968)
                     positionreading = intindex
-                ElseIf e(positionreading + 2) = StringTable.Lookup(-2064303743) AndAlso e(positionreading + 6) = StringTable.Lookup(-2064303755) Then
-                    strPrice += StringTable.Lookup(-2064318137)
+                ElseIf e(positionreading + 2) = StringTable.ly(-2064303743) AndAlso e(positionreading + 6) = StringTable.ly(-2064303755) Then
+                    strPrice += StringTable.ly(-2064318137)
                     positionreading = intindex
-                ElseIf e(positionreading + 2) = StringTable.Lookup(-2064303783) AndAlso e(positionreading + 5) = StringTable.Lookup(-2064303795) Then
-                    strPrice += StringTable.Lookup(-2064318195)
+                ElseIf e(positionreading + 2) = StringTable.ly(-2064303783) AndAlso e(positionreading + 5) = StringTable.ly(-2064303795) Then
+                    strPrice += StringTable.ly(-2064318195)
                     positionreading = intindex
                 Else
-                    strPrice += StringTable.Lookup(-2064315733)
+                    strPrice += StringTable.ly(-2064315733)
                     positionreading = intindex
                 End If
             End If
@@ -481,10 +481,10 @@ Partial Public Class FrmPanel1
         Return strPrice
     End Function
     Private Shared Function FindFieldRowsAlt(ByVal e As String()) As String()
-        If LookupTables.ProfileName.Contains(StringTable.Lookup(-2064312816)) Then
+        If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
             For i = 0 To e.Length - 4
-                If e(i).Contains(StringTable.Lookup(-2064302082)) AndAlso e(i + 1).Contains(StringTable.Lookup(-2064303823)) Then
-                    Dim startpos = e(i).IndexOf(StringTable.Lookup(-2064302082), StringComparison.Ordinal)
+                If e(i).Contains(StringTable.ly(-2064302082)) AndAlso e(i + 1).Contains(StringTable.ly(-2064303823)) Then
+                    Dim startpos = e(i).IndexOf(StringTable.ly(-2064302082), StringComparison.Ordinal)
                     Dim arrl(e.Length - i - 3) As String
                     For i2 = 0 To arrl.Length - 1
                         arrl(i2) = e(i2 + i + 2).Substring(startpos, 12)
@@ -494,8 +494,8 @@ Partial Public Class FrmPanel1
             Next
         Else
             For ii = 0 To e.Length - 4
-                If e(ii).Contains(StringTable.Lookup(-2064303836)) AndAlso e(ii + 1).Contains(StringTable.Lookup(-2064303862)) Then
-                    Dim intStart = e(ii).IndexOf(StringTable.Lookup(-2064303880), StringComparison.Ordinal)
+                If e(ii).Contains(StringTable.ly(-2064303836)) AndAlso e(ii + 1).Contains(StringTable.ly(-2064303862)) Then
+                    Dim intStart = e(ii).IndexOf(StringTable.ly(-2064303880), StringComparison.Ordinal)
                     Dim strRows(e.Length - ii - 3) As String
                     For i4 = 0 To strRows.Length - 1
                         strRows(i4) = e(i4 + ii + 2).Substring(intStart, 10)

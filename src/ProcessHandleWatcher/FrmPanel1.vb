@@ -2,11 +2,10 @@ Imports System.Globalization
 Imports System.IO
 Imports System.Threading
 
-Namespace ProcessHandleWatcher
+Namespace PsHndWtchr
 Partial Public Class FrmPanel1
     Inherits Form
 
-    Private ReadOnly WindowHandle As IntPtr
     Private ReadOnly LogSuffix As String
 
     Private CaptureWidth As Integer
@@ -29,7 +28,7 @@ Partial Public Class FrmPanel1
 
             LookupTables.Level -= 1
             If AlertRaised Then AppStateModule.CounterB -= 1
-            MyServices.GetPanels().GetTrayMenu().GetTrayIcon().Text = TextResources.GetString32() & StringTable.GetString(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
+            My.Forms.FrmMain.NotifyIcon1.Text = TextResources.GetString32() & StringTable.ly(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
             GetPositionTimer().Stop()
             GetDelayTimer().Stop()
             GetSoundTimer().Stop()
@@ -40,10 +39,10 @@ Partial Public Class FrmPanel1
                 Loop Until Not GetGroupCardsWorker().IsBusy
             End If
         Catch ex As Exception
-            Using sw As StreamWriter = New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.GetString(-2064311377), True)
-                sw.WriteLine(StringTable.GetString(-2064314684) & LogSuffix)
-                sw.WriteLine(StringTable.GetString(-2064311656) & DateAndTime.Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.GetString(-2064314732) & AppStateModule.CounterC & StringTable.GetString(-2064311688) & AppStateModule.CounterD & StringTable.GetString(-2064311688) & AppStateModule.CounterE & StringTable.GetString(-2064311696) & LookupTables.Level & StringTable.GetString(-2064311699) & ex.Message.ToString())
+            Using sw As StreamWriter = New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
+                sw.WriteLine(StringTable.ly(-2064314684) & LogSuffix)
+                sw.WriteLine(StringTable.ly(-2064311656) & DateAndTime.Now.ToString(CultureInfo.CurrentCulture))
+                sw.WriteLine(StringTable.ly(-2064314732) & AppStateModule.CounterC & StringTable.ly(-2064311688) & AppStateModule.CounterD & StringTable.ly(-2064311688) & AppStateModule.CounterE & StringTable.ly(-2064311696) & LookupTables.Level & StringTable.ly(-2064311699) & ex.Message.ToString())
             End Using
             Return
         Finally
@@ -54,14 +53,14 @@ Partial Public Class FrmPanel1
     Private Sub HandleTick(sender As Object, e As EventArgs) Handles MyBase.Load
         Opacity = 0
         LookupTables.Level += 1
-        MyServices.GetPanels().GetTrayMenu().GetTrayIcon().Text = TextResources.GetString32() & StringTable.GetString(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
+        My.Forms.FrmMain.NotifyIcon1.Text = TextResources.GetString32() & StringTable.ly(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
         _originalWindowStyle = NativeMethods.SetWindowLong(Handle, -8, WindowHandle)
 
         If Not AppStateModule.IsTrialExpired Then
             Dim cnt As Integer = LookupTables.Level
 
             Select Case cnt
-                Case CInt(StringTable.GetString(-2064313169)), CInt(StringTable.GetString(-2064312015))
+                Case CInt(StringTable.ly(-2064313169)), CInt(StringTable.ly(-2064312015))
                     AppStateModule.IsTrialExpired = LookupTables.IsReady
                 Case Else
                     ShowErrorAndClose()
@@ -80,11 +79,11 @@ Partial Public Class FrmPanel1
         End Select
 
         If AppStateModule.IsTrialExpired AndAlso Not AppStateModule.HasValidLicense() Then
-            MyServices.GetPanels().GetInfoDialog().GetIconPicture().Image = SystemIcons.Exclamation.ToBitmap()
-            MyServices.GetPanels().GetInfoDialog().GetMessageBox().Text = Messages.GetText27()
-            MyServices.GetPanels().GetInfoDialog().ShowDialog()
-            Options.GetInstance().Password = String.Empty
-            Options.GetInstance().Save()
+            My.Forms.FrmTxtError.Error_List_Figure.Image = SystemIcons.Exclamation.ToBitmap()
+            My.Forms.FrmTxtError.Error_List_Txt.Text = Messages.GetText27()
+            My.Forms.FrmTxtError.ShowDialog()
+            My.Settings.Password = String.Empty
+            My.Settings.Save()
             CloseWithoutLicense()
             Return
         End If
@@ -162,7 +161,7 @@ Partial Public Class FrmPanel1
         End If
 
         Dim oddsrect As New AppStateModule.IntBounds
-        If Options.GetInstance().ShowOdds Then
+        If My.Settings.ShowOdds Then
 
             If Not NativeMethods.GetWindowRect(WindowHandle, oddsrect) Then
 
@@ -182,9 +181,9 @@ Partial Public Class FrmPanel1
                 Case Else
                     If Not LookupTables.IsDirty Then
                         LookupTables.IsDirty = True
-                        MyServices.GetPanels().GetInfoDialog().GetIconPicture().Image = SystemIcons.Information.ToBitmap()
-                        MyServices.GetPanels().GetInfoDialog().GetMessageBox().Text = Messages.GetText24() & CaptureWidth
-                        MyServices.GetPanels().GetInfoDialog().ShowDialog()
+                        My.Forms.FrmTxtError.Error_List_Figure.Image = SystemIcons.Information.ToBitmap()
+                        My.Forms.FrmTxtError.Error_List_Txt.Text = Messages.GetText24() & CaptureWidth
+                        My.Forms.FrmTxtError.ShowDialog()
 
                     End If
             End Select
@@ -192,6 +191,8 @@ Partial Public Class FrmPanel1
         End If
         Opacity = 100
         GetSoundTimer().Start()
+        GetDelayTimer().Start()
+        GetPotTimer().Start()
         GetPositionTimer().Start()
     End Sub
 
@@ -201,9 +202,9 @@ Partial Public Class FrmPanel1
         Else
             Dim txt As String = AppStateModule.ReadWindowText(WindowHandle)
             txt = txt.Replace("$"c, "€"c).Replace(","c, "."c)
-            If txt.Contains(StringTable.GetString(-2064314753)) AndAlso txt.Contains(StringTable.GetString(-2064314761)) Then
-                txt = txt.Replace(StringTable.GetString(-2064314761), String.Empty).Substring(txt.IndexOf(StringTable.GetString(-2064314753), StringComparison.Ordinal))
-                txt = txt.Substring(0, txt.IndexOf(StringTable.GetString(-2064311688), StringComparison.Ordinal))
+            If txt.Contains(StringTable.ly(-2064314753)) AndAlso txt.Contains(StringTable.ly(-2064314761)) Then
+                txt = txt.Replace(StringTable.ly(-2064314761), String.Empty).Substring(txt.IndexOf(StringTable.ly(-2064314753), StringComparison.Ordinal))
+                txt = txt.Substring(0, txt.IndexOf(StringTable.ly(-2064311688), StringComparison.Ordinal))
                 Dim num As Double
                 If Double.TryParse(txt, NumberStyles.Any, NumberFormatInfo.InvariantInfo, num) Then
                     ThresholdLevel = CInt(num * 100D)
@@ -222,86 +223,86 @@ Partial Public Class FrmPanel1
     Private Function ContainsErrorMarker() As Boolean
 
         Dim windowText As String = AppStateModule.ReadWindowText(WindowHandle)
-        If windowText.Contains(StringTable.GetString(-2064314772)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064314791)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064314802)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064314824)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064314840)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064314854)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064314857)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064314879)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064315918)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064315924)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064315949)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064315962)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064315984)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064315995)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064316009)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064316031)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064316048)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064316069)) Then Return True
-        If windowText.Contains(StringTable.GetString(-2064316086)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314772)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314791)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314802)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314824)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314840)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314854)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314857)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064314879)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064315918)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064315924)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064315949)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064315962)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064315984)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064315995)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064316009)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064316031)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064316048)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064316069)) Then Return True
+        If windowText.Contains(StringTable.ly(-2064316086)) Then Return True
         Return False
 
     End Function
 
     Private Shared Function DetectLayoutIndex(rows As String()) As Integer
-        If rows(0).Contains(StringTable.GetString(-2064316092)) AndAlso rows(1).Contains(StringTable.GetString(-2064316092)) AndAlso rows(2).Contains(StringTable.GetString(-2064316106)) AndAlso rows(4).Contains(StringTable.GetString(-2064316128)) AndAlso rows(5).Contains(StringTable.GetString(-2064316128)) AndAlso rows(6).Contains(StringTable.GetString(-2064316142)) AndAlso rows(8).Contains(StringTable.GetString(-2064316148)) Then
+        If rows(0).Contains(StringTable.ly(-2064316092)) AndAlso rows(1).Contains(StringTable.ly(-2064316092)) AndAlso rows(2).Contains(StringTable.ly(-2064316106)) AndAlso rows(4).Contains(StringTable.ly(-2064316128)) AndAlso rows(5).Contains(StringTable.ly(-2064316128)) AndAlso rows(6).Contains(StringTable.ly(-2064316142)) AndAlso rows(8).Contains(StringTable.ly(-2064316148)) Then
             Return 14
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316162)) AndAlso rows(1).Contains(StringTable.GetString(-2064316181)) AndAlso rows(3).Contains(StringTable.GetString(-2064316188)) AndAlso rows(4).Contains(StringTable.GetString(-2064316188)) AndAlso rows(5).Contains(StringTable.GetString(-2064316207)) AndAlso rows(6).Contains(StringTable.GetString(-2064316181)) AndAlso rows(8).Contains(StringTable.GetString(-2064316222)) Then
+        If rows(0).Contains(StringTable.ly(-2064316162)) AndAlso rows(1).Contains(StringTable.ly(-2064316181)) AndAlso rows(3).Contains(StringTable.ly(-2064316188)) AndAlso rows(4).Contains(StringTable.ly(-2064316188)) AndAlso rows(5).Contains(StringTable.ly(-2064316207)) AndAlso rows(6).Contains(StringTable.ly(-2064316181)) AndAlso rows(8).Contains(StringTable.ly(-2064316222)) Then
             Return 13
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316225)) AndAlso rows(1).Contains(StringTable.GetString(-2064316222)) AndAlso rows(4).Contains(StringTable.GetString(-2064316222)) AndAlso rows(5).Contains(StringTable.GetString(-2064316222)) AndAlso rows(6).Contains(StringTable.GetString(-2064316248)) AndAlso rows(7).Contains(StringTable.GetString(-2064316251)) AndAlso rows(8).Contains(StringTable.GetString(-2064316225)) Then
+        If rows(0).Contains(StringTable.ly(-2064316225)) AndAlso rows(1).Contains(StringTable.ly(-2064316222)) AndAlso rows(4).Contains(StringTable.ly(-2064316222)) AndAlso rows(5).Contains(StringTable.ly(-2064316222)) AndAlso rows(6).Contains(StringTable.ly(-2064316248)) AndAlso rows(7).Contains(StringTable.ly(-2064316251)) AndAlso rows(8).Contains(StringTable.ly(-2064316225)) Then
             Return 12
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316266)) AndAlso rows(1).Contains(StringTable.GetString(-2064316266)) AndAlso rows(3).Contains(StringTable.GetString(-2064316266)) AndAlso rows(5).Contains(StringTable.GetString(-2064316266)) AndAlso rows(6).Contains(StringTable.GetString(-2064316275)) AndAlso rows(7).Contains(StringTable.GetString(-2064316275)) AndAlso rows(8).Contains(StringTable.GetString(-2064316296)) Then
+        If rows(0).Contains(StringTable.ly(-2064316266)) AndAlso rows(1).Contains(StringTable.ly(-2064316266)) AndAlso rows(3).Contains(StringTable.ly(-2064316266)) AndAlso rows(5).Contains(StringTable.ly(-2064316266)) AndAlso rows(6).Contains(StringTable.ly(-2064316275)) AndAlso rows(7).Contains(StringTable.ly(-2064316275)) AndAlso rows(8).Contains(StringTable.ly(-2064316296)) Then
             Return 11
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316297)) AndAlso rows(1).Contains(StringTable.GetString(-2064316317)) AndAlso rows(2).Contains(StringTable.GetString(-2064316317)) AndAlso rows(4).Contains(StringTable.GetString(-2064316317)) AndAlso rows(5).Contains(StringTable.GetString(-2064316317)) AndAlso rows(7).Contains(StringTable.GetString(-2064316317)) AndAlso rows(8).Contains(StringTable.GetString(-2064316317)) Then
+        If rows(0).Contains(StringTable.ly(-2064316297)) AndAlso rows(1).Contains(StringTable.ly(-2064316317)) AndAlso rows(2).Contains(StringTable.ly(-2064316317)) AndAlso rows(4).Contains(StringTable.ly(-2064316317)) AndAlso rows(5).Contains(StringTable.ly(-2064316317)) AndAlso rows(7).Contains(StringTable.ly(-2064316317)) AndAlso rows(8).Contains(StringTable.ly(-2064316317)) Then
             Return 10
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316341)) AndAlso rows(4).Contains(StringTable.GetString(-2064316345)) AndAlso rows(5).Contains(StringTable.GetString(-2064316365)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+        If rows(0).Contains(StringTable.ly(-2064316321)) AndAlso rows(1).Contains(StringTable.ly(-2064316341)) AndAlso rows(3).Contains(StringTable.ly(-2064316341)) AndAlso rows(4).Contains(StringTable.ly(-2064316345)) AndAlso rows(5).Contains(StringTable.ly(-2064316365)) AndAlso rows(7).Contains(StringTable.ly(-2064316341)) AndAlso rows(8).Contains(StringTable.ly(-2064316321)) Then
             Return 9
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316341)) AndAlso rows(4).Contains(StringTable.GetString(-2064316321)) AndAlso rows(5).Contains(StringTable.GetString(-2064316341)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+        If rows(0).Contains(StringTable.ly(-2064316321)) AndAlso rows(1).Contains(StringTable.ly(-2064316341)) AndAlso rows(3).Contains(StringTable.ly(-2064316341)) AndAlso rows(4).Contains(StringTable.ly(-2064316321)) AndAlso rows(5).Contains(StringTable.ly(-2064316341)) AndAlso rows(7).Contains(StringTable.ly(-2064316341)) AndAlso rows(8).Contains(StringTable.ly(-2064316321)) Then
             Return 8
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316297)) AndAlso rows(1).Contains(StringTable.GetString(-2064316365)) AndAlso rows(3).Contains(StringTable.GetString(-2064316369)) AndAlso rows(4).Contains(StringTable.GetString(-2064316317)) AndAlso rows(5).Contains(StringTable.GetString(-2064316317)) AndAlso rows(6).Contains(StringTable.GetString(-2064316389)) AndAlso rows(8).Contains(StringTable.GetString(-2064316389)) Then
+        If rows(0).Contains(StringTable.ly(-2064316297)) AndAlso rows(1).Contains(StringTable.ly(-2064316365)) AndAlso rows(3).Contains(StringTable.ly(-2064316369)) AndAlso rows(4).Contains(StringTable.ly(-2064316317)) AndAlso rows(5).Contains(StringTable.ly(-2064316317)) AndAlso rows(6).Contains(StringTable.ly(-2064316389)) AndAlso rows(8).Contains(StringTable.ly(-2064316389)) Then
             Return 7
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316393)) AndAlso rows(4).Contains(StringTable.GetString(-2064316413)) AndAlso rows(5).Contains(StringTable.GetString(-2064316341)) AndAlso rows(6).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+        If rows(0).Contains(StringTable.ly(-2064316321)) AndAlso rows(1).Contains(StringTable.ly(-2064316341)) AndAlso rows(3).Contains(StringTable.ly(-2064316393)) AndAlso rows(4).Contains(StringTable.ly(-2064316413)) AndAlso rows(5).Contains(StringTable.ly(-2064316341)) AndAlso rows(6).Contains(StringTable.ly(-2064316341)) AndAlso rows(8).Contains(StringTable.ly(-2064316321)) Then
             Return 6
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316297)) AndAlso rows(1).Contains(StringTable.GetString(-2064316393)) AndAlso rows(3).Contains(StringTable.GetString(-2064316413)) AndAlso rows(4).Contains(StringTable.GetString(-2064316341)) AndAlso rows(5).Contains(StringTable.GetString(-2064316365)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064315393)) Then
+        If rows(0).Contains(StringTable.ly(-2064316297)) AndAlso rows(1).Contains(StringTable.ly(-2064316393)) AndAlso rows(3).Contains(StringTable.ly(-2064316413)) AndAlso rows(4).Contains(StringTable.ly(-2064316341)) AndAlso rows(5).Contains(StringTable.ly(-2064316365)) AndAlso rows(7).Contains(StringTable.ly(-2064316341)) AndAlso rows(8).Contains(StringTable.ly(-2064315393)) Then
             Return 5
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316369)) AndAlso rows(1).Contains(StringTable.GetString(-2064315414)) AndAlso rows(2).Contains(StringTable.GetString(-2064315414)) AndAlso rows(3).Contains(StringTable.GetString(-2064315418)) AndAlso rows(5).Contains(StringTable.GetString(-2064315438)) AndAlso rows(6).Contains(StringTable.GetString(-2064316297)) AndAlso rows(8).Contains(StringTable.GetString(-2064316369)) Then
+        If rows(0).Contains(StringTable.ly(-2064316369)) AndAlso rows(1).Contains(StringTable.ly(-2064315414)) AndAlso rows(2).Contains(StringTable.ly(-2064315414)) AndAlso rows(3).Contains(StringTable.ly(-2064315418)) AndAlso rows(5).Contains(StringTable.ly(-2064315438)) AndAlso rows(6).Contains(StringTable.ly(-2064316297)) AndAlso rows(8).Contains(StringTable.ly(-2064316369)) Then
             Return 4
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(3).Contains(StringTable.GetString(-2064316365)) AndAlso rows(4).Contains(StringTable.GetString(-2064315414)) AndAlso rows(5).Contains(StringTable.GetString(-2064316365)) AndAlso rows(7).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
+        If rows(0).Contains(StringTable.ly(-2064316321)) AndAlso rows(1).Contains(StringTable.ly(-2064316341)) AndAlso rows(3).Contains(StringTable.ly(-2064316365)) AndAlso rows(4).Contains(StringTable.ly(-2064315414)) AndAlso rows(5).Contains(StringTable.ly(-2064316365)) AndAlso rows(7).Contains(StringTable.ly(-2064316341)) AndAlso rows(8).Contains(StringTable.ly(-2064316321)) Then
             Return 3
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316321)) AndAlso rows(1).Contains(StringTable.GetString(-2064316341)) AndAlso rows(2).Contains(StringTable.GetString(-2064316365)) AndAlso rows(4).Contains(StringTable.GetString(-2064316369)) AndAlso rows(6).Contains(StringTable.GetString(-2064316389)) AndAlso rows(7).Contains(StringTable.GetString(-2064316393)) AndAlso rows(8).Contains(StringTable.GetString(-2064316297)) Then
+        If rows(0).Contains(StringTable.ly(-2064316321)) AndAlso rows(1).Contains(StringTable.ly(-2064316341)) AndAlso rows(2).Contains(StringTable.ly(-2064316365)) AndAlso rows(4).Contains(StringTable.ly(-2064316369)) AndAlso rows(6).Contains(StringTable.ly(-2064316389)) AndAlso rows(7).Contains(StringTable.ly(-2064316393)) AndAlso rows(8).Contains(StringTable.ly(-2064316297)) Then
             Return 2
         End If
         Return 0
     End Function
 
     Private Shared Function DetectScreenKind(rows As String()) As String
-        If rows(3).Contains(StringTable.GetString(-2064316321)) AndAlso rows(4).Contains(StringTable.GetString(-2064316341)) AndAlso rows(8).Contains(StringTable.GetString(-2064316321)) Then
-            Return StringTable.GetString(-2064315442)
+        If rows(3).Contains(StringTable.ly(-2064316321)) AndAlso rows(4).Contains(StringTable.ly(-2064316341)) AndAlso rows(8).Contains(StringTable.ly(-2064316321)) Then
+            Return StringTable.ly(-2064315442)
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316365)) AndAlso rows(1).Contains(StringTable.GetString(-2064316365)) AndAlso rows(8).Contains(StringTable.GetString(-2064316345)) Then
-            Return StringTable.GetString(-2064315450)
+        If rows(0).Contains(StringTable.ly(-2064316365)) AndAlso rows(1).Contains(StringTable.ly(-2064316365)) AndAlso rows(8).Contains(StringTable.ly(-2064316345)) Then
+            Return StringTable.ly(-2064315450)
         End If
-        If rows(0).Contains(StringTable.GetString(-2064316393)) AndAlso rows(3).Contains(StringTable.GetString(-2064315458)) AndAlso rows(4).Contains(StringTable.GetString(-2064315478)) Then
-            Return StringTable.GetString(-2064315482)
+        If rows(0).Contains(StringTable.ly(-2064316393)) AndAlso rows(3).Contains(StringTable.ly(-2064315458)) AndAlso rows(4).Contains(StringTable.ly(-2064315478)) Then
+            Return StringTable.ly(-2064315482)
         End If
-        If rows(3).Contains(StringTable.GetString(-2064316296)) AndAlso rows(4).Contains(StringTable.GetString(-2064316275)) AndAlso rows(5).Contains(StringTable.GetString(-2064315490)) Then
-            Return StringTable.GetString(-2064315499)
+        If rows(3).Contains(StringTable.ly(-2064316296)) AndAlso rows(4).Contains(StringTable.ly(-2064316275)) AndAlso rows(5).Contains(StringTable.ly(-2064315490)) Then
+            Return StringTable.ly(-2064315499)
         End If
-        Return StringTable.GetString(-2064315507)
+        Return StringTable.ly(-2064315507)
     End Function
 
 End Class

@@ -11,10 +11,10 @@ Public Class FrmWelcome
 
     Private Sub FormClosed1(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
-        My.Forms.MainForm.MenuItem_Stats.Enabled = True
-        My.Forms.MainForm.MenuItem_NewVers.Enabled = True
-        My.Forms.MainForm.MenuItem_Settings.Enabled = True
-        My.Forms.MainForm.MenuItem_Language.Enabled = True
+        My.Forms.FrmMain.InfoToolStripMenuItem.Enabled = True
+        My.Forms.FrmMain.RegisterToolStripMenuItem.Enabled = True
+        My.Forms.FrmMain.OptionsToolStripMenuItem.Enabled = True
+        My.Forms.FrmMain.HelpToolStripMenuItem.Enabled = True
     End Sub
 
     Private Sub FrmWelcome_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -24,10 +24,10 @@ Public Class FrmWelcome
         AppStateModule.IsRegistered = True
         ' These four menu items stay disabled while this form is open; FormClosed enables them
         ' again.
-        My.Forms.MainForm.MenuItem_Stats.Enabled = False
-        My.Forms.MainForm.MenuItem_NewVers.Enabled = False
-        My.Forms.MainForm.MenuItem_Settings.Enabled = False
-        My.Forms.MainForm.MenuItem_Language.Enabled = False
+        My.Forms.FrmMain.InfoToolStripMenuItem.Enabled = False
+        My.Forms.FrmMain.RegisterToolStripMenuItem.Enabled = False
+        My.Forms.FrmMain.OptionsToolStripMenuItem.Enabled = False
+        My.Forms.FrmMain.HelpToolStripMenuItem.Enabled = False
 
     End Sub
 

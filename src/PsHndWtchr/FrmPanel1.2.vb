@@ -230,7 +230,7 @@ Partial Public Class FrmPanel1
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                         CardCountA = 6
 
-                    ElseIf Options.cq().Brackets Then
+                    ElseIf My.Settings.Brackets Then
                         ' With Brackets on, a rank that no hole card holds is wrapped in
                         ' GetString28/GetString07 text, and the label colour is left as it was.
                         GetHandLabel().Text = ResourceHolder.dq() & TextResources.GetString28() & firstTrips.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
@@ -253,7 +253,7 @@ Partial Public Class FrmPanel1
                         CardCountA = 5
 
                     ElseIf holeRanks(1) = firstPair OrElse holeRanks(0) = firstPair Then
-                        If Options.cq().Brackets Then
+                        If My.Settings.Brackets Then
                             GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & TextResources.GetString28() & secondPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                         Else
                             GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
@@ -262,7 +262,7 @@ Partial Public Class FrmPanel1
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
 
                     ElseIf holeRanks(1) = secondPair OrElse holeRanks(0) = secondPair Then
-                        If Options.cq().Brackets Then
+                        If My.Settings.Brackets Then
                             GetHandLabel().Text = ResourceHolder.db() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07() & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
                         Else
                             GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
@@ -271,7 +271,7 @@ Partial Public Class FrmPanel1
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
 
                     ElseIf holeRanks(1) <> firstPair AndAlso holeRanks(1) <> secondPair AndAlso (Not holeRanks(0) = firstPair And Not holeRanks(0) = secondPair) Then
-                        If Options.cq().Brackets Then
+                        If My.Settings.Brackets Then
                             GetHandLabel().Text = ResourceHolder.db() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07() & ResourceHolder.dc() & TextResources.GetString28() & secondPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                             CardCountA = 1
                         Else
@@ -374,7 +374,7 @@ Partial Public Class FrmPanel1
                         GetHandLabel().Text += pairHint
                         pairHint = Nothing
 
-                    ElseIf Options.cq().Brackets Then
+                    ElseIf My.Settings.Brackets Then
                         GetHandLabel().Text = ResourceHolder.cz() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                         CardCountA = 1
                     Else
@@ -395,7 +395,7 @@ Partial Public Class FrmPanel1
                     ElseIf holeRanks(0) >= boardRanks(0) Then
                         GetHandLabel().Text = ResourceHolder.cv() & holeRanks(0).ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
-                    ElseIf Options.cq().Brackets Then
+                    ElseIf My.Settings.Brackets Then
                         GetHandLabel().Text = ResourceHolder.cv() & TextResources.GetString28() & boardRanks(0).ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                         CardCountA = 0
                     Else
@@ -412,7 +412,7 @@ Partial Public Class FrmPanel1
             .Replace(StringTable.ly(-2064317127), TextResources.GetString33()) _
             .Replace(StringTable.ly(-2064317112), TextResources.GetString14())
 
-        If Options.cq().AddDraws Then
+        If My.Settings.AddDraws Then
             ' Draw notes are added only with five or six cards; on the river there is nothing left
             ' to draw.
             Select Case CollectedCodes.Count
@@ -440,7 +440,7 @@ Partial Public Class FrmPanel1
         ' whenever the condition fails. So when the condition holds and the option is off, IsBusy
         ' keeps whatever value it already had.
         If MatchingTiles.Count > 3 AndAlso SecondaryTiles.Count > 1 Then
-            If Options.cq().SoundIfMonster Then
+            If My.Settings.SoundIfMonster Then
                 LookupTables.IsBusy = True
             End If
         Else

@@ -7,12 +7,6 @@ Namespace PsHndWtchr
     Partial Public Class FrmPanel1
         Inherits Form
 
-        Private ReadOnly LogSuffix As String
-
-        Private CollectedCodes As List(Of String)
-
-        Private ThresholdLevel As Integer
-
         Private ArmedFlag As Boolean
 
         Private Sub BuildResult(sender As Object, e As DoWorkEventArgs)
@@ -79,8 +73,8 @@ Namespace PsHndWtchr
                 Dim xContraction As String = asA + asB
                 ' Alerts are armed only below 80000 and with SuperBuzzs above zero. Any AlertCards
                 ' value other than 14 or 13 clears the flag.
-                If (Me.ThresholdLevel < 80000 AndAlso Options.cq().SuperBuzzs > 0) Then
-                    Select Case Options.cq().AlertCards
+                If (Me.ThresholdLevel < 80000 AndAlso My.Settings.SuperBuzzs > 0) Then
+                    Select Case My.Settings.AlertCards
                         Case 14
                             Me.ArmedFlag = Not (xContraction = StringTable.ly(-2064317172))
                         Case 13
@@ -106,7 +100,7 @@ Namespace PsHndWtchr
                 End If
                 ' HandStrength picks the method; values other than 1 or 2 fall back to
                 ' ToCardLabel.
-                Select Case Options.cq().HandStrength
+                Select Case My.Settings.HandStrength
                     Case 1
                         e.Result = handStren + Me.ConvertToPercent(xContraction)
                     Case 2
@@ -200,7 +194,7 @@ Namespace PsHndWtchr
             ' The resource name is "p" followed by rank and suit. With ColorDeck4 on, suit "t" or
             ' "T" gets an extra suffix.
             rank = "p" & rank & suit
-            If (Options.cq().ColorDeck4) Then
+            If (My.Settings.ColorDeck4) Then
                 Select Case suit
                     Case "t", "T"
                         rank += StringTable.ly(-2064312669)

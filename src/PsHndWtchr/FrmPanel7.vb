@@ -1,0 +1,21 @@
+Namespace PsHndWtchr
+Public Class FrmPanel7
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+    ''' <summary>
+    ''' Frees slot 7 so a new panel can take it, then disposes.
+    ''' </summary>
+    Protected Overrides Sub FrmPanelFormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+        AppStateModule.HandleSlots(7) = IntPtr.Zero
+        Dispose()
+    End Sub
+    ''' <summary>
+    ''' Supplies this panel's identifier from the string table to the base form.
+    ''' </summary>
+    Protected Overrides Function Numero() As String
+        Return StringTable.ly(-2064317968)
+    End Function
+End Class
+End Namespace
