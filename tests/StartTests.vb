@@ -29,7 +29,6 @@ Public Class StartTests
     <Test>
     Public Sub OwnLogRollsOverPast100KB()
         Dim main As FrmMain = MainForm()
-        Directory.CreateDirectory(AppStateModule.ApplicationDataPath)
         File.WriteAllText(AppStateModule.ApplicationDataPath & PathLogFile, "old" & vbCrLf)
         CallMember(main, "FrmMain_Load", main, EventArgs.Empty)
         StringAssert.StartsWith("old", OwnLog())
@@ -173,7 +172,6 @@ Public Class StartTests
     <Test>
     Public Sub ExitWritesTheExitBlock()
         Dim main As FrmMain = MainForm()
-        Directory.CreateDirectory(AppStateModule.ApplicationDataPath)
         CallMember(main, "Exit", main, New FormClosingEventArgs(CloseReason.UserClosing, False))
         StringAssert.EndsWith("Bye Bye ;-)" & Environment.NewLine & "**********" & Environment.NewLine, OwnLog())
         StringAssert.Contains("Program Exit at ", OwnLog())

@@ -93,6 +93,7 @@ Public Module TestSupport
         Directory.CreateDirectory(Path.Combine(root, "PokerClient"))
         AppStateModule.StatusText = root
         AppStateModule.ApplicationDataPath = Path.Combine(root, "data") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(AppStateModule.ApplicationDataPath)
         Array.Clear(AppStateModule.HandleSlots, 0, AppStateModule.HandleSlots.Length)
         AppStateModule.CounterB = 0
         AppStateModule.RetryCount = 0
@@ -109,7 +110,7 @@ Public Module TestSupport
         Return root
     End Function
 
-    Private MainRoot As String
+    Private MainShown As Boolean
 
     ''' <summary>
     ''' The tray form, started once as the program starts it, going on unregistered at the login;
@@ -117,11 +118,13 @@ Public Module TestSupport
     ''' </summary>
     Public Function MainForm() As FrmMain
         Answer(GetType(FrmLogin), Sub(f) DirectCast(f, FrmLogin).BtnUnregistered.PerformClick())
-        If MainRoot Is Nothing Then
-            MainRoot = AppStateModule.StatusText
-            File.WriteAllText(Path.Combine(MainRoot, "PokerClient", "client.log"), New String("#"c, 400) & vbCrLf)
+        If Not MainShown Then
+            Dim clientLog As String = CStr(GetField(My.Forms.FrmMain, "AppDataFolder"))
+            Directory.CreateDirectory(Path.GetDirectoryName(clientLog.Replace("\"c, Path.DirectorySeparatorChar)))
+            File.WriteAllText(clientLog, New String("#"c, 400) & vbCrLf)
             My.Forms.FrmMain.Show()
             Pump()
+            MainShown = True
         End If
         My.Forms.FrmMain.SyncTimer.Stop()
         My.Forms.FrmMain.LogTimer.Stop()

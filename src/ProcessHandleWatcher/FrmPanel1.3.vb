@@ -298,9 +298,9 @@ Partial Public Class FrmPanel1
         Select Case Me.CollectedCodes.Count
             Case 3, 4, 5, 6
                 If Me.ParsedValue <> 0 Then
-                    ' Ratio of the two amounts, 20 / 80 = 0.25 for the same values. It is only
-                    ' called when CollectedCodes holds 3 to 6 entries.
-                    Me.UpdateDisplay(Me.ScoreB / Me.ParsedValue)
+                    ' Ratio of the two amounts in percent, 20 / 80 gives 25: UpdateDisplay compares in
+                    ' percent. It is only called when CollectedCodes holds 3 to 6 entries.
+                    Me.UpdateDisplay(Me.ScoreB / Me.ParsedValue * 100)
                 Else
                     Me.UpdateDisplay(9999)
                 End If

@@ -162,11 +162,11 @@ Partial Public Class FrmPanel1
                     Dim lastIndex = straightCards.Count - 1
 
                     For j = 0 To lastIndex
-                        If straightCards.Item(j).Trim <> topCard.ToString(CultureInfo.InvariantCulture) & flushSuit AndAlso _
-                            straightCards.Item(j).Trim <> (topCard - 1).ToString(CultureInfo.InvariantCulture) & flushSuit AndAlso _
-                            straightCards.Item(j).Trim <> (topCard - 2).ToString(CultureInfo.InvariantCulture) & flushSuit AndAlso _
-                            straightCards.Item(j).Trim <> (topCard - 3).ToString(CultureInfo.InvariantCulture) & flushSuit AndAlso _
-                            straightCards.Item(j).Trim <> (topCard - 4).ToString(CultureInfo.InvariantCulture) & flushSuit Then
+                        If straightCards.Item(j).Trim <> topCard.ToString("00", CultureInfo.InvariantCulture) & flushSuit AndAlso _
+                            straightCards.Item(j).Trim <> (topCard - 1).ToString("00", CultureInfo.InvariantCulture) & flushSuit AndAlso _
+                            straightCards.Item(j).Trim <> (topCard - 2).ToString("00", CultureInfo.InvariantCulture) & flushSuit AndAlso _
+                            straightCards.Item(j).Trim <> (topCard - 3).ToString("00", CultureInfo.InvariantCulture) & flushSuit AndAlso _
+                            straightCards.Item(j).Trim <> (topCard - 4).ToString("00", CultureInfo.InvariantCulture) & flushSuit Then
                             Continue For
                         End If
 
