@@ -88,8 +88,8 @@ Public Module TestSupport
         My.Settings.Reset()
         Dim root As String = Path.Combine(Path.GetTempPath(), "pshw-" & Guid.NewGuid.ToString("N"))
         ' No licence service and no update server answer at these addresses.
-        My.Settings.LicenceServer = "http://127.0.0.1:9/licence/"
-        My.Settings.UpdateServer = New Uri(Path.Combine(root, "version.txt")).AbsoluteUri
+        My.Settings("LicenceServer") = "http://127.0.0.1:9/licence/"
+        My.Settings("UpdateServer") = New Uri(Path.Combine(root, "version.txt")).AbsoluteUri
         Directory.CreateDirectory(Path.Combine(root, "PokerClient"))
         AppStateModule.StatusText = root
         AppStateModule.ApplicationDataPath = Path.Combine(root, "data") & Path.DirectorySeparatorChar

@@ -367,28 +367,22 @@ Namespace My
                 Me("AddDraws") = value
             End Set
         End Property
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("https://updates.example/version.txt")>  _
-        Public Property UpdateServer() As String
+        Public ReadOnly Property UpdateServer() As String
             Get
                 Return CType(Me("UpdateServer"),String)
             End Get
-            Set
-                Me("UpdateServer") = value
-            End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("https://licence.example/licence/")>  _
-        Public Property LicenceServer() As String
+        Public ReadOnly Property LicenceServer() As String
             Get
                 Return CType(Me("LicenceServer"),String)
             End Get
-            Set
-                Me("LicenceServer") = value
-            End Set
         End Property
     End Class
 End Namespace
