@@ -11,7 +11,7 @@ Friend Module AppStateModule
     ''' <summary>Window handle of the table shown by each panel, 1 to 24; IntPtr.Zero is free.</summary>
     Friend HandleSlots(24) As IntPtr
     ''' <summary>This program's data folder, where its log lies.</summary>
-    Friend ApplicationDataPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & SBySign & "PsHndWtchr" & SBySign
+    Friend ApplicationDataPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "PsHndWtchr") & IO.Path.DirectorySeparatorChar
     ''' <summary>The folder under which the client's log, its rotated log and the odds file lie.</summary>
     Friend StatusText As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
 
