@@ -3,7 +3,7 @@ Namespace ProcessHandleWatcher
 ''' The program's one message dialog: an icon and a text, set by the caller before ShowDialog.
 ''' </summary>
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class FrmTxtError
+Partial Public Class FrmTxtError
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -1,16 +1,19 @@
 Namespace ProcessHandleWatcher
 ''' <summary>
-''' The Info dialog of the tray menu, shown modeless; closing it gives the menu items back.
+''' The Info dialog of the tray menu: the message dialog with the program's logo, name, version and
+''' description, shown modeless; closing it gives the menu items back.
 ''' </summary>
 Public Class FrmTxtInfo
+    Inherits FrmTxtError
 
     Private Sub FrmTxtInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.Text = "Info"
         Me.Icon = ImageResources.GetIcon01()
-        Me.PictureBox1.Image = ImageResources.GetIcon02().ToBitmap()
-        Me.lblInfo.Text = TextResources.GetString32() & " " & My.Application.Info.Version.ToString & vbCrLf & vbCrLf & My.Application.Info.Description
+        Me.Error_List_Figure.Image = ImageResources.GetIcon02().ToBitmap()
+        Me.Error_List_Txt.Text = TextResources.GetString32() & " " & My.Application.Info.Version.ToString & vbCrLf & vbCrLf & My.Application.Info.Description
     End Sub
 
-    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+    Private Sub BtnOk_Click(sender As Object, e As EventArgs) Handles BtnOk.Click
         Me.Close()
     End Sub
 
