@@ -62,21 +62,22 @@ Friend NotInheritable Class KeyPair(Of T0, T1)
 
     ''' <summary>
     ''' Parts fold in order, so (a, b) and (b, a) usually hash differently; a null part adds
-    ''' nothing, like a hash code of zero.
+    ''' nothing, like a hash code of zero. The fold keeps the low 32 bits of each step, so it
+    ''' wraps instead of overflowing.
     ''' </summary>
     Public Overrides Function GetHashCode() As Integer
-        Dim hash As Integer = -1770957438
-        hash = hash * -1521134295
+        Dim hash As Long = -1770957438
+        hash = (hash * -1521134295) And &HFFFFFFFFL
         If (Me._key0 IsNot Nothing) Then
-            hash = hash + Me._key0.GetHashCode
+            hash = (hash + Me._key0.GetHashCode) And &HFFFFFFFFL
         End If
 
-        hash = hash * -1521134295
+        hash = (hash * -1521134295) And &HFFFFFFFFL
         If (Me._key1 IsNot Nothing) Then
-            hash = hash + Me._key1.GetHashCode
+            hash = (hash + Me._key1.GetHashCode) And &HFFFFFFFFL
         End If
 
-        Return hash
+        Return hash.GetHashCode
     End Function
 
     Public Overrides Function ToString() As String

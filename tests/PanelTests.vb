@@ -1,4 +1,5 @@
 Imports System.Drawing.Imaging
+Imports System.IO
 
 ''' <summary>A table panel, fed with the client's log lines as FrmMain hands them on.</summary>
 <TestFixture>
@@ -115,12 +116,35 @@ Public Class PanelTests
                 painter.Clear(Color.White)
                 painter.FillRectangle(Brushes.Black, 2, 2, 4, 8)
             End Using
-            Assert.That(CallMember(panel, "WriteAsciiFrame", frame), [Is].True)
+            Assert.That(CallMember(panel, "WriteAsciiFrame", frame, 0), [Is].True)
             Assert.That(GetField(panel, "ParsedValue"), [Is].EqualTo(-10))
             Assert.That(CallMember(GetType(FrmPanel1), "ReadCardCorner", frame), [Is].EqualTo("00" & StringTable.ly(-2064315507)))
         End Using
         Dim columns As String() = {"   ", "***", "***", "***", "***", "   ", "***", "***", "   "}
         Assert.That(CallMember(GetType(FrmPanel1), "DecodeSegmentsA", DirectCast(columns, Object)), [Is].EqualTo(StringTable.ly(-2064312015) & StringTable.ly(-2064315733)))
+        ' A three-column glyph at the end, and a two-column one at the start.
+        Dim lastGlyph As String() = {StringTable.ly(-2064303921), "*", "*", " "}
+        Assert.That(CallMember(GetType(FrmPanel1), "ParseTokensPrimary", DirectCast(lastGlyph, Object)), [Is].EqualTo(StringTable.ly(-2064312015)))
+        lastGlyph(0) = StringTable.ly(-2064303171)
+        Assert.That(CallMember(GetType(FrmPanel1), "ParseTokensSecondary", DirectCast(lastGlyph, Object)), [Is].EqualTo(StringTable.ly(-2064315733)))
+        Dim firstGlyph As String() = {StringTable.ly(-2064303154), StringTable.ly(-2064303823), " "}
+        Assert.That(CallMember(GetType(FrmPanel1), "ParseTokensSecondary", DirectCast(firstGlyph, Object)), [Is].EqualTo(StringTable.ly(-2064311718)))
+    End Sub
+
+    <Test>
+    Public Sub StartingHandFailuresAreLoggedAndLeaveTheLabels()
+        Dim panelLog As String = AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377)
+        Dim panel As FrmPanel1 = Hand("14c 13c")
+        ' An unreadable hole line is logged and hands on no result; the last rating stays.
+        Feed(panel, "TABLE 0000ABCD HOLE 5c 7c")
+        StringAssert.Contains("Error In Starting Hand", File.ReadAllText(panelLog))
+        CallMember(panel, "ShowResult", Nothing, New ComponentModel.RunWorkerCompletedEventArgs(Nothing, Nothing, False))
+        Assert.That(Label(panel, "GroupLabel").Text, [Is].EqualTo(StringTable.ly(-2064318195)))
+
+        ' The codes can be cleared by a new hand while the worker reads them.
+        SetField(panel, "CollectedCodes", New List(Of String) From {"14c"})
+        CallMember(panel, "BuildResult", Nothing, New ComponentModel.DoWorkEventArgs(Nothing))
+        StringAssert.Contains("Name from Site: 14c ; Name expected:  ;", File.ReadAllText(panelLog))
     End Sub
 
     <Test>

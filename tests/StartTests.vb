@@ -167,6 +167,21 @@ Public Class StartTests
         Assert.That(AppStateModule.RetryCount, [Is].EqualTo(3))
         Assert.That(Label(My.Forms.FrmPanel1, "HandLabel").Text, [Is].EqualTo(ResourceHolder.GetStatusText()))
         My.Forms.FrmPanel1.Dispose()
+
+        ' A log that cannot be opened is logged once and read again on the next tick.
+        File.Delete(clientLog)
+        Dim tick = Threading.Tasks.Task.Run(Sub() CallMember(main, "LogTimer_Elapsed", Nothing, Nothing))
+        Dim ended As Boolean = tick.Wait(3000)
+        File.WriteAllText(clientLog, newHand)
+        Assert.That(ended, [Is].True)
+        StringAssert.Contains("Add Log Read Error", OwnLog())
+    End Sub
+
+    <Test>
+    Public Sub KeyPairsHashAndServeAsDictionaryKeys()
+        Dim pairs As New Dictionary(Of KeyPair(Of Integer, String), Integer) From {{New KeyPair(Of Integer, String)(1, "a"), 7}}
+        Assert.That(pairs(New KeyPair(Of Integer, String)(1, "a")), [Is].EqualTo(7))
+        Assert.That(pairs.ContainsKey(New KeyPair(Of Integer, String)(1, Nothing)), [Is].False)
     End Sub
 
     <Test>

@@ -316,6 +316,8 @@ Public Class FrmMain
                         End Select
                     End If
                     If AppStateModule.IsRegistered = False Then
+                        ' No tick may start while the modal login is open; Finally restarts it.
+                        SyncTimer.Stop()
                         FrmLogin.ShowDialog()
                         FrmLogin.Dispose()
                     End If
@@ -730,14 +732,15 @@ Public Class FrmMain
                 End Try
                 FileSeeks = True
             Catch ex As IO.IOException
-                ' An IO error leaves FileSeeks False, so the Do loop opens the file again in this
-                ' same tick. Any other exception logs and ends the tick with the offset unchanged.
+                ' An IO error, like any other exception, logs and ends the tick with the offset
+                ' unchanged, so the next tick opens the file again.
                 FileSeeks = False
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")
                     LogFile.WriteLine("Add Log Read Error at " & Now.ToString(CultureInfo.CurrentCulture))
                     LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                 End Using
+                Exit Sub
             Catch ex As Exception
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")

@@ -3,8 +3,10 @@ Public Class FrmOpzioni
 
     ''' <summary>
     ''' Every close path ends here: OK, Cancel, the tamper check in Load and the title-bar button.
+    ''' The saved language is applied again, so a previewed one that was not saved is undone.
     ''' </summary>
     Private Sub FrmOpzioni_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        LookupTables.Traduci(My.Settings.Lang)
         My.Forms.FrmMain.EnableMenuItems()
     End Sub
 

@@ -74,9 +74,9 @@ Partial Public Class FrmPanel1
 
                 ' Clone throws if the rectangle extends beyond the capture. The outer Catch then
                 ' ends the call without any log entry.
-                Using bmp2 As New Bitmap(bmp.Clone(New System.Drawing.RectangleF(CType(LookupTables.LastPosition.X * scaleX, Integer), CType(LookupTables.LastPosition.Y * scaleY, Integer), cutWidth, cutHeight), System.Drawing.Imaging.PixelFormat.Format32bppArgb))
+                Using bmp2 As Bitmap = bmp.Clone(New System.Drawing.RectangleF(CType(LookupTables.LastPosition.X * scaleX, Integer), CType(LookupTables.LastPosition.Y * scaleY, Integer), cutWidth, cutHeight), System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                     If bmp2 IsNot Nothing Then
-                        Me.WriteAsciiFrame(bmp2)
+                        Me.WriteAsciiFrame(bmp2, e)
                         Return
                     Else
                         Thread.Sleep(500)
@@ -90,7 +90,7 @@ Partial Public Class FrmPanel1
         End Try
     End Sub
     <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining Or System.Runtime.CompilerServices.MethodImplOptions.NoOptimization)>
-    Private Function WriteAsciiFrame(ByVal e As Bitmap) As Boolean
+    Private Function WriteAsciiFrame(ByVal e As Bitmap, ByVal retry As Integer) As Boolean
         Try
             Dim bits = e.LockBits(New Rectangle(Point.Empty, e.Size), ImageLockMode.[ReadOnly], PixelFormat.Format32bppArgb)
             ' LockBits with 32bpp ARGB gives four bytes per pixel and so no row padding. The whole
@@ -142,12 +142,13 @@ Partial Public Class FrmPanel1
                     lines(y) = sb.ToString
                 Next
             End If
-            ' When no pixel counts as ink, a fresh capture is started. It runs to completion
-            ' first, and this frame is still processed afterwards.
-            If intnumofstars = 0 Then
+            ' When no pixel counts as ink, a fresh capture is started, once: a frame of that
+            ' capture starts no other. It runs to completion first, and this frame is still
+            ' processed afterwards.
+            If intnumofstars = 0 AndAlso retry <> 1 Then
                 Application.DoEvents()
                 Thread.Sleep(500)
-                Me.CaptureRegion(0)
+                Me.CaptureRegion(1)
             End If
             ' Transposes the rows into columns: strcolums(x) holds column x from top to bottom,
             ' one character per row, so every entry is Height long. The locators and decoders

@@ -95,6 +95,7 @@ Partial Public Class FrmPanel1
             If Not NativeMethods.GetClientRect(WindowHandle, _panelState) Then
                 NativeMethods.SetWindowLong(Handle, -8, _originalWindowStyle)
                 Close()
+                Return
             End If
         End If
 
@@ -203,8 +204,9 @@ Partial Public Class FrmPanel1
             Dim txt As String = AppStateModule.ReadWindowText(WindowHandle)
             txt = txt.Replace("$"c, "€"c).Replace(","c, "."c)
             If txt.Contains(StringTable.ly(-2064314753)) AndAlso txt.Contains(StringTable.ly(-2064314761)) Then
-                txt = txt.Replace(StringTable.ly(-2064314761), String.Empty).Substring(txt.IndexOf(StringTable.ly(-2064314753), StringComparison.Ordinal))
-                txt = txt.Substring(0, txt.IndexOf(StringTable.ly(-2064311688), StringComparison.Ordinal))
+                txt = txt.Replace(StringTable.ly(-2064314761), String.Empty)
+                txt = txt.Substring(txt.IndexOf(StringTable.ly(-2064314753), StringComparison.Ordinal))
+                If txt.Contains(StringTable.ly(-2064311688)) Then txt = txt.Substring(0, txt.IndexOf(StringTable.ly(-2064311688), StringComparison.Ordinal))
                 Dim num As Double
                 If Double.TryParse(txt, NumberStyles.Any, NumberFormatInfo.InvariantInfo, num) Then
                     ThresholdLevel = CInt(num * 100D)

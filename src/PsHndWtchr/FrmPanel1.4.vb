@@ -37,8 +37,8 @@ Partial Public Class FrmPanel1
                 End If
             End If
             ' Order matters: three-token groups are caught before the later tests that read index
-            ' + 4.
-            If tokens(index) = StringTable.ly(-2064303921) AndAlso tokens(index + 4) = StringTable.ly(-2064303921) Then
+            ' + 4; the first test reads it only where it lies in the array.
+            If tokens(index) = StringTable.ly(-2064303921) AndAlso index + 4 < tokens.Length AndAlso tokens(index + 4) = StringTable.ly(-2064303921) Then
                 result += StringTable.ly(-2064313169) : index = endIndex
             ElseIf endIndex - index = 3 Then
                 result += StringTable.ly(-2064312015) : index = endIndex
@@ -80,13 +80,13 @@ Partial Public Class FrmPanel1
                 endIndex += 1
             Loop While tokens(endIndex).Trim <> String.Empty
             If endIndex - index = 2 Then
-                If tokens(index) = StringTable.ly(-2064303154) AndAlso tokens(index - 1) = StringTable.ly(-2064303823) Then
+                If tokens(index) = StringTable.ly(-2064303154) AndAlso tokens(index + 1) = StringTable.ly(-2064303823) Then
                     result += StringTable.ly(-2064311718) : index = endIndex : Continue Do
                 ElseIf tokens(index).Contains(StringTable.ly(-2064302114)) Then
                     result += StringTable.ly(-2064312555) : index = endIndex : Continue Do
                 End If
             End If
-            If tokens(index) = StringTable.ly(-2064303171) AndAlso tokens(index + 4) = StringTable.ly(-2064303200) Then
+            If tokens(index) = StringTable.ly(-2064303171) AndAlso index + 4 < tokens.Length AndAlso tokens(index + 4) = StringTable.ly(-2064303200) Then
                 result += StringTable.ly(-2064313169) : index = endIndex
             ElseIf tokens(index + 1) = StringTable.ly(-2064303200) AndAlso tokens(index + 3) = StringTable.ly(-2064303209) Then
                 result += StringTable.ly(-2064312015) : index = endIndex

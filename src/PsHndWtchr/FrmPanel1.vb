@@ -54,14 +54,16 @@ Namespace PsHndWtchr
                 asB = asB.Replace(StringTable.ly(-2064317112), StringTable.ly(-2064317119)).Replace("C", "c").Replace("S", StringTable.ly(-2064317145)).Replace("L", "l")
                 num = 752
                 Dim howManyTimes As Boolean
+                Dim failures As Integer
                 ' Repeats until both assignments run without throwing, waiting 100 ms after each
-                ' failure.
+                ' failure. The tenth failure goes on to the log below.
                 Do
                     Try
                         Me.GetCard1Picture().Image = FrmPanel1.LoadCardImage(asA, asC)
                         Me.GetCard2Picture().Image = FrmPanel1.LoadCardImage(asB, asD)
                         howManyTimes = True
-                    Catch exception1 As Exception
+                    Catch exception1 As Exception When failures < 9
+                        failures += 1
                         howManyTimes = False
                         Application.DoEvents()
                         Thread.Sleep(100)
@@ -118,15 +120,15 @@ Namespace PsHndWtchr
                     sw.WriteLine("hand=" & CStr(AppStateModule.CounterC) & StringTable.ly(-2064311688) & CStr(AppStateModule.CounterD) & StringTable.ly(-2064311688) & CStr(AppStateModule.CounterE) & StringTable.ly(-2064311688) & CStr(num) & "; self=" & CStr(LookupTables.Level) & "; Message: " & exception2.Message.ToString())
 
                     sw.WriteLine("Actual Hole Cards from Img: ")
-                    sw.WriteLine("Name from Site: " & Me.CollectedCodes(0) & " ; Name expected: " & Me.CollectedCodes(1) & " ; Lenght = " & Me.CollectedCodes.Count.ToString(CultureInfo.CurrentCulture) & _
+                    sw.WriteLine("Name from Site: " & Me.CollectedCodes.ElementAtOrDefault(0) & " ; Name expected: " & Me.CollectedCodes.ElementAtOrDefault(1) & " ; Lenght = " & Me.CollectedCodes.Count.ToString(CultureInfo.CurrentCulture) & _
                                  "ShortCard5-7: " & asA & asC & " ; ShortCard8Bb: " & asB & asD)
                 End Using
             End Try
         End Sub
 
         Private Sub ShowResult(sender As Object, e As RunWorkerCompletedEventArgs)
-            ' Updates the labels only when both card images loaded.
-            If Not (Me.GetCard1Picture().Image Is Nothing OrElse Me.GetCard2Picture().Image Is Nothing) Then
+            ' Updates the labels only when a result was built and both card images loaded.
+            If Not (e.Result Is Nothing OrElse Me.GetCard1Picture().Image Is Nothing OrElse Me.GetCard2Picture().Image Is Nothing) Then
                 ' The first character of the result is the pair rank or "-", and the rest is the
                 ' rating. That single-character split needs handStren to stay one character long.
                 Me.GetGroupLabel().Text = e.Result.ToString().Substring(1)
