@@ -1,212 +1,250 @@
-Imports System.ComponentModel
 Imports System.Globalization
-Imports System.IO
-Imports System.Threading
+Imports System.Drawing.Imaging
 
 Namespace PsHndWtchr
-    Partial Public Class FrmPanel1
-        Inherits Form
+Partial Public Class FrmPanel1
+    Inherits Form
 
-        Private ArmedFlag As Boolean
+    ''' <summary>Where the board cards' corners lie in a 792 x 546 table: the first, and the step to the next.</summary>
+    Private Shared ReadOnly BoardCardCorner As New Point(262, 190)
+    Private Const BoardCardStep As Integer = 54
 
-        Private Sub BuildResult(sender As Object, e As DoWorkEventArgs)
-            Dim num As Integer = 740
-            Dim asA As String = StringTable.ly(-2064315515)
-            Dim asB As String = StringTable.ly(-2064315515)
-            Dim asC As String = StringTable.ly(-2064315515)
-            Dim asD As String = StringTable.ly(-2064315515)
-            Try
-                num = 750
+    Public Sub New()
+        InitializeComponent()
+        ' ProgramConnection sets the table's handle just before it shows the panel.
+        WindowHandle = AppStateModule.WindowHandle
+        LogSuffix = Numero()
+        _buzzSoundPath = Application.StartupPath & SBySign & "Sounds" & SBySign & "buzz.wav"
+        CollectedCodes = New List(Of String)
+        MatchingTiles = New List(Of String)
+        SecondaryTiles = New List(Of String)
+        HighlightTiles = New List(Of String)
+        TargetValues = New List(Of Integer)
+    End Sub
 
-                ' Each code needs at least two characters, and the list needs at least two
-                ' entries. Otherwise an exception is thrown and goes to the log.
-                asA = Me.CollectedCodes(0).Substring(0, 2)
-                asB = Me.CollectedCodes(1).Substring(0, 2)
+    ''' <summary>
+    ''' Frees slot 1 so a new panel can take it, then disposes.
+    ''' </summary>
+    Protected Overridable Sub FrmPanelFormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        AppStateModule.HandleSlots(1) = IntPtr.Zero
+        Dispose()
+    End Sub
 
-                ' Drop one leading zero, so "05" becomes "5". The stripped text is what builds the
-                ' image names and hand keys.
-                If asA.StartsWith("0", StringComparison.Ordinal) Then
-                    asA = asA.Remove(0, 1)
-                End If
+    ''' <summary>
+    ''' This panel's identifier from the string table, the suffix of its log entries.
+    ''' </summary>
+    Protected Overridable Function Numero() As String
+        Return StringTable.ly(-2064312015)
+    End Function
 
-                If asB.StartsWith("0", StringComparison.Ordinal) Then
-                    asB = asB.Remove(0, 1)
-                End If
-
-                ' The suit is the last character of each code.
-                asC = CStr(Me.CollectedCodes(0).Last())
-                asD = CStr(Me.CollectedCodes(1).Last())
-
-                num = 751
-                ' Swap so the higher rank comes first and each suit stays with its rank, e.g.
-                ' "5"/"12" becomes "12"/"5". CInt throws on a non-numeric rank, and the catch logs
-                ' it.
-                If CInt(asB) > CInt(asA) Then
-                    Dim tmp As String = asB
-                    asB = asA
-                    asA = tmp
-                    tmp = asD
-                    asD = asC
-                    asC = tmp
-                End If
-
-                asA = asA.Replace(StringTable.ly(-2064317112), StringTable.ly(-2064317119)).Replace("C", "c").Replace("S", StringTable.ly(-2064317145)).Replace("L", "l")
-                asB = asB.Replace(StringTable.ly(-2064317112), StringTable.ly(-2064317119)).Replace("C", "c").Replace("S", StringTable.ly(-2064317145)).Replace("L", "l")
-                num = 752
-                Dim howManyTimes As Boolean
-                Dim failures As Integer
-                ' Repeats until both assignments run without throwing, waiting 100 ms after each
-                ' failure. The tenth failure goes on to the log below.
-                Do
-                    Try
-                        Me.GetCard1Picture().Image = FrmPanel1.LoadCardImage(asA, asC)
-                        Me.GetCard2Picture().Image = FrmPanel1.LoadCardImage(asB, asD)
-                        howManyTimes = True
-                    Catch exception1 As Exception When failures < 9
-                        failures += 1
-                        howManyTimes = False
+    ''' <summary>
+    ''' Takes the lines of the client's log that name this panel's table, "TABLE" and the table
+    ''' window's handle in eight hex digits, and turns them into the panel's state: NEWHAND starts a
+    ''' hand, HOLE gives the two hole cards, BOARD board cards (?? is read from the table window)
+    ''' and CALL the amount to call.
+    ''' </summary>
+    Friend Sub AddLogText(ByVal LogText As String)
+        Dim tableTag As String = "TABLE " & WindowHandle.ToInt64().ToString("X8", CultureInfo.InvariantCulture) & " "
+        For Each logLine As String In LogText.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+            If Not logLine.StartsWith(tableTag, StringComparison.OrdinalIgnoreCase) Then Continue For
+            Dim fields As String() = logLine.Substring(tableTag.Length).Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            Select Case fields(0).ToUpperInvariant()
+                Case "NEWHAND"
+                    StartHand()
+                Case "HOLE"
+                    CollectedCodes.Clear()
+                    CollectedCodes.AddRange(fields.Skip(1).Take(2))
+                    If CollectedCodes.Count = 2 AndAlso Not GetGroupCardsWorker().IsBusy Then GetGroupCardsWorker().RunWorkerAsync()
+                Case "BOARD"
+                    For Each card As String In fields.Skip(1)
+                        CollectedCodes.Add(If(card = "??", ReadBoardCard(CollectedCodes.Count - 2), card))
+                    Next
+                    ' The board is described once the hole cards' pictures are in.
+                    Do While GetGroupCardsWorker().IsBusy
                         Application.DoEvents()
-                        Thread.Sleep(100)
-                    End Try
-                Loop While Not (howManyTimes = True)
-                num = 756
-                ' Built before "s" or "o" is added, so the alert checks below compare bare ranks
-                ' only.
-                Dim xContraction As String = asA + asB
-                ' Alerts are armed only below 80000 and with SuperBuzzs above zero. Any AlertCards
-                ' value other than 14 or 13 clears the flag.
-                If (Me.ThresholdLevel < 80000 AndAlso My.Settings.SuperBuzzs > 0) Then
-                    Select Case My.Settings.AlertCards
-                        Case 14
-                            Me.ArmedFlag = Not (xContraction = StringTable.ly(-2064317172))
-                        Case 13
-                            Me.ArmedFlag = Not (xContraction = StringTable.ly(-2064317172) OrElse xContraction = StringTable.ly(-2064317179) OrElse xContraction = StringTable.ly(-2064317198))
-                        Case Else
-                            Me.ArmedFlag = False
-                    End Select
-                Else
-                    Me.ArmedFlag = False
-                End If
-                num = 757
-                Dim handStren As String = "-"
-                ' A pair keeps the bare key and sets the prefix to its rank. Otherwise "s" is
-                ' added for equal suits, "o" for different ones, and the prefix stays "-".
-                If (asA <> asB) Then
-                    If (asC = asD) Then
-                        xContraction += "s"
-                    Else
-                        xContraction += "o"
+                    Loop
+                    If CollectedCodes.Count >= 5 Then
+                        RefreshDisplay()
+                        If LookupTables.IsActive Then CaptureRegion(0)
                     End If
-                Else
-                    handStren = asA
-                End If
-                ' HandStrength picks the method; values other than 1 or 2 fall back to
-                ' ToCardLabel.
-                Select Case My.Settings.HandStrength
-                    Case 1
-                        e.Result = handStren + Me.ConvertToPercent(xContraction)
-                    Case 2
-                        e.Result = handStren + Me.GetPercentText(xContraction)
-                    Case Else
-                        e.Result = handStren + Me.ToCardLabel(xContraction)
-                End Select
-                ' num records the last step reached, so the log shows where a failure happened.
-                num = 755
-            Catch exception2 As Exception
-                ' The file is opened in append mode, so every failure adds an entry.
-                Using sw As StreamWriter = New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
-                    sw.WriteLine("Error In Starting Hand: " + LogSuffix)
-                    sw.WriteLine("Date : " & Now.ToString(CultureInfo.CurrentCulture))
-                    sw.WriteLine("hand=" & CStr(AppStateModule.CounterC) & StringTable.ly(-2064311688) & CStr(AppStateModule.CounterD) & StringTable.ly(-2064311688) & CStr(AppStateModule.CounterE) & StringTable.ly(-2064311688) & CStr(num) & "; self=" & CStr(LookupTables.Level) & "; Message: " & exception2.Message.ToString())
-
-                    sw.WriteLine("Actual Hole Cards from Img: ")
-                    sw.WriteLine("Name from Site: " & Me.CollectedCodes.ElementAtOrDefault(0) & " ; Name expected: " & Me.CollectedCodes.ElementAtOrDefault(1) & " ; Lenght = " & Me.CollectedCodes.Count.ToString(CultureInfo.CurrentCulture) & _
-                                 "ShortCard5-7: " & asA & asC & " ; ShortCard8Bb: " & asB & asD)
-                End Using
-            End Try
-        End Sub
-
-        Private Sub ShowResult(sender As Object, e As RunWorkerCompletedEventArgs)
-            ' Updates the labels only when a result was built and both card images loaded.
-            If Not (e.Result Is Nothing OrElse Me.GetCard1Picture().Image Is Nothing OrElse Me.GetCard2Picture().Image Is Nothing) Then
-                ' The first character of the result is the pair rank or "-", and the rest is the
-                ' rating. That single-character split needs handStren to stay one character long.
-                Me.GetGroupLabel().Text = e.Result.ToString().Substring(1)
-                If (e.Result.ToString().StartsWith("-", StringComparison.Ordinal)) Then
-                    Me.GetHandLabel().Text = ResourceHolder.dv()
-                Else
-                    Me.GetHandLabel().Text = ResourceHolder.da() + e.Result.ToString().Substring(0, 1)
-                End If
-            End If
-        End Sub
-
-        Private Function ToCardLabel(hand As String) As String
-            ' This sets the label colour on every call, whatever the result.
-            Me.GetGroupLabel().BackColor = System.Drawing.Color.LightCyan
-
-            ' Keys must match the form built in BuildResult: two ranks, plus "s" or "o" unless the
-            ' hand is a pair. Select Case takes the first matching Case, so a key listed twice
-            ' only ever gets the earlier result.
-            Select Case hand
-                Case StringTable.ly(-2064317172), StringTable.ly(-2064317198), StringTable.ly(-2064317345), StringTable.ly(-2064317356), _
-                     StringTable.ly(-2064317363)
-                    Return StringTable.ly(-2064312015)
-                Case StringTable.ly(-2064317381), StringTable.ly(-2064317386), StringTable.ly(-2064317396), StringTable.ly(-2064317414), _
-                     StringTable.ly(-2064317424)
-                    Return StringTable.ly(-2064313245)
-                Case StringTable.ly(-2064317426), StringTable.ly(-2064317433), StringTable.ly(-2064316430), StringTable.ly(-2064316440), _
-                     StringTable.ly(-2064316442), StringTable.ly(-2064316451)
-                    Return StringTable.ly(-2064312661)
-                Case StringTable.ly(-2064316469), StringTable.ly(-2064316474), StringTable.ly(-2064316484), StringTable.ly(-2064316491), _
-                     StringTable.ly(-2064316512), StringTable.ly(-2064316514), StringTable.ly(-2064316524), StringTable.ly(-2064316542)
-                    Return StringTable.ly(-2064312669)
-                Case StringTable.ly(-2064316551), StringTable.ly(-2064316554), StringTable.ly(-2064316564), StringTable.ly(-2064316582), _
-                     StringTable.ly(-2064316591), StringTable.ly(-2064316593), StringTable.ly(-2064316603), StringTable.ly(-2064316624), _
-                     StringTable.ly(-2064316626), StringTable.ly(-2064316636)
-                    Return StringTable.ly(-2064312677)
-                Case StringTable.ly(-2064316654), StringTable.ly(-2064316664), StringTable.ly(-2064316666), StringTable.ly(-2064316676), _
-                     StringTable.ly(-2064316694), StringTable.ly(-2064316704), StringTable.ly(-2064316706), StringTable.ly(-2064316716)
-                    Return StringTable.ly(-2064312677)
-                Case StringTable.ly(-2064316734), StringTable.ly(-2064316741), StringTable.ly(-2064316746), StringTable.ly(-2064316753), _
-                     StringTable.ly(-2064316763), StringTable.ly(-2064316784), StringTable.ly(-2064316785), StringTable.ly(-2064316795), _
-                     StringTable.ly(-2064316813), StringTable.ly(-2064316823)
-                    Return StringTable.ly(-2064312685)
-                Case StringTable.ly(-2064316825), StringTable.ly(-2064316836), StringTable.ly(-2064316854), StringTable.ly(-2064316863), _
-                     StringTable.ly(-2064316866), StringTable.ly(-2064316876), StringTable.ly(-2064316894), StringTable.ly(-2064316901), _
-                     StringTable.ly(-2064316906), StringTable.ly(-2064316916), StringTable.ly(-2064317958)
-                    Return StringTable.ly(-2064317968)
-                Case StringTable.ly(-2064316795), StringTable.ly(-2064317976), StringTable.ly(-2064317978), StringTable.ly(-2064317988), _
-                     StringTable.ly(-2064318006), StringTable.ly(-2064318016), StringTable.ly(-2064318018), StringTable.ly(-2064318028)
-                    Return StringTable.ly(-2064317968)
-                Case StringTable.ly(-2064318046), StringTable.ly(-2064318056), StringTable.ly(-2064318058), StringTable.ly(-2064318068), _
-                     StringTable.ly(-2064318086), StringTable.ly(-2064318096), StringTable.ly(-2064318098), StringTable.ly(-2064318108), _
-                     StringTable.ly(-2064318125), StringTable.ly(-2064318135)
-                    Return StringTable.ly(-2064318137)
-                Case StringTable.ly(-2064318145), StringTable.ly(-2064318155), StringTable.ly(-2064318173), StringTable.ly(-2064318183), _
-                     StringTable.ly(-2064318185)
-                    Return StringTable.ly(-2064318137)
-                Case Else
-                    Return StringTable.ly(-2064318195)
+                Case "CALL"
+                    ScoreB = Double.Parse(fields(1), NumberStyles.Any, CultureInfo.InvariantCulture)
             End Select
+        Next
+    End Sub
 
-        End Function
+    ''' <summary>
+    ''' A new hand: counts it, stops a buzz that is playing, and clears the cards and the display.
+    ''' </summary>
+    Private Sub StartHand()
+        AppStateModule.RetryCount += 1
+        PendingFlag = True
+        ArmedFlag = False
+        If AlertRaised Then AppStateModule.CounterB -= 1
+        AlertRaised = False
+        CollectedCodes.Clear()
+        ScoreB = 0
+        GetCard1Picture().Image = Nothing
+        GetCard2Picture().Image = Nothing
+        GetGroupLabel().Text = String.Empty
+        GetColorLabel().Text = String.Empty
+        GetHandLabel().Text = ResourceHolder.GetStatusText()
+        GetHandLabel().BackColor = Color.LightCyan
+        ClearDisplay()
+    End Sub
 
-        Private Shared Function LoadCardImage(rank As String, suit As String) As Image
+    ''' <summary>
+    ''' Reads a board card from the table window: its corner is cut from a capture as CaptureRegion
+    ''' cuts the pot, then read by ReadCardCorner.
+    ''' </summary>
+    Private Function ReadBoardCard(ByVal index As Integer) As String
+        Dim bounds As AppStateModule.IntBounds
+        If Not NativeMethods.GetClientRect(Me.WindowHandle, bounds) Then Return String.Empty
+        Dim scaleX = (bounds.Right - bounds.Left) / 792
+        Dim scaleY = (bounds.Bottom - bounds.Top) / 546
+        Using bmp As New Bitmap(bounds.Right - bounds.Left, bounds.Bottom - bounds.Top, PixelFormat.Format32bppArgb)
+            Using gr = Graphics.FromImage(bmp)
+                Dim hdc As IntPtr = gr.GetHdc
+                NativeMethods.PrintWindow(Me.WindowHandle, hdc, 1)
+                gr.ReleaseHdc()
+            End Using
+            Using corner As Bitmap = bmp.Clone(New Rectangle(CInt((BoardCardCorner.X + index * BoardCardStep) * scaleX), CInt(BoardCardCorner.Y * scaleY), 14, 20), PixelFormat.Format32bppArgb)
+                Return ReadCardCorner(corner)
+            End Using
+        End Using
+    End Function
 
-            ' The resource name is "p" followed by rank and suit. With ColorDeck4 on, suit "t" or
-            ' "T" gets an extra suffix.
-            rank = "p" & rank & suit
-            If (My.Settings.ColorDeck4) Then
-                Select Case suit
-                    Case "t", "T"
-                        rank += StringTable.ly(-2064312669)
-                End Select
+    ''' <summary>
+    ''' Turns a card's corner into rows, * for opaque black as WriteAsciiFrame does, and reads them:
+    ''' the rank in two digits, then the suit.
+    ''' </summary>
+    Private Shared Function ReadCardCorner(ByVal corner As Bitmap) As String
+        Dim rows(corner.Height - 1) As String
+        For y = 0 To corner.Height - 1
+            Dim row As New Text.StringBuilder
+            For x = 0 To corner.Width - 1
+                row.Append(If(corner.GetPixel(x, y).ToArgb() = Color.Black.ToArgb(), "*"c, " "c))
+            Next
+            rows(y) = row.ToString
+        Next
+        Return DetectLayoutIndex(rows).ToString("00", CultureInfo.InvariantCulture) & DetectScreenKind(rows)
+    End Function
+
+    ''' <summary>
+    ''' The longest run of consecutive ranks (ascending, repeats allowed); an ace also counts as 1.
+    ''' Unless told not to, it puts the top of every five in a row into TargetValues, highest first.
+    ''' </summary>
+    Private Function CountStraight(ByVal ranks As List(Of Integer), Optional ByVal recordTops As Boolean = True) As Integer
+        Dim held As New SortedSet(Of Integer)(ranks)
+        If held.Contains(14) Then held.Add(1)
+        If recordTops Then TargetValues.Clear()
+        Dim longest, run As Integer
+        Dim previous As Integer = -1
+        For Each rank As Integer In held
+            If rank = previous + 1 Then run += 1 Else run = 1
+            If run > longest Then longest = run
+            If recordTops AndAlso run >= 5 Then TargetValues.Insert(0, rank)
+            previous = rank
+        Next
+        Return longest
+    End Function
+
+    ''' <summary>
+    ''' For four to a straight: each rank that completes five in a row goes into SecondaryTiles (1
+    ''' for the ace below the 2), the tops of the straights they make into TargetValues, the rank
+    ''' below the first of them into PreviousValue and their number into StreakLength.
+    ''' </summary>
+    Private Sub FindStraightDraws(ByVal ranks As List(Of Integer))
+        Dim held As New SortedSet(Of Integer)(ranks)
+        If held.Contains(14) Then held.Add(1)
+        TargetValues.Clear()
+        For candidate = 1 To 14
+            If held.Contains(candidate) OrElse (candidate = 14 AndAlso SecondaryTiles.Contains("1")) Then Continue For
+            held.Add(candidate)
+            Dim tops = Enumerable.Range(Math.Max(candidate, 5), Math.Min(candidate + 4, 14) - Math.Max(candidate, 5) + 1).Where(Function(top) Enumerable.Range(top - 4, 5).All(AddressOf held.Contains)).ToList
+            held.Remove(candidate)
+            If tops.Count > 0 Then
+                SecondaryTiles.Add(candidate.ToString(CultureInfo.InvariantCulture))
+                TargetValues.AddRange(tops)
             End If
-            ' GetObject returns Nothing for an unknown name, and DirectCast passes Nothing
-            ' through. So a missing image does not throw here; the picture is just left empty.
-            Dim image1 As Image = DirectCast(ImageResources.GetResourceManager().GetObject(rank), Bitmap)
-            Return image1
+        Next
+        StreakLength = SecondaryTiles.Count
+        If StreakLength > 0 Then PreviousValue = CInt(SecondaryTiles(0)) - 1
+    End Sub
 
-        End Function
-    End Class
+    ''' <summary>
+    ''' The board's most frequent suit and its count, in fixed places: the suit at 7 and the count
+    ''' at 15, as in "Suit: p Count:3".
+    ''' </summary>
+    Private Shared Function GetHandSummary(ByVal codes As List(Of String)) As String
+        Return GetSuitSummary(codes.Skip(2))
+    End Function
+
+    ''' <summary>
+    ''' The same over all the cards, hole cards included: the suit a flush would be in.
+    ''' </summary>
+    Private Shared Function GetFlushSummary(ByVal codes As List(Of String)) As String
+        Return GetSuitSummary(codes)
+    End Function
+
+    Private Shared Function GetSuitSummary(ByVal codes As IEnumerable(Of String)) As String
+        Dim topSuit = codes.GroupBy(Function(code) code.Last()).OrderByDescending(Function(suit) suit.Count()).First()
+        Return "Suit: " & topSuit.Key & " Count:" & topSuit.Count().ToString(CultureInfo.InvariantCulture)
+    End Function
+
+    ''' <summary>
+    ''' The board cards' ranks, highest first.
+    ''' </summary>
+    Private Shared Function GetBoardRanks(ByVal codes As List(Of String)) As Integer()
+        Return codes.Skip(2).Select(Function(code) CInt(code.Substring(0, 2).Trim)).OrderByDescending(Function(rank) rank).ToArray
+    End Function
+
+    ''' <summary>
+    ''' Scales the panel with its table: _potAmount is the table's width over 800.
+    ''' </summary>
+    Private Sub UpdateWindowSize()
+        If _potAmount > 0 Then Scale(New SizeF(CSng(_potAmount), CSng(_potAmount)))
+    End Sub
+
+    ''' <summary>
+    ''' The executable has changed: says so, then closes this panel and the program.
+    ''' </summary>
+    Private Sub HandleIntegrityFailure()
+        LookupTables.ReportTampering(String.Empty)
+        NativeMethods.SetWindowLong(Handle, -8, _originalWindowStyle)
+        Close()
+        My.Forms.FrmMain.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The licence was not confirmed: gives the table window back and closes this panel.
+    ''' </summary>
+    Private Sub CloseWithoutLicense()
+        NativeMethods.SetWindowLong(Handle, -8, _originalWindowStyle)
+        Close()
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the panel on its table's top left corner, and closes it when the table is gone.
+    ''' </summary>
+    Private Sub OnPositionElapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs)
+        Dim tableBounds As AppStateModule.IntBounds
+        If Not NativeMethods.GetWindowRect(WindowHandle, tableBounds) Then
+            Close()
+            Return
+        End If
+        Location = New Point(tableBounds.Left + 8, tableBounds.Top + 30)
+    End Sub
+
+    ''' <summary>
+    ''' Buzzes once for each alert: a starting hand that armed it, or a monster draw.
+    ''' </summary>
+    Private Sub OnSoundElapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs)
+        If AlertRaised OrElse Not (ArmedFlag OrElse LookupTables.IsBusy) OrElse GetSoundWorker().IsBusy Then Return
+        AlertRaised = True
+        AppStateModule.CounterB += 1
+        PendingFlag = False
+        GetSoundWorker().RunWorkerAsync()
+    End Sub
+End Class
 End Namespace
