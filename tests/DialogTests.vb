@@ -71,7 +71,7 @@ Public Class DialogTests
     Public Sub TrayClickTogglesStatisticsThatShowUptimeHandsStartAndKeepTheirPlace()
         Dim main As FrmMain = MainForm()
         AppStateModule.StartTime = Now.AddSeconds(-3725)
-        AppStateModule.RetryCount = 12
+        AppStateModule.HandCount = 12
         My.Settings.StatsX = 30
         My.Settings.StatsY = 40
         Dim leftClick As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)

@@ -31,7 +31,7 @@ Public Class PanelTests
 
         Feed(panel, "TABLE 0000ABCD NEWHAND", "TABLE 0000ABCD HOLE 07c 07k")
         Assert.That(Label(panel, "HandLabel").Text, [Is].EqualTo(ResourceHolder.da() & "7"))
-        Assert.That(AppStateModule.RetryCount, [Is].EqualTo(2))
+        Assert.That(AppStateModule.HandCount, [Is].EqualTo(2))
     End Sub
 
     <TestCase(1, "Lavender"), TestCase(2, "Khaki")>
@@ -61,7 +61,7 @@ Public Class PanelTests
     Public Sub OnlyTheLinesOfThisTableCount()
         Dim panel As FrmPanel1 = NewPanel(&HABCD)
         Feed(panel, "TABLE 00001234 NEWHAND", "table 0000abcd CALL 2.50", "TABLE 0000ABCDNEWHAND")
-        Assert.That(AppStateModule.RetryCount, [Is].EqualTo(0))
+        Assert.That(AppStateModule.HandCount, [Is].EqualTo(0))
         Assert.That(GetField(panel, "ScoreB"), [Is].EqualTo(2.5))
     End Sub
 
@@ -87,7 +87,7 @@ Public Class PanelTests
         CallMember(panel, "UpdateDisplay", 25.0)
         Assert.That(Label(panel, "OddsCalcLabel").Text, [Is].EqualTo(TextResources.GetString09() & ResourceHolder.cy()))
         Assert.That(Label(panel, "OddsPercentLabel").BackColor, [Is].EqualTo(Color.GreenYellow))
-        Assert.That(Label(panel, "OddsPercentLabel").Text, [Is].EqualTo((LookupTables.StepValuesA(9) / 100).ToString(StringTable.ly(-2064303492))))
+        Assert.That(Label(panel, "OddsPercentLabel").Text, [Is].EqualTo((LookupTables.TwoCardOdds(9) / 100).ToString(StringTable.ly(-2064303492))))
         CallMember(panel, "UpdateDisplay", 40.0)
         Assert.That(Label(panel, "OddsPercentLabel").BackColor, [Is].EqualTo(Color.Tomato))
         CallMember(panel, "UpdateDisplay", 9999.0)
@@ -95,7 +95,7 @@ Public Class PanelTests
 
         Feed(panel, "TABLE 0000ABCD BOARD 03k")
         CallMember(panel, "UpdateDisplay", 15.0)
-        Assert.That(Label(panel, "OddsPercentLabel").Text, [Is].EqualTo((LookupTables.StepValuesB(9) / 100).ToString(StringTable.ly(-2064303492))))
+        Assert.That(Label(panel, "OddsPercentLabel").Text, [Is].EqualTo((LookupTables.OneCardOdds(9) / 100).ToString(StringTable.ly(-2064303492))))
 
         panel = Hand("14c 13k", "14p 07t 02c")
         CallMember(panel, "UpdateDisplay", 25.0)
@@ -172,14 +172,14 @@ Public Class PanelTests
 
         CallMember(panel, "OnSoundElapsed", Nothing, Nothing)
         CallMember(panel, "OnSoundElapsed", Nothing, Nothing)
-        Assert.That(AppStateModule.CounterB, [Is].EqualTo(1))
+        Assert.That(AppStateModule.RaisedAlertCount, [Is].EqualTo(1))
         Feed(panel, "TABLE 0000ABCD NEWHAND")
-        Assert.That(AppStateModule.CounterB, [Is].EqualTo(0))
+        Assert.That(AppStateModule.RaisedAlertCount, [Is].EqualTo(0))
 
         Dim potTimer = DirectCast(CallMember(panel, "GetPotTimer"), Timers.Timer)
         CallMember(panel, "OnRefreshElapsed", Nothing, Nothing)
         Assert.That(potTimer.Enabled, [Is].False)
-        LookupTables.IsActive = True
+        LookupTables.IsOddsLoaded = True
         CallMember(panel, "OnRefreshElapsed", Nothing, Nothing)
         Assert.That(potTimer.Enabled, [Is].True)
         potTimer.Stop()

@@ -73,27 +73,27 @@ Public Class StartTests
     <Test>
     Public Sub OddsFileLoadsAndReloadsWhenItChanges()
         Dim main As FrmMain = MainForm()
-        Dim defaults As Double() = LookupTables.StepValuesA
-        Dim oddsFile As String = AppStateModule.StatusText & PathMyOdds
+        Dim defaults As Double() = LookupTables.TwoCardOdds
+        Dim oddsFile As String = AppStateModule.LocalDataPath & PathMyOdds
         Try
             File.WriteAllText(oddsFile, "# outs two-cards one-card" & vbCrLf & "9 5000 2500" & vbCrLf)
             CallMember(main, "TemporaryTimer_Elapsed", Nothing, Nothing)
-            Assert.That(LookupTables.IsActive, [Is].True)
-            Assert.That(LookupTables.StepValuesA(9), [Is].EqualTo(5000))
-            Assert.That(LookupTables.StepValuesA(8), [Is].EqualTo(defaults(8)))
+            Assert.That(LookupTables.IsOddsLoaded, [Is].True)
+            Assert.That(LookupTables.TwoCardOdds(9), [Is].EqualTo(5000))
+            Assert.That(LookupTables.TwoCardOdds(8), [Is].EqualTo(defaults(8)))
 
             File.WriteAllText(oddsFile, "9 4100 2000" & vbCrLf)
             File.SetLastWriteTime(oddsFile, Now.AddMinutes(1))
             CallMember(main, "TemporaryTimer_Elapsed", Nothing, Nothing)
-            Assert.That(LookupTables.StepValuesA(9), [Is].EqualTo(4100))
+            Assert.That(LookupTables.TwoCardOdds(9), [Is].EqualTo(4100))
 
             File.WriteAllText(oddsFile, "9 lots" & vbCrLf)
             File.SetLastWriteTime(oddsFile, Now.AddMinutes(2))
             CallMember(main, "TemporaryTimer_Elapsed", Nothing, Nothing)
-            Assert.That(LookupTables.IsActive, [Is].False)
-            Assert.That(LookupTables.StepValuesA(9), [Is].EqualTo(4100))
+            Assert.That(LookupTables.IsOddsLoaded, [Is].False)
+            Assert.That(LookupTables.TwoCardOdds(9), [Is].EqualTo(4100))
         Finally
-            LookupTables.StepValuesA = defaults
+            LookupTables.TwoCardOdds = defaults
         End Try
     End Sub
 
@@ -159,12 +159,12 @@ Public Class StartTests
         CallMember(main, "LogTimer_Elapsed", Nothing, Nothing)
         File.AppendAllText(clientLog, newHand & "TABLE 00001234 NEWHAND" & vbCrLf)
         CallMember(main, "LogTimer_Elapsed", Nothing, Nothing)
-        Assert.That(AppStateModule.RetryCount, [Is].EqualTo(1))
+        Assert.That(AppStateModule.HandCount, [Is].EqualTo(1))
 
         File.WriteAllText(rotatedLog, File.ReadAllText(clientLog) & newHand)
         File.WriteAllText(clientLog, newHand)
         CallMember(main, "LogTimer_Elapsed", Nothing, Nothing)
-        Assert.That(AppStateModule.RetryCount, [Is].EqualTo(3))
+        Assert.That(AppStateModule.HandCount, [Is].EqualTo(3))
         Assert.That(Label(My.Forms.FrmPanel1, "HandLabel").Text, [Is].EqualTo(ResourceHolder.GetStatusText()))
         My.Forms.FrmPanel1.Dispose()
 

@@ -91,15 +91,15 @@ Public Module TestSupport
         My.Settings("LicenceServer") = "http://127.0.0.1:9/licence/"
         My.Settings("UpdateServer") = New Uri(Path.Combine(root, "version.txt")).AbsoluteUri
         Directory.CreateDirectory(Path.Combine(root, "PokerClient"))
-        AppStateModule.StatusText = root
+        AppStateModule.LocalDataPath = root
         AppStateModule.ApplicationDataPath = Path.Combine(root, "data") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(AppStateModule.ApplicationDataPath)
         Array.Clear(AppStateModule.HandleSlots, 0, AppStateModule.HandleSlots.Length)
-        AppStateModule.CounterB = 0
-        AppStateModule.RetryCount = 0
+        AppStateModule.RaisedAlertCount = 0
+        AppStateModule.HandCount = 0
         LookupTables.Level = 0
-        LookupTables.IsActive = False
-        LookupTables.IsBusy = False
+        LookupTables.IsOddsLoaded = False
+        LookupTables.IsMonsterDrawPending = False
         LookupTables.Traduci("ENG")
         Shown.Clear()
         Answers.Clear()

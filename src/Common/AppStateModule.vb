@@ -13,26 +13,26 @@ Friend Module AppStateModule
     ''' <summary>This program's data folder, where its log lies.</summary>
     Friend ApplicationDataPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "PsHndWtchr") & IO.Path.DirectorySeparatorChar
     ''' <summary>The folder under which the client's log, its rotated log and the odds file lie.</summary>
-    Friend StatusText As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+    Friend LocalDataPath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
 
     ''' <summary>Client windows found by the last GetAllPaddockIDs; 0 when the client is not running.</summary>
-    Friend CounterA As Integer
+    Friend ClientWindowCount As Integer
     ''' <summary>Panels whose alert is raised.</summary>
-    Friend CounterB As Integer
+    Friend RaisedAlertCount As Integer
     ''' <summary>Last step reached, for the error logs.</summary>
-    Friend CounterC As Integer
-    Friend CounterD As Integer
-    Friend CounterE As Integer
+    Friend LastStep As Integer
+    Friend LastRoutine As Integer
+    Friend SubSystemState As Integer
 
     Friend IsTrialExpired As Boolean
     Friend IsRegistered As Boolean
     ''' <summary>True while the options dialog loads.</summary>
-    Friend IsEnabled As Boolean
+    Friend IsOptionsLoading As Boolean
     ''' <summary>The table window the next panel shows.</summary>
     Friend WindowHandle As IntPtr
     Friend StartTime As Date = Now
     ''' <summary>Hands seen since the start.</summary>
-    Friend RetryCount As Integer
+    Friend HandCount As Integer
 
     ''' <summary>A window rectangle as user32 fills it.</summary>
     Friend Structure IntBounds
@@ -43,19 +43,20 @@ Friend Module AppStateModule
     End Structure
 
     ''' <summary>
-    ''' The client's table windows, top to bottom. CounterA counts all the client's windows.
+    ''' The client's table windows, top to bottom. ClientWindowCount counts all the client's
+    ''' windows.
     ''' </summary>
     Friend Function GetAllPaddockIDs() As Collection(Of IntPtr)
         Dim tables As New Collection(Of IntPtr)
-        CounterA = 0
+        ClientWindowCount = 0
         NativeMethods.EnumWindows(Function(hWnd As IntPtr, lParam As IntPtr)
                                       Dim className As New Text.StringBuilder(256)
                                       NativeMethods.GetClassName(hWnd, className, className.Capacity)
                                       Select Case className.ToString
                                           Case ClientLobbyClass
-                                              CounterA += 1
+                                              ClientWindowCount += 1
                                           Case ClientTableClass
-                                              CounterA += 1
+                                              ClientWindowCount += 1
                                               If NativeMethods.IsWindowVisible(hWnd) Then tables.Add(hWnd)
                                       End Select
                                       Return True

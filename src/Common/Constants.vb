@@ -13,11 +13,11 @@ Friend Module Constants
     ''' <summary>Highest level an unlicensed user never reaches: one panel per slot.</summary>
     Friend Const IsoletoSyncCode As Integer = 24
 
-    ''' <summary>The client's log, under AppStateModule.StatusText.</summary>
-    Friend Const PathAppData As String = "\PokerClient\client.log"
-    ''' <summary>The client's rotated log, under AppStateModule.StatusText.</summary>
-    Friend Const WebSiteUrlAddress As String = "\PokerClient\client.log.1"
-    ''' <summary>The odds file, under AppStateModule.StatusText.</summary>
+    ''' <summary>The client's log, under AppStateModule.LocalDataPath.</summary>
+    Friend Const ClientLogFile As String = "\PokerClient\client.log"
+    ''' <summary>The client's rotated log, under AppStateModule.LocalDataPath.</summary>
+    Friend Const RotatedClientLogFile As String = "\PokerClient\client.log.1"
+    ''' <summary>The odds file, under AppStateModule.LocalDataPath.</summary>
     Friend Const PathMyOdds As String = "\PokerClient\MyOdds.txt"
     ''' <summary>This program's own log, in AppStateModule.ApplicationDataPath.</summary>
     Friend Const PathLogFile As String = "PsHndWtchr.log"
@@ -29,12 +29,12 @@ Friend Module Constants
     Friend Const BigErr As String = "Fatal error"
 
     ''' <summary>The separator that ProductVersion loses to become a whole number.</summary>
-    Friend Const BgSign As String = "."
-    Friend Const SBySign As String = "\"
+    Friend Const VersionSeparator As String = "."
+    Friend Const PathSeparator As String = "\"
 
-    Friend Const BElanguage As String = "ITA"
-    Friend Const ELlanguage As String = "FRA"
-    Friend Const UsLanguageI As String = "ENG"
+    Friend Const ItalianLanguage As String = "ITA"
+    Friend Const FrenchLanguage As String = "FRA"
+    Friend Const EnglishLanguage As String = "ENG"
 
     ''' <summary>Window classes of the client's lobby and of its table windows.</summary>
     Friend Const ClientLobbyClass As String = "PokerClientLobby"

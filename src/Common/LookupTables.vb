@@ -9,15 +9,15 @@ Friend Module LookupTables
     ''' <summary>Open panels.</summary>
     Friend Level As Integer
     ''' <summary>Most panels open at once.</summary>
-    Friend Phase As Integer
+    Friend MostOpenPanels As Integer
     ''' <summary>True while the odds file is loaded.</summary>
-    Friend IsActive As Boolean
+    Friend IsOddsLoaded As Boolean
     ''' <summary>True once the licence service has accepted this user.</summary>
     Friend IsReady As Boolean
     ''' <summary>True while a monster draw waits for its alert.</summary>
-    Friend IsBusy As Boolean
+    Friend IsMonsterDrawPending As Boolean
     ''' <summary>True once the unsupported table size notice has been shown.</summary>
-    Friend IsDirty As Boolean
+    Friend IsSizeNoticeShown As Boolean
 
     ''' <summary>Size of the executable when the program started.</summary>
     Friend ElapsedTicks As Long = ExecutableSize
@@ -30,19 +30,19 @@ Friend Module LookupTables
     End Property
 
     ''' <summary>The 52 cards: two-digit rank, 02 to 14, then the suit.</summary>
-    Friend ReadOnly StringTable As String() = (From rank In Enumerable.Range(2, 13) From suit In {"c", "k", "p", "t"} Select rank.ToString("00", CultureInfo.InvariantCulture) & suit).ToArray
+    Friend ReadOnly Deck As String() = (From rank In Enumerable.Range(2, 13) From suit In {"c", "k", "p", "t"} Select rank.ToString("00", CultureInfo.InvariantCulture) & suit).ToArray
 
     ''' <summary>Chance of hitting with 0 to 24 outs, in hundredths of a percent, two cards to come.</summary>
-    Friend StepValuesA As Double() = (From outs In Enumerable.Range(0, 25) Select Math.Round(10000 * (1 - (47 - outs) * (46 - outs) / (47 * 46)))).ToArray
+    Friend TwoCardOdds As Double() = (From outs In Enumerable.Range(0, 25) Select Math.Round(10000 * (1 - (47 - outs) * (46 - outs) / (47 * 46)))).ToArray
     ''' <summary>The same with one card to come.</summary>
-    Friend StepValuesB As Double() = (From outs In Enumerable.Range(0, 25) Select Math.Round(10000 * outs / 46)).ToArray
+    Friend OneCardOdds As Double() = (From outs In Enumerable.Range(0, 25) Select Math.Round(10000 * outs / 46)).ToArray
 
     ''' <summary>The client's table theme, which sets the size of the pot field.</summary>
-    Friend ProfileName As String = String.Empty
+    Friend TableTheme As String = String.Empty
     ''' <summary>The client's number format: which of the two marks is the decimal one.</summary>
-    Friend ProfilePath As String = String.Empty
+    Friend DecimalMark As String = String.Empty
     ''' <summary>Where the pot field lies in a 792 x 546 table.</summary>
-    Friend LastPosition As New Point(362, 318)
+    Friend PotFieldLocation As New Point(362, 318)
 
     Friend Sub ShowIntegrityMessage(ByVal message As String)
         FrmTxtError.Error_List_Figure.Image = SystemIcons.Error.ToBitmap
@@ -60,9 +60,9 @@ Friend Module LookupTables
     ''' </summary>
     Friend Sub Traduci(ByVal lang As String)
         Select Case lang
-            Case BElanguage
+            Case ItalianLanguage
                 TextResources.SetCulture(New CultureInfo("it"))
-            Case ELlanguage
+            Case FrenchLanguage
                 TextResources.SetCulture(New CultureInfo("fr"))
             Case HW.Dizionario.Esp
                 TextResources.SetCulture(New CultureInfo("es"))

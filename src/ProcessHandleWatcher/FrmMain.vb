@@ -10,8 +10,8 @@ Namespace ProcessHandleWatcher
 Public Class FrmMain
 
     Private ReadOnly ExitCode As Integer = A0
-    Private ReadOnly AppDataFolder As String = AppStateModule.StatusText & PathAppData
-    Private ReadOnly WebSiteUrl As String = AppStateModule.StatusText & WebSiteUrlAddress
+    Private ReadOnly AppDataFolder As String = AppStateModule.LocalDataPath & ClientLogFile
+    Private ReadOnly WebSiteUrl As String = AppStateModule.LocalDataPath & RotatedClientLogFile
     Private LatestVersion As String
     Private sb As New StringBuilder
     Private PsTrotPIDs As New ObjectModel.Collection(Of IntPtr)
@@ -44,7 +44,7 @@ Public Class FrmMain
 
             Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                 LogFile.WriteLine("")
-                LogFile.WriteLine("Program Close Requested by User = " & AppStateModule.RetryCount.ToString(CultureInfo.CurrentCulture) & " . Program Waiting SubSystem State = " & LookupTables.Phase.ToString(CultureInfo.CurrentCulture))
+                LogFile.WriteLine("Program Close Requested by User = " & AppStateModule.HandCount.ToString(CultureInfo.CurrentCulture) & " . Program Waiting SubSystem State = " & LookupTables.MostOpenPanels.ToString(CultureInfo.CurrentCulture))
                 LogFile.WriteLine("Program Exit at " & Now.ToString(CultureInfo.CurrentCulture))
                 LogFile.WriteLine("Bye Bye ;-)")
                 LogFile.WriteLine("**********")
@@ -56,7 +56,7 @@ Public Class FrmMain
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")
                     LogFile.WriteLine("Add Exit Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                     LogFile.WriteLine("Bye Bye ;-)")
                     LogFile.WriteLine("**********")
                 End Using
@@ -78,14 +78,14 @@ Public Class FrmMain
             NotifyIcon1.Icon = ImageResources.GetIcon01()
             NotifyIcon1.Text = TextResources.GetString32() & " - " & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
 
-            ' CounterC records the last step reached, and the error handlers write it to the log.
-            AppStateModule.CounterC = 101
+            ' LastStep records the last step reached, and the error handlers write it to the log.
+            AppStateModule.LastStep = 101
             If CheckFiles() = False Then
                 Close()
                 Exit Sub
             End If
 
-            AppStateModule.CounterC = 104
+            AppStateModule.LastStep = 104
             If My.Settings.Password = String.Empty Then
                 ' The login dialog repeats until it returns Yes. On a retry the "UserName - "
                 ' prefix is removed from the name box so that it does not stack up.
@@ -100,7 +100,7 @@ Public Class FrmMain
                 AppStateModule.IsRegistered = True
             End If
 
-            AppStateModule.CounterC = 105
+            AppStateModule.LastStep = 105
             Dim StartWorker As Integer = 0
             If CheckRunnedBefore(StartWorker, 0) Then
                 UpdateWorker.RunWorkerAsync()
@@ -185,7 +185,7 @@ Public Class FrmMain
                     LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & JavaVersion)
                     LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & PsTrotProcess)
                     LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                 End Using
             Else
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
@@ -193,7 +193,7 @@ Public Class FrmMain
                     LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & JavaVersion)
                     LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & PsTrotProcess)
                     LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                 End Using
             End If
 
@@ -206,9 +206,9 @@ Public Class FrmMain
         ' write time changes.
         If My.Settings.ShowOdds Then
             If GetMyOddsFromFile() Then
-                LookupTables.IsActive = True
+                LookupTables.IsOddsLoaded = True
             Else
-                LookupTables.IsActive = False
+                LookupTables.IsOddsLoaded = False
             End If
             TemporaryTimer.Start()
         End If
@@ -242,13 +242,13 @@ Public Class FrmMain
 
         Try
 
-            AppStateModule.CounterC = 141
+            AppStateModule.LastStep = 141
 
             ' The ID list is replaced on every tick, and each ID is matched against HandleSlots 1
             ' to 24. A slot holding IntPtr.Zero is free.
             PsTrotPIDs = AppStateModule.GetAllPaddockIDs()
 
-            If AppStateModule.CounterA = 0 Then
+            If AppStateModule.ClientWindowCount = 0 Then
                 Exit Sub
             End If
 
@@ -258,10 +258,10 @@ Public Class FrmMain
                 Exit Sub
             End If
 
-            ' More expected than found, allowing CounterB of slack, sends control to ProExit,
-            ' which closes displays whose handle repeats an earlier slot.
-            If LookupTables.Level > PsTrotPIDs.Count + AppStateModule.CounterB Then
-                AppStateModule.CounterC = 143
+            ' More expected than found, allowing RaisedAlertCount of slack, sends control to
+            ' ProExit, which closes displays whose handle repeats an earlier slot.
+            If LookupTables.Level > PsTrotPIDs.Count + AppStateModule.RaisedAlertCount Then
+                AppStateModule.LastStep = 143
                 ProExit()
                 Exit Sub
             End If
@@ -302,7 +302,7 @@ Public Class FrmMain
                     End If
                 Next
 
-                AppStateModule.CounterC = 146
+                AppStateModule.LastStep = 146
 
                 If PsTrotFound Then
                 Else
@@ -339,7 +339,7 @@ Public Class FrmMain
                     For TempLoop = 1 To 24
                         If AppStateModule.HandleSlots(TempLoop) = IntPtr.Zero Then
                             AppStateModule.HandleSlots(TempLoop) = PsTrotPIDs(PsTrotTemp)
-                            AppStateModule.CounterC = 148
+                            AppStateModule.LastStep = 148
                             ShowMyPadocks(TempLoop)
                             Exit For
                         End If
@@ -367,7 +367,7 @@ Public Class FrmMain
             Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                 LogFile.WriteLine("")
                 LogFile.WriteLine("Add Connection Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                LogFile.WriteLine("On Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                LogFile.WriteLine("On Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
             End Using
 
         Finally
@@ -573,7 +573,7 @@ Public Class FrmMain
                                     "en.dll", _
                                     "es.dll"}
         For IcoNum As Integer = 0 To MyFiles.Length - 1
-            If My.Computer.FileSystem.FileExists(Application.StartupPath & SBySign & MyFiles(IcoNum)) = False Then
+            If My.Computer.FileSystem.FileExists(Application.StartupPath & PathSeparator & MyFiles(IcoNum)) = False Then
                 FrmTxtError.Error_List_Figure.Image = SystemIcons.Exclamation.ToBitmap
                 FrmTxtError.Error_List_Txt.Text = Messages.GetText08() & MyFiles(IcoNum)
                 FrmTxtError.ShowDialog()
@@ -587,17 +587,17 @@ Public Class FrmMain
 
         Dim Hlpx As String
         Select Case My.Settings.Lang
-            Case BElanguage
-                Hlpx = BElanguage
-            Case ELlanguage
-                Hlpx = ELlanguage
+            Case ItalianLanguage
+                Hlpx = ItalianLanguage
+            Case FrenchLanguage
+                Hlpx = FrenchLanguage
             Case Else
-                Hlpx = UsLanguageI
+                Hlpx = EnglishLanguage
         End Select
 
         ' The help file is at StartupPath\<lang>\<lang>.chm. Languages other than the two matched
-        ' fall back to UsLanguageI.
-        Help.ShowHelp(Me, Application.StartupPath & SBySign & Hlpx & SBySign & Hlpx & ".chm", HelpNavigator.Topic, "HowToUse.htm")
+        ' fall back to EnglishLanguage.
+        Help.ShowHelp(Me, Application.StartupPath & PathSeparator & Hlpx & PathSeparator & Hlpx & ".chm", HelpNavigator.Topic, "HowToUse.htm")
 
     End Sub
 
@@ -624,9 +624,9 @@ Public Class FrmMain
         ' In VB, a Nothing string compares equal to an empty one, so an empty reply is skipped as
         ' well.
         If LatestVersion <> Nothing Then
-            ' Both versions must be whole numbers once BgSign is removed from ProductVersion and
-            ' the reply is trimmed. CInt throws otherwise, and this handler has no Try.
-            Dim myCurrentAppVer As Integer = CInt(Application.ProductVersion.Replace(BgSign, String.Empty))
+            ' Both versions must be whole numbers once VersionSeparator is removed from
+            ' ProductVersion and the reply is trimmed. CInt throws otherwise, and this handler has no Try.
+            Dim myCurrentAppVer As Integer = CInt(Application.ProductVersion.Replace(VersionSeparator, String.Empty))
             Dim myLatestAppVer As Integer = CInt(LatestVersion.Trim)
             If myLatestAppVer > myCurrentAppVer Then
                 FrmUpdateInfo.ShowDialog()
@@ -670,7 +670,7 @@ Public Class FrmMain
             Try
                 myFileStream = Nothing
                 Try
-                    AppStateModule.CounterC = 431
+                    AppStateModule.LastStep = 431
                     ' The client keeps writing the log, so it is opened read-only with ReadWrite
                     ' sharing. FileLenght is the byte offset already forwarded, and only the text
                     ' past it is read.
@@ -690,7 +690,7 @@ Public Class FrmMain
                             Thread.Sleep(100)
                         Next
                         If IO.File.Exists(WebSiteUrl) Then
-                            AppStateModule.CounterC = 432
+                            AppStateModule.LastStep = 432
                             Dim ArcStream As IO.FileStream = Nothing
                             Try
                                 ArcStream = New IO.FileStream(WebSiteUrl, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
@@ -719,7 +719,7 @@ Public Class FrmMain
                             Exit Sub
                         End If
                     End If
-                    AppStateModule.CounterC = 435
+                    AppStateModule.LastStep = 435
                     Using HlpIO As New IO.StreamReader(myFileStream)
                         ' Ownership passes to HlpIO here, for the same reason as ArcStream above.
                         myFileStream = Nothing
@@ -738,14 +738,14 @@ Public Class FrmMain
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")
                     LogFile.WriteLine("Add Log Read Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                 End Using
                 Exit Sub
             Catch ex As Exception
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")
                     LogFile.WriteLine("Add Log Read Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.CounterC & " - On Routine = " & AppStateModule.CounterD & " - SubSystem State = " & AppStateModule.CounterE & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                 End Using
                 Exit Sub
             End Try
@@ -754,7 +754,7 @@ Public Class FrmMain
         ' The offset moves only after a read succeeds, so a failed tick reads the same range again
         ' next time.
         FileLenght = myLength
-        AppStateModule.CounterC = 439
+        AppStateModule.LastStep = 439
         If sb.Length = 0 Then
             Exit Sub
         End If
@@ -922,15 +922,15 @@ Public Class FrmMain
         ' Static, and set 10 minutes in the past, so on the first tick the file's write time
         ' almost surely differs and the file is loaded.
         Static FileData As Date = Now.AddMinutes(-10)
-        Dim myFileInfo As IO.FileInfo = New IO.FileInfo(AppStateModule.StatusText & PathMyOdds)
+        Dim myFileInfo As IO.FileInfo = New IO.FileInfo(AppStateModule.LocalDataPath & PathMyOdds)
         If myFileInfo.LastWriteTime = FileData Then
             Exit Sub
         Else
             FileData = myFileInfo.LastWriteTime
             If GetMyOddsFromFile() Then
-                LookupTables.IsActive = True
+                LookupTables.IsOddsLoaded = True
             Else
-                LookupTables.IsActive = False
+                LookupTables.IsOddsLoaded = False
             End If
         End If
     End Sub
@@ -940,10 +940,10 @@ Public Class FrmMain
     ''' file or a line that cannot be read gives False and leaves the odds in use unchanged.
     ''' </summary>
     Private Shared Function GetMyOddsFromFile() As Boolean
-        Dim TwoCards As Double() = CType(LookupTables.StepValuesA.Clone(), Double())
-        Dim OneCard As Double() = CType(LookupTables.StepValuesB.Clone(), Double())
+        Dim TwoCards As Double() = CType(LookupTables.TwoCardOdds.Clone(), Double())
+        Dim OneCard As Double() = CType(LookupTables.OneCardOdds.Clone(), Double())
         Try
-            For Each OddsLine As String In IO.File.ReadAllLines(AppStateModule.StatusText & PathMyOdds)
+            For Each OddsLine As String In IO.File.ReadAllLines(AppStateModule.LocalDataPath & PathMyOdds)
                 If OddsLine.Trim.Length = 0 OrElse OddsLine.StartsWith("#", StringComparison.Ordinal) Then Continue For
                 Dim Fields As String() = OddsLine.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
                 Dim Outs As Integer = Integer.Parse(Fields(0), CultureInfo.InvariantCulture)
@@ -953,8 +953,8 @@ Public Class FrmMain
         Catch ex As Exception
             Return False
         End Try
-        LookupTables.StepValuesA = TwoCards
-        LookupTables.StepValuesB = OneCard
+        LookupTables.TwoCardOdds = TwoCards
+        LookupTables.OneCardOdds = OneCard
         Return True
     End Function
 End Class

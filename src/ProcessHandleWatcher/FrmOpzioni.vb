@@ -13,7 +13,7 @@ Public Class FrmOpzioni
     Private Sub FrmOpzioni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' This flag is True only from Load until the form is first shown.
-        AppStateModule.IsEnabled = True
+        AppStateModule.IsOptionsLoading = True
 
         'Inizializzo il form ripristinando i parametri salvati l'ultima volta
 
@@ -128,7 +128,7 @@ Public Class FrmOpzioni
     End Sub
 
     Private Sub FrmOpzioni_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
-        AppStateModule.IsEnabled = False
+        AppStateModule.IsOptionsLoading = False
     End Sub
 
     Private Sub BtnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click

@@ -57,7 +57,7 @@ Public Class FrmStats
         ' example, 1 day 2:03:04.7 shows as 02:03:04.
         Dim elapsed As New TimeSpan(ten.Hours, ten.Minutes, ten.Seconds)
         lblTime.Text = TextResources.GetString11() & Space(2) & elapsed.ToString
-        lblHands.Text = TextResources.GetString11() & Space(2) & AppStateModule.RetryCount.ToString("F0", CultureInfo.CurrentCulture)
+        lblHands.Text = TextResources.GetString11() & Space(2) & AppStateModule.HandCount.ToString("F0", CultureInfo.CurrentCulture)
         lblStart.Text = TextResources.GetString11() & Space(2) & AppStateModule.StartTime.ToString(CultureInfo.CurrentCulture)
     End Sub
 

@@ -437,14 +437,14 @@ Partial Public Class FrmPanel1
         End If
 
         ' The alert is raised only when the SoundIfMonster option is on, but it is cleared
-        ' whenever the condition fails. So when the condition holds and the option is off, IsBusy
-        ' keeps whatever value it already had.
+        ' whenever the condition fails. So when the condition holds and the option is off,
+        ' IsMonsterDrawPending keeps whatever value it already had.
         If MatchingTiles.Count > 3 AndAlso SecondaryTiles.Count > 1 Then
             If My.Settings.SoundIfMonster Then
-                LookupTables.IsBusy = True
+                LookupTables.IsMonsterDrawPending = True
             End If
         Else
-            LookupTables.IsBusy = False
+            LookupTables.IsMonsterDrawPending = False
         End If
 
     End Sub

@@ -113,7 +113,7 @@ Partial Public Class FrmPanel1
         Return result
     End Function
     ''' <summary>
-    ''' Counts the entries of LookupTables.StringTable still left after the collected and matched
+    ''' Counts the entries of LookupTables.Deck still left after the collected and matched
     ''' codes are removed. It then maps that count through a step table and colors the percentage
     ''' against threshold.
     ''' </summary>
@@ -130,7 +130,7 @@ Partial Public Class FrmPanel1
             Dim hits As Integer = Nothing
             Dim matchSuffix As String = String.Empty
             GetOddsCalcLabel.Text = String.Empty
-            remaining = New List(Of String)(LookupTables.StringTable)
+            remaining = New List(Of String)(LookupTables.Deck)
             ' List.Remove drops only the first occurrence, so each collected code removes one
             ' copy.
             For Each code As String In CollectedCodes : remaining.Remove(code) : Next
@@ -225,8 +225,8 @@ Partial Public Class FrmPanel1
             If hits > 24 Then hits = 24
             ' Any other code count leaves stepValue at 0.
             Select Case CollectedCodes.Count
-                Case 3, 4, 5 : stepValue = LookupTables.StepValuesA(hits)
-                Case 6 : stepValue = LookupTables.StepValuesB(hits)
+                Case 3, 4, 5 : stepValue = LookupTables.TwoCardOdds(hits)
+                Case 6 : stepValue = LookupTables.OneCardOdds(hits)
             End Select
             If hits > 0 Then
                 ' Removes the first character, where the first appended section's separator

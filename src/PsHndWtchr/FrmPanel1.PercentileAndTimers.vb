@@ -452,7 +452,7 @@ Partial Public Class FrmPanel1
     ''' restarted.
     ''' </summary>
     Private Sub OnRefreshElapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs)
-        If Not LookupTables.IsActive Then
+        If Not LookupTables.IsOddsLoaded Then
             Return
         End If
         ' The pot timer is stopped while the panels are shown and the capture runs, and it is

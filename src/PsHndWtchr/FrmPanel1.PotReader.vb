@@ -31,10 +31,10 @@ Partial Public Class FrmPanel1
             Select Case Me.CaptureWidth
                 Case 615 To 865
                 Case Else
-                    ' IsDirty makes the notice appear once rather than on every capture. It is set
-                    ' before the modal dialog opens.
-                    If Not LookupTables.IsDirty Then
-                        LookupTables.IsDirty = True
+                    ' IsSizeNoticeShown makes the notice appear once rather than on every capture.
+                    ' It is set before the modal dialog opens.
+                    If Not LookupTables.IsSizeNoticeShown Then
+                        LookupTables.IsSizeNoticeShown = True
                         My.Forms.FrmTxtError.Error_List_Figure.Image = SystemIcons.Information.ToBitmap
                         My.Forms.FrmTxtError.Error_List_Txt.Text = Messages.GetText24() & Me.CaptureWidth
                         My.Forms.FrmTxtError.ShowDialog()
@@ -58,13 +58,13 @@ Partial Public Class FrmPanel1
                     Return
                 End If
                 Dim cutWidth, cutHeight As Integer
-                If LookupTables.ProfileName.Contains(StringTable.ly(-2064312777)) Then
+                If LookupTables.TableTheme.Contains(StringTable.ly(-2064312777)) Then
                     cutWidth = 84
                     cutHeight = 19
-                ElseIf LookupTables.ProfileName.Contains(StringTable.ly(-2064312794)) Then
+                ElseIf LookupTables.TableTheme.Contains(StringTable.ly(-2064312794)) Then
                     cutWidth = 74
                     cutHeight = 17
-                ElseIf LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
+                ElseIf LookupTables.TableTheme.Contains(StringTable.ly(-2064312816)) Then
                     cutWidth = 84
                     cutHeight = 19
                 Else
@@ -74,7 +74,7 @@ Partial Public Class FrmPanel1
 
                 ' Clone throws if the rectangle extends beyond the capture. The outer Catch then
                 ' ends the call without any log entry.
-                Using bmp2 As Bitmap = bmp.Clone(New System.Drawing.RectangleF(CType(LookupTables.LastPosition.X * scaleX, Integer), CType(LookupTables.LastPosition.Y * scaleY, Integer), cutWidth, cutHeight), System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+                Using bmp2 As Bitmap = bmp.Clone(New System.Drawing.RectangleF(CType(LookupTables.PotFieldLocation.X * scaleX, Integer), CType(LookupTables.PotFieldLocation.Y * scaleY, Integer), cutWidth, cutHeight), System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                     If bmp2 IsNot Nothing Then
                         Me.WriteAsciiFrame(bmp2, e)
                         Return
@@ -103,7 +103,7 @@ Partial Public Class FrmPanel1
             Dim lines(e.Height - 1) As String
             Dim intbytesperpixel = -1
             Dim intnumofstars = 0
-            If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
+            If LookupTables.TableTheme.Contains(StringTable.ly(-2064312816)) Then
                 For y = 0 To e.Height - 1
                     sb.Clear()
                     For x = 0 To e.Width - 1
@@ -189,7 +189,7 @@ Partial Public Class FrmPanel1
                 sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
                 sw.WriteLine(StringTable.ly(-2064302960) & My.Application.Info.Version.ToString)
                 sw.WriteLine(StringTable.ly(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.ly(-2064302961) & AppStateModule.CounterC & StringTable.ly(-2064311688) & AppStateModule.CounterD & StringTable.ly(-2064311688) & AppStateModule.CounterE & StringTable.ly(-2064311699) & ex.Message.ToString)
+                sw.WriteLine(StringTable.ly(-2064302961) & AppStateModule.LastStep & StringTable.ly(-2064311688) & AppStateModule.LastRoutine & StringTable.ly(-2064311688) & AppStateModule.SubSystemState & StringTable.ly(-2064311699) & ex.Message.ToString)
             End Using
             Return False
         End Try
@@ -215,13 +215,13 @@ Partial Public Class FrmPanel1
         Dim strPrice As String = Nothing
         Select Case Me.CaptureWidth
             Case 615 To 728
-                If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
+                If LookupTables.TableTheme.Contains(StringTable.ly(-2064312816)) Then
                     strPrice = ParseTokensSecondary(strPriceArea)
                 Else
                     strPrice = ParseTokensPrimary(strPriceArea)
                 End If
             Case 729 To 865
-                If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
+                If LookupTables.TableTheme.Contains(StringTable.ly(-2064312816)) Then
                     strPrice = DecodeSegmentsB(strPriceArea)
                 Else
                     strPrice = DecodeSegmentsA(strPriceArea)
@@ -245,9 +245,9 @@ Partial Public Class FrmPanel1
         ' Any remaining unknown marker makes the reading count as failed, so the amount is zeroed
         ' and the raw text logged.
         If Not strPrice.Contains(StringTable.ly(-2064315733)) Then
-            ' Depending on ProfilePath, one of the two narrow marks is removed. In the second case
+            ' Depending on DecimalMark, one of the two narrow marks is removed. In the second case
             ' commas also become dots, because parsing below uses the invariant culture.
-            Select Case LookupTables.ProfilePath
+            Select Case LookupTables.DecimalMark
                 Case StringTable.ly(-2064312555)
                     strPrice = strPrice.Replace(StringTable.ly(-2064311718), String.Empty)
                 Case StringTable.ly(-2064311718)
@@ -271,7 +271,7 @@ Partial Public Class FrmPanel1
                 Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
                     sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
                     sw.WriteLine(StringTable.ly(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
-                    sw.WriteLine(StringTable.ly(-2064303020) & LookupTables.ProfileName & StringTable.ly(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.X.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.Y.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064303063) & strPrice)
+                    sw.WriteLine(StringTable.ly(-2064303020) & LookupTables.TableTheme & StringTable.ly(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.PotFieldLocation.X.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.PotFieldLocation.Y.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064303063) & strPrice)
                 End Using
             End If
         Else
@@ -280,7 +280,7 @@ Partial Public Class FrmPanel1
             Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
                 sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
                 sw.WriteLine(StringTable.ly(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.ly(-2064303020) & LookupTables.ProfileName & StringTable.ly(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.X.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.LastPosition.Y.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064303063) & strPrice)
+                sw.WriteLine(StringTable.ly(-2064303020) & LookupTables.TableTheme & StringTable.ly(-2064303043) & Me.CaptureWidth.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.PotFieldLocation.X.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064318229) & LookupTables.PotFieldLocation.Y.ToString(CultureInfo.CurrentCulture) & StringTable.ly(-2064303063) & strPrice)
             End Using
         End If
         ' Whole numbers and values of 1000 or more use one format; fractions below 1000 use the
@@ -309,7 +309,7 @@ Partial Public Class FrmPanel1
     End Sub
 
     Private Shared Function FindFieldRows(ByVal e As String()) As String()
-        If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
+        If LookupTables.TableTheme.Contains(StringTable.ly(-2064312816)) Then
             For i = 0 To e.Length - 4
                 If e(i).Contains(StringTable.ly(-2064303094)) AndAlso e(i + 1).Contains(StringTable.ly(-2064303094)) Then
                     Dim startpos = e(i).IndexOf(StringTable.ly(-2064303094), StringComparison.Ordinal)
@@ -482,7 +482,7 @@ Partial Public Class FrmPanel1
         Return strPrice
     End Function
     Private Shared Function FindFieldRowsAlt(ByVal e As String()) As String()
-        If LookupTables.ProfileName.Contains(StringTable.ly(-2064312816)) Then
+        If LookupTables.TableTheme.Contains(StringTable.ly(-2064312816)) Then
             For i = 0 To e.Length - 4
                 If e(i).Contains(StringTable.ly(-2064302082)) AndAlso e(i + 1).Contains(StringTable.ly(-2064303823)) Then
                     Dim startpos = e(i).IndexOf(StringTable.ly(-2064302082), StringComparison.Ordinal)

@@ -27,7 +27,7 @@ Partial Public Class FrmPanel1
             Visible = False
 
             LookupTables.Level -= 1
-            If AlertRaised Then AppStateModule.CounterB -= 1
+            If AlertRaised Then AppStateModule.RaisedAlertCount -= 1
             My.Forms.FrmMain.NotifyIcon1.Text = TextResources.GetString32() & StringTable.ly(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
             GetPositionTimer().Stop()
             GetDelayTimer().Stop()
@@ -42,7 +42,7 @@ Partial Public Class FrmPanel1
             Using sw As StreamWriter = New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
                 sw.WriteLine(StringTable.ly(-2064314684) & LogSuffix)
                 sw.WriteLine(StringTable.ly(-2064311656) & DateAndTime.Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.ly(-2064314732) & AppStateModule.CounterC & StringTable.ly(-2064311688) & AppStateModule.CounterD & StringTable.ly(-2064311688) & AppStateModule.CounterE & StringTable.ly(-2064311696) & LookupTables.Level & StringTable.ly(-2064311699) & ex.Message.ToString())
+                sw.WriteLine(StringTable.ly(-2064314732) & AppStateModule.LastStep & StringTable.ly(-2064311688) & AppStateModule.LastRoutine & StringTable.ly(-2064311688) & AppStateModule.SubSystemState & StringTable.ly(-2064311696) & LookupTables.Level & StringTable.ly(-2064311699) & ex.Message.ToString())
             End Using
             Return
         Finally
@@ -102,7 +102,7 @@ Partial Public Class FrmPanel1
         UpdateOddsFromText(False)
         _potAmount = (_panelState.Right - _panelState.Left) / 800
         UpdateWindowSize()
-        If LookupTables.Level > LookupTables.Phase Then LookupTables.Phase = LookupTables.Level
+        If LookupTables.Level > LookupTables.MostOpenPanels Then LookupTables.MostOpenPanels = LookupTables.Level
         StartSeat = 1
         SeatTwo = 2
         SeatThree = 2
@@ -180,8 +180,8 @@ Partial Public Class FrmPanel1
                 Case 0, 615 To 865
 
                 Case Else
-                    If Not LookupTables.IsDirty Then
-                        LookupTables.IsDirty = True
+                    If Not LookupTables.IsSizeNoticeShown Then
+                        LookupTables.IsSizeNoticeShown = True
                         My.Forms.FrmTxtError.Error_List_Figure.Image = SystemIcons.Information.ToBitmap()
                         My.Forms.FrmTxtError.Error_List_Txt.Text = Messages.GetText24() & CaptureWidth
                         My.Forms.FrmTxtError.ShowDialog()

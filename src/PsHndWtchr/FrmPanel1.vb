@@ -14,7 +14,7 @@ Partial Public Class FrmPanel1
         ' ProgramConnection sets the table's handle just before it shows the panel.
         WindowHandle = AppStateModule.WindowHandle
         LogSuffix = Numero()
-        _buzzSoundPath = Application.StartupPath & SBySign & "Sounds" & SBySign & "buzz.wav"
+        _buzzSoundPath = Application.StartupPath & PathSeparator & "Sounds" & PathSeparator & "buzz.wav"
         CollectedCodes = New List(Of String)
         MatchingTiles = New List(Of String)
         SecondaryTiles = New List(Of String)
@@ -65,7 +65,7 @@ Partial Public Class FrmPanel1
                     Loop
                     If CollectedCodes.Count >= 5 Then
                         RefreshDisplay()
-                        If LookupTables.IsActive Then CaptureRegion(0)
+                        If LookupTables.IsOddsLoaded Then CaptureRegion(0)
                     End If
                 Case "CALL"
                     ScoreB = Double.Parse(fields(1), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -77,10 +77,10 @@ Partial Public Class FrmPanel1
     ''' A new hand: counts it, stops a buzz that is playing, and clears the cards and the display.
     ''' </summary>
     Private Sub StartHand()
-        AppStateModule.RetryCount += 1
+        AppStateModule.HandCount += 1
         PendingFlag = True
         ArmedFlag = False
-        If AlertRaised Then AppStateModule.CounterB -= 1
+        If AlertRaised Then AppStateModule.RaisedAlertCount -= 1
         AlertRaised = False
         CollectedCodes.Clear()
         ScoreB = 0
@@ -240,9 +240,9 @@ Partial Public Class FrmPanel1
     ''' Buzzes once for each alert: a starting hand that armed it, or a monster draw.
     ''' </summary>
     Private Sub OnSoundElapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs)
-        If AlertRaised OrElse Not (ArmedFlag OrElse LookupTables.IsBusy) OrElse GetSoundWorker().IsBusy Then Return
+        If AlertRaised OrElse Not (ArmedFlag OrElse LookupTables.IsMonsterDrawPending) OrElse GetSoundWorker().IsBusy Then Return
         AlertRaised = True
-        AppStateModule.CounterB += 1
+        AppStateModule.RaisedAlertCount += 1
         PendingFlag = False
         GetSoundWorker().RunWorkerAsync()
     End Sub
