@@ -157,7 +157,7 @@ Public Class PanelTests
         AppStateModule.HandleSlots(1) = table
         AppStateModule.HandleSlots(2) = table
         Dim created As IntPtr = My.Forms.FrmPanel2.Handle
-        CallMember(GetType(FrmMain), "ProExit")
+        CallMember(GetType(FrmMain), "CloseRepeatedPanels")
         Assert.That(AppStateModule.HandleSlots(2), [Is].EqualTo(IntPtr.Zero))
         Assert.That(AppStateModule.HandleSlots(1), [Is].EqualTo(table))
     End Sub

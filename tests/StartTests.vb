@@ -150,8 +150,8 @@ Public Class StartTests
     <Test>
     Public Sub ClientLogIsForwardedAndFollowedAcrossItsRollOver()
         Dim main As FrmMain = MainForm()
-        Dim clientLog As String = CStr(GetField(main, "AppDataFolder"))
-        Dim rotatedLog As String = CStr(GetField(main, "WebSiteUrl"))
+        Dim clientLog As String = CStr(GetField(main, "ClientLog"))
+        Dim rotatedLog As String = CStr(GetField(main, "RotatedClientLog"))
         AppStateModule.HandleSlots(1) = New IntPtr(&HABCD)
         AppStateModule.WindowHandle = New IntPtr(&HABCD)
         LookupTables.Level = 1
@@ -187,7 +187,7 @@ Public Class StartTests
     <Test>
     Public Sub ExitWritesTheExitBlock()
         Dim main As FrmMain = MainForm()
-        CallMember(main, "Exit", main, New FormClosingEventArgs(CloseReason.UserClosing, False))
+        CallMember(main, "FrmMain_FormClosing", main, New FormClosingEventArgs(CloseReason.UserClosing, False))
         StringAssert.EndsWith("Bye Bye ;-)" & Environment.NewLine & "**********" & Environment.NewLine, OwnLog())
         StringAssert.Contains("Program Exit at ", OwnLog())
         main.Visible = True

@@ -119,7 +119,7 @@ Public Module TestSupport
     Public Function MainForm() As FrmMain
         Answer(GetType(FrmLogin), Sub(f) DirectCast(f, FrmLogin).BtnUnregistered.PerformClick())
         If Not MainShown Then
-            Dim clientLog As String = CStr(GetField(My.Forms.FrmMain, "AppDataFolder"))
+            Dim clientLog As String = CStr(GetField(My.Forms.FrmMain, "ClientLog"))
             Directory.CreateDirectory(Path.GetDirectoryName(clientLog.Replace("\"c, Path.DirectorySeparatorChar)))
             File.WriteAllText(clientLog, New String("#"c, 400) & vbCrLf)
             My.Forms.FrmMain.Show()

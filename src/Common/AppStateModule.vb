@@ -15,7 +15,7 @@ Friend Module AppStateModule
     ''' <summary>The folder under which the client's log, its rotated log and the odds file lie.</summary>
     Friend LocalDataPath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
 
-    ''' <summary>Client windows found by the last GetAllPaddockIDs; 0 when the client is not running.</summary>
+    ''' <summary>Client windows found by the last GetTableWindows; 0 when the client is not running.</summary>
     Friend ClientWindowCount As Integer
     ''' <summary>Panels whose alert is raised.</summary>
     Friend RaisedAlertCount As Integer
@@ -46,7 +46,7 @@ Friend Module AppStateModule
     ''' The client's table windows, top to bottom. ClientWindowCount counts all the client's
     ''' windows.
     ''' </summary>
-    Friend Function GetAllPaddockIDs() As Collection(Of IntPtr)
+    Friend Function GetTableWindows() As Collection(Of IntPtr)
         Dim tables As New Collection(Of IntPtr)
         ClientWindowCount = 0
         NativeMethods.EnumWindows(Function(hWnd As IntPtr, lParam As IntPtr)

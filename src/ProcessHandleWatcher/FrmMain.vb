@@ -10,11 +10,11 @@ Namespace ProcessHandleWatcher
 Public Class FrmMain
 
     Private ReadOnly ExitCode As Integer = A0
-    Private ReadOnly AppDataFolder As String = AppStateModule.LocalDataPath & ClientLogFile
-    Private ReadOnly WebSiteUrl As String = AppStateModule.LocalDataPath & RotatedClientLogFile
+    Private ReadOnly ClientLog As String = AppStateModule.LocalDataPath & ClientLogFile
+    Private ReadOnly RotatedClientLog As String = AppStateModule.LocalDataPath & RotatedClientLogFile
     Private LatestVersion As String
     Private sb As New StringBuilder
-    Private PsTrotPIDs As New ObjectModel.Collection(Of IntPtr)
+    Private TableHandles As New ObjectModel.Collection(Of IntPtr)
 
     ''' <summary>
     ''' FormClosed disposes the form, and this handler then ends the whole process. End stops it at
@@ -29,7 +29,7 @@ Public Class FrmMain
         Me.Dispose()
     End Sub
 
-    Private Sub [Exit](ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         Me.Visible = False
 
@@ -68,8 +68,8 @@ Public Class FrmMain
 
     Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
-        Dim PsTrotProcess As String = String.Empty
-        Dim JavaVersion As String = String.Empty
+        Dim ProcessLabel As String = String.Empty
+        Dim OsLabel As String = String.Empty
 
         Try
 
@@ -108,9 +108,9 @@ Public Class FrmMain
 
             ' The client's log must already exist. Otherwise an error is shown and the program
             ' closes before any timer starts.
-            If Not My.Computer.FileSystem.FileExists(AppDataFolder) Then
+            If Not My.Computer.FileSystem.FileExists(ClientLog) Then
                 FrmTxtError.Error_List_Figure.Image = SystemIcons.Exclamation.ToBitmap
-                FrmTxtError.Error_List_Txt.Text = EnErr & " = " & AppDataFolder & " !" & vbCrLf & vbCrLf & Messages.GetText10()
+                FrmTxtError.Error_List_Txt.Text = EnErr & " = " & ClientLog & " !" & vbCrLf & vbCrLf & Messages.GetText10()
                 FrmTxtError.ShowDialog()
                 Me.Close()
                 Exit Sub
@@ -122,14 +122,14 @@ Public Class FrmMain
                 End If
                 ' Only a label for the log header: "-x86" on a 64-bit OS, empty otherwise.
                 If Environment.Is64BitOperatingSystem Then
-                    JavaVersion = "-x86"
+                    OsLabel = "-x86"
                 Else
-                    JavaVersion = String.Empty
+                    OsLabel = String.Empty
                 End If
                 If Environment.Is64BitProcess Then
-                    PsTrotProcess = "/x64"
+                    ProcessLabel = "/x64"
                 Else
-                    PsTrotProcess = "/x86"
+                    ProcessLabel = "/x86"
                 End If
 
                 If Not My.Computer.FileSystem.FileExists(AppStateModule.ApplicationDataPath & PathLogFile) Then
@@ -137,8 +137,8 @@ Public Class FrmMain
                         LogFile.WriteLine("Application Start")
                         LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                         LogFile.WriteLine("----------")
-                        LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-                        LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & My.Settings.ShowOdds.ToString() & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
+                        LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & OsLabel & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
+                        LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & ProcessLabel & " - Shows Odds = " & My.Settings.ShowOdds.ToString() & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
                     End Using
                 Else
                     ' At 102400 bytes (100 KB) the log rolls over. The old archive is deleted and
@@ -153,16 +153,16 @@ Public Class FrmMain
                             LogFile.WriteLine("Application Start")
                             LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                             LogFile.WriteLine("----------")
-                            LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & My.Settings.ShowOdds.ToString & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
+                            LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & OsLabel & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
+                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & ProcessLabel & " - Shows Odds = " & My.Settings.ShowOdds.ToString & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
                         End Using
                     Else
                         Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                             LogFile.WriteLine("Application Start")
                             LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                             LogFile.WriteLine("----------")
-                            LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & JavaVersion & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
-                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & PsTrotProcess & " - Shows Odds = " & My.Settings.ShowOdds.ToString & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
+                            LogFile.WriteLine("Ver. : " & My.Computer.Info.OSFullName.Replace("Microsoft Windows ", String.Empty) & OsLabel & " - " & CultureInfo.CurrentCulture.ThreeLetterISOLanguageName)
+                            LogFile.WriteLine("PsHndWtchr " & My.Application.Info.Version.ToString & ProcessLabel & " - Shows Odds = " & My.Settings.ShowOdds.ToString & " - OverWrite Draws = " & My.Settings.AddDraws.ToString)
                         End Using
                     End If
                 End If
@@ -182,16 +182,16 @@ Public Class FrmMain
             If Not My.Computer.FileSystem.FileExists(AppStateModule.ApplicationDataPath & PathLogFile) Then
                 Using LogFile As IO.StreamWriter = IO.File.CreateText(AppStateModule.ApplicationDataPath & PathLogFile)
                     LogFile.WriteLine("Application Load Error")
-                    LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & JavaVersion)
-                    LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & PsTrotProcess)
+                    LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & OsLabel)
+                    LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & ProcessLabel)
                     LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                     LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                 End Using
             Else
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("Application Load Error")
-                    LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & JavaVersion)
-                    LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & PsTrotProcess)
+                    LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & OsLabel)
+                    LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & ProcessLabel)
                     LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
                     LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
                 End Using
@@ -232,8 +232,8 @@ Public Class FrmMain
 
     Private Sub ProgramConnection()
 
-        Dim PsTrotTemp As Integer, PsTrotLoop As Integer
-        Dim PsTrotFound As Boolean
+        Dim TableIndex As Integer, SlotIndex As Integer
+        Dim IsInSlot As Boolean
 
         Dim CheckSub As Integer = 0
         If CheckRunnedBefore(CheckSub, 0) = False Then
@@ -246,7 +246,7 @@ Public Class FrmMain
 
             ' The ID list is replaced on every tick, and each ID is matched against HandleSlots 1
             ' to 24. A slot holding IntPtr.Zero is free.
-            PsTrotPIDs = AppStateModule.GetAllPaddockIDs()
+            TableHandles = AppStateModule.GetTableWindows()
 
             If AppStateModule.ClientWindowCount = 0 Then
                 Exit Sub
@@ -254,18 +254,18 @@ Public Class FrmMain
 
             ' When the count equals Level there is nothing new, so the tick ends before any slot
             ' is scanned.
-            If PsTrotPIDs.Count = LookupTables.Level Then
+            If TableHandles.Count = LookupTables.Level Then
                 Exit Sub
             End If
 
             ' More expected than found, allowing RaisedAlertCount of slack, sends control to
-            ' ProExit, which closes displays whose handle repeats an earlier slot.
-            If LookupTables.Level > PsTrotPIDs.Count + AppStateModule.RaisedAlertCount Then
+            ' CloseRepeatedPanels, which closes displays whose handle repeats an earlier slot.
+            If LookupTables.Level > TableHandles.Count + AppStateModule.RaisedAlertCount Then
                 AppStateModule.LastStep = 143
-                ProExit()
+                CloseRepeatedPanels()
                 Exit Sub
             End If
-            If PsTrotPIDs.Count = 0 Then
+            If TableHandles.Count = 0 Then
                 Exit Sub
             End If
 
@@ -283,30 +283,30 @@ Public Class FrmMain
             ' When more than three new IDs are waiting, SyncTimer is stopped so that no further
             ' tick starts while this loop sleeps and shows dialogs. The Finally block starts it
             ' again.
-            If PsTrotPIDs.Count - LookupTables.Level > 3 Then
+            If TableHandles.Count - LookupTables.Level > 3 Then
                 SyncTimer.Stop()
             End If
 
-            For PsTrotTemp = 0 To PsTrotPIDs.Count - 1
+            For TableIndex = 0 To TableHandles.Count - 1
 
                 ' Free slots are skipped, and the scan stops at the first occupied slot that
                 ' already holds this ID.
-                For PsTrotLoop = 1 To 24
-                    If AppStateModule.HandleSlots(PsTrotLoop) = IntPtr.Zero Then
+                For SlotIndex = 1 To 24
+                    If AppStateModule.HandleSlots(SlotIndex) = IntPtr.Zero Then
                         Continue For
                     End If
-                    PsTrotFound = False
-                    If AppStateModule.HandleSlots(PsTrotLoop) = PsTrotPIDs(PsTrotTemp) Then
-                        PsTrotFound = True
+                    IsInSlot = False
+                    If AppStateModule.HandleSlots(SlotIndex) = TableHandles(TableIndex) Then
+                        IsInSlot = True
                         Exit For
                     End If
                 Next
 
                 AppStateModule.LastStep = 146
 
-                If PsTrotFound Then
+                If IsInSlot Then
                 Else
-                    AppStateModule.WindowHandle = PsTrotPIDs(PsTrotTemp)
+                    AppStateModule.WindowHandle = TableHandles(TableIndex)
                     If AppStateModule.IsTrialExpired = False Then
                         Select Case LookupTables.Level
                             Case ExitSubSystem, RaceEndSubSystem
@@ -335,12 +335,12 @@ Public Class FrmMain
 
                     ' An unmatched ID goes into the first free slot, and that slot's display is
                     ' shown. With all 24 slots taken nothing is shown, because this loop never
-                    ' passes 25 to ShowMyPadocks.
+                    ' passes 25 to ShowPanel.
                     For TempLoop = 1 To 24
                         If AppStateModule.HandleSlots(TempLoop) = IntPtr.Zero Then
-                            AppStateModule.HandleSlots(TempLoop) = PsTrotPIDs(PsTrotTemp)
+                            AppStateModule.HandleSlots(TempLoop) = TableHandles(TableIndex)
                             AppStateModule.LastStep = 148
-                            ShowMyPadocks(TempLoop)
+                            ShowPanel(TempLoop)
                             Exit For
                         End If
                     Next
@@ -382,7 +382,7 @@ Public Class FrmMain
 
     End Sub
 
-    Private Shared Sub ProExit()
+    Private Shared Sub CloseRepeatedPanels()
 
         ' Only a later slot that repeats an earlier slot's handle has its display closed, so slot
         ' 1 is never closed here. The slot entry itself is not cleared in this method.
@@ -448,12 +448,12 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Slot N maps to FrmHndN. Case 25 shows a notice, and the Static flag limits it to once per
+    ''' Slot N maps to FrmPanelN. Case 25 shows a notice, and the Static flag limits it to once per
     ''' process.
     ''' </summary>
-    Private Sub ShowMyPadocks(ByVal PadockNumber As Integer)
-        Static IsStopAdded As Boolean
-        Select Case PadockNumber
+    Private Sub ShowPanel(ByVal SlotNumber As Integer)
+        Static IsFullNoticeShown As Boolean
+        Select Case SlotNumber
             Case 1
                 FrmPanel1.Show()
             Case 2
@@ -504,8 +504,8 @@ Public Class FrmMain
                 FrmPanel24.Show()
             Case 25
 
-                If IsStopAdded = False Then
-                    IsStopAdded = True
+                If IsFullNoticeShown = False Then
+                    IsFullNoticeShown = True
                     FrmTxtError.Error_List_Figure.Image = SystemIcons.Information.ToBitmap
                     FrmTxtError.Error_List_Txt.Text = Messages.GetText12()
                     FrmTxtError.ShowDialog()
@@ -535,11 +535,11 @@ Public Class FrmMain
     End Function
 
     ''' <summary>
-    ''' Although named SessionExit, this handles the Register item. The dialog is shown only when it
-    ''' is not already visible, and the menu items are re-enabled after it closes.
+    ''' The dialog is shown only when it is not already visible, and the menu items are re-enabled
+    ''' after it closes.
     ''' </summary>
-    Private Sub SessionExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RegisterToolStripMenuItem.Click
-        SessionExit()
+    Private Sub RegisterToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RegisterToolStripMenuItem.Click
+        DisableMenuItems()
         If Not FrmSessionPassword.Visible Then
             FrmSessionPassword.ShowDialog()
             FrmSessionPassword.Dispose()
@@ -548,7 +548,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub InfoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InfoToolStripMenuItem.Click
-        SessionExit()
+        DisableMenuItems()
         If Not FrmTxtInfo.Visible Then
             FrmTxtInfo.Show()
         End If
@@ -625,7 +625,8 @@ Public Class FrmMain
         ' well.
         If LatestVersion <> Nothing Then
             ' Both versions must be whole numbers once VersionSeparator is removed from
-            ' ProductVersion and the reply is trimmed. CInt throws otherwise, and this handler has no Try.
+            ' ProductVersion and the reply is trimmed. CInt throws otherwise, and this handler
+            ' has no Try.
             Dim myCurrentAppVer As Integer = CInt(Application.ProductVersion.Replace(VersionSeparator, String.Empty))
             Dim myLatestAppVer As Integer = CInt(LatestVersion.Trim)
             If myLatestAppVer > myCurrentAppVer Then
@@ -644,7 +645,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub OptionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsToolStripMenuItem.Click
-        SessionExit()
+        DisableMenuItems()
         FrmOpzioni.Show()
     End Sub
 
@@ -654,7 +655,7 @@ Public Class FrmMain
 
         ' Static, so this is set once, on the first tick, to the log's length at that moment. Text
         ' already in the log then is never forwarded; only text added later reaches the displays.
-        Static FileLenght As Long = My.Computer.FileSystem.GetFileInfo(AppDataFolder).Length
+        Static ForwardedLength As Long = My.Computer.FileSystem.GetFileInfo(ClientLog).Length
 
         ' While Level is 0 no log text is read, and the offset stays where it was.
         If LookupTables.Level = 0 Then
@@ -672,30 +673,30 @@ Public Class FrmMain
                 Try
                     AppStateModule.LastStep = 431
                     ' The client keeps writing the log, so it is opened read-only with ReadWrite
-                    ' sharing. FileLenght is the byte offset already forwarded, and only the text
-                    ' past it is read.
-                    myFileStream = New IO.FileStream(AppDataFolder, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                    ' sharing. ForwardedLength is the byte offset already forwarded, and only the
+                    ' text past it is read.
+                    myFileStream = New IO.FileStream(ClientLog, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                     myLength = myFileStream.Length
-                    If myLength > FileLenght Then
-                        myFileStream.Seek(FileLenght, IO.SeekOrigin.Begin)
+                    If myLength > ForwardedLength Then
+                        myFileStream.Seek(ForwardedLength, IO.SeekOrigin.Begin)
                     Else
                         ' Same length means nothing new, so the tick ends without touching the
                         ' displays.
-                        If myLength = FileLenght Then
+                        If myLength = ForwardedLength Then
                             Exit Sub
                         End If
                         ' Three 100 ms sleeps on the UI thread, about 300 ms in all, before the
-                        ' file at WebSiteUrl is checked.
+                        ' file at RotatedClientLog is checked.
                         For ByteCounter = 1 To 3
                             Thread.Sleep(100)
                         Next
-                        If IO.File.Exists(WebSiteUrl) Then
+                        If IO.File.Exists(RotatedClientLog) Then
                             AppStateModule.LastStep = 432
                             Dim ArcStream As IO.FileStream = Nothing
                             Try
-                                ArcStream = New IO.FileStream(WebSiteUrl, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-                                If ArcStream.Length > FileLenght Then
-                                    ArcStream.Seek(FileLenght, IO.SeekOrigin.Begin)
+                                ArcStream = New IO.FileStream(RotatedClientLog, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+                                If ArcStream.Length > ForwardedLength Then
+                                    ArcStream.Seek(ForwardedLength, IO.SeekOrigin.Begin)
                                     Using mySR As New IO.StreamReader(ArcStream)
                                         ' The reader now owns and disposes the stream, so the
                                         ' local is cleared to keep the Finally from disposing it a
@@ -710,12 +711,12 @@ Public Class FrmMain
                                 End If
                             End Try
                             ' Rewinds to the start of the new log so all of it is read after the
-                            ' tail of the file at WebSiteUrl.
-                            FileLenght = 0
+                            ' tail of the file at RotatedClientLog.
+                            ForwardedLength = 0
                             myFileStream.Seek(0, IO.SeekOrigin.Begin)
                         Else
-                            ' The log shrank but there is no file at WebSiteUrl, so the offset is
-                            ' kept and the same check runs on the next tick.
+                            ' The log shrank but there is no file at RotatedClientLog, so the offset
+                            ' is kept and the same check runs on the next tick.
                             Exit Sub
                         End If
                     End If
@@ -753,19 +754,19 @@ Public Class FrmMain
 
         ' The offset moves only after a read succeeds, so a failed tick reads the same range again
         ' next time.
-        FileLenght = myLength
+        ForwardedLength = myLength
         AppStateModule.LastStep = 439
         If sb.Length = 0 Then
             Exit Sub
         End If
-        SendToPaddocks(sb.ToString)
+        SendToPanels(sb.ToString)
 
     End Sub
 
     ''' <summary>
     ''' Every occupied slot gets the same text, in slot order 1 to 24.
     ''' </summary>
-    Private Shared Sub SendToPaddocks(ByVal LogText As String)
+    Private Shared Sub SendToPanels(ByVal LogText As String)
         If AppStateModule.HandleSlots(1) <> IntPtr.Zero Then
             FrmPanel1.AddLogText(LogText)
         End If
@@ -879,7 +880,7 @@ Public Class FrmMain
     ''' The button hides the form instead of closing it, so the tray icon and the timers keep
     ''' running.
     ''' </summary>
-    Private Sub HasClosedCorrectly(ByVal sender As Object, ByVal e As EventArgs) Handles HelpButton.Click
+    Private Sub HideMainForm(ByVal sender As Object, ByVal e As EventArgs) Handles HelpButton.Click
         WindowState = FormWindowState.Minimized
         Me.Visible = False
     End Sub
@@ -888,7 +889,7 @@ Public Class FrmMain
     ''' Indices 0, 4 and 7 are Register, Info and Options in the designer order of
     ''' ContextMenuStrip1. Reordering the menu changes which items these refer to.
     ''' </summary>
-    Private Sub SessionExit()
+    Private Sub DisableMenuItems()
         For ItemNumber As Integer = 0 To ContextMenuStrip1.Items.Count - 1
             Select Case ItemNumber
                 Case 0, 4, 7
@@ -907,7 +908,8 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Re-enables the same three items that SessionExit disables. The two lists must stay the same.
+    ''' Re-enables the same three items that DisableMenuItems disables. The two lists must stay the
+    ''' same.
     ''' </summary>
     Friend Sub EnableMenuItems()
         For ItemNumber As Integer = 0 To ContextMenuStrip1.Items.Count - 1
