@@ -16,41 +16,37 @@ Friend NotInheritable Class KeyPair(Of T0, T1)
 
     Public Overloads Function Equals(ByVal other As KeyPair(Of T0, T1)) As Boolean _
         Implements IEquatable(Of KeyPair(Of T0, T1)).Equals
-        Dim result As Boolean = True
-
         If (other Is Nothing) Then Return False
 
-        Dim otherKey As KeyPair(Of T0, T1) = other
         ' Two null parts in the same slot count as equal; null against non-null is unequal.
         If (Me._key0 Is Nothing) Then
-            If (otherKey._key0 IsNot Nothing) Then Return False
-        ElseIf (otherKey._key0 Is Nothing) Then
+            If (other._key0 IsNot Nothing) Then Return False
+        ElseIf (other._key0 Is Nothing) Then
             Return False
         End If
 
 
         ' Non-null parts use their own Equals, so the part types decide equality.
         If ((Me._key0 IsNot Nothing) AndAlso
-                (otherKey._key0 IsNot Nothing) AndAlso
-                Not Me._key0.Equals(otherKey._key0)) Then
+                (other._key0 IsNot Nothing) AndAlso
+                Not Me._key0.Equals(other._key0)) Then
             Return False
         End If
 
 
         If (Me._key1 Is Nothing) Then
-            If (otherKey._key1 IsNot Nothing) Then Return False
-        ElseIf (otherKey._key1 Is Nothing) Then
+            If (other._key1 IsNot Nothing) Then Return False
+        ElseIf (other._key1 Is Nothing) Then
             Return False
         End If
 
         If ((Me._key1 IsNot Nothing) AndAlso
-                (otherKey._key1 IsNot Nothing) AndAlso
-                Not Me._key1.Equals(otherKey._key1)) Then
+                (other._key1 IsNot Nothing) AndAlso
+                Not Me._key1.Equals(other._key1)) Then
             Return False
         End If
 
-        otherKey = Nothing
-        Return result
+        Return True
     End Function
 
     Public Overrides Function Equals(ByVal obj As Object) As Boolean

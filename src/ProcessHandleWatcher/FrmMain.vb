@@ -847,8 +847,7 @@ Public Class FrmMain
         If e.Button = MouseButtons.Right Then
             Exit Sub
         End If
-        Dim IsShown As Boolean = FrmStats.Visible
-        If Not IsShown Then
+        If Not FrmStats.Visible Then
             FrmStats.Show()
         Else
             FrmStats.Timer1.Stop()

@@ -44,7 +44,7 @@ Public Class FrmStats
     Private Sub FrmStats_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The difference is taken before layout so the label texts below all come from one reading
         ' of Now.
-        Dim ten As TimeSpan = Now.Subtract(AppStateModule.StartTime)
+        Dim uptime As TimeSpan = Now.Subtract(AppStateModule.StartTime)
         ' A negative saved coordinate on either axis means no usable position, so the form is
         ' centred instead.
         If My.Settings.StatsX < 0 OrElse My.Settings.StatsY < 0 Then
@@ -55,7 +55,7 @@ Public Class FrmStats
         End If
         ' Only hours, minutes and whole seconds are kept, so days and fractions are dropped. For
         ' example, 1 day 2:03:04.7 shows as 02:03:04.
-        Dim elapsed As New TimeSpan(ten.Hours, ten.Minutes, ten.Seconds)
+        Dim elapsed As New TimeSpan(uptime.Hours, uptime.Minutes, uptime.Seconds)
         lblTime.Text = TextResources.GetString11() & Space(2) & elapsed.ToString
         lblHands.Text = TextResources.GetString11() & Space(2) & AppStateModule.HandCount.ToString("F0", CultureInfo.CurrentCulture)
         lblStart.Text = TextResources.GetString11() & Space(2) & AppStateModule.StartTime.ToString(CultureInfo.CurrentCulture)

@@ -204,8 +204,7 @@ Namespace PsHndWtchr
             End If
             ' GetObject returns Nothing for an unknown name, and DirectCast passes Nothing
             ' through. So a missing image does not throw here; the picture is just left empty.
-            Dim image1 As Image = DirectCast(ImageResources.GetResourceManager().GetObject(rank), Bitmap)
-            Return image1
+            Return DirectCast(ImageResources.GetResourceManager().GetObject(rank), Bitmap)
 
         End Function
     End Class
