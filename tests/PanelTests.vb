@@ -62,7 +62,7 @@ Public Class PanelTests
         Dim panel As FrmPanel1 = NewPanel(&HABCD)
         Feed(panel, "TABLE 00001234 NEWHAND", "table 0000abcd CALL 2.50", "TABLE 0000ABCDNEWHAND")
         Assert.That(AppStateModule.HandCount, [Is].EqualTo(0))
-        Assert.That(GetField(panel, "ScoreB"), [Is].EqualTo(2.5))
+        Assert.That(GetField(panel, "CallAmount"), [Is].EqualTo(2.5))
     End Sub
 
     <TestCase("14c 13k", "14p 07t 02c", "", "", "cz|14| top")>
@@ -117,7 +117,7 @@ Public Class PanelTests
                 painter.FillRectangle(Brushes.Black, 2, 2, 4, 8)
             End Using
             Assert.That(CallMember(panel, "WriteAsciiFrame", frame, 0), [Is].True)
-            Assert.That(GetField(panel, "ParsedValue"), [Is].EqualTo(-10))
+            Assert.That(GetField(panel, "PotAmount"), [Is].EqualTo(-10))
             Assert.That(CallMember(GetType(FrmPanel1), "ReadCardCorner", frame), [Is].EqualTo("00" & StringTable.ly(-2064315507)))
         End Using
         Dim columns As String() = {"   ", "***", "***", "***", "***", "   ", "***", "***", "   "}

@@ -8,7 +8,7 @@ Partial Public Class FrmPanel1
 
     Private ReadOnly _buzzSoundPath As String
     Private ReadOnly WindowHandle As IntPtr
-    Private PendingFlag As Boolean
+    Private IsBuzzStopped As Boolean
     Private TimerTicks As Integer
 
     ''' <summary>
@@ -435,7 +435,7 @@ Partial Public Class FrmPanel1
         For i As Integer = 1 To My.Settings.SuperBuzzs
             ' The flag is read only between plays. Setting it stops the loop after the sound that
             ' is currently playing has finished, not in the middle of one.
-            If PendingFlag Then
+            If IsBuzzStopped Then
                 Exit For
             End If
 

@@ -12,7 +12,7 @@ Partial Public Class FrmPanel1
     Inherits Form
 
     Private CollectedCodes As List(Of String)
-    Private ParsedValue, ScoreB As Double
+    Private PotAmount, CallAmount As Double
     Private Sub CaptureRegion(ByVal e As Integer)
         Try
             Dim bounds As AppStateModule.IntBounds
@@ -207,9 +207,9 @@ Partial Public Class FrmPanel1
             Case Else
                 Return
         End Select
-        ' When no field is found, ParsedValue becomes -10 and all labels keep their previous text.
+        ' When no field is found, PotAmount becomes -10 and all labels keep their previous text.
         If strPriceArea Is Nothing Then
-            Me.ParsedValue = -10
+            Me.PotAmount = -10
             Return
         End If
         Dim strPrice As String = Nothing
@@ -255,18 +255,18 @@ Partial Public Class FrmPanel1
             End Select
             ' NumberStyles.Any with InvariantInfo accepts comma group separators, so "1,250"
             ' parses as 1250.
-            If Double.TryParse(strPrice, NumberStyles.Any, NumberFormatInfo.InvariantInfo, Me.ParsedValue) Then
+            If Double.TryParse(strPrice, NumberStyles.Any, NumberFormatInfo.InvariantInfo, Me.PotAmount) Then
                 If Not strPrice.Contains(StringTable.ly(-2064312555)) Then
-                    GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
+                    GetPotLabel().Text = TextResources.GetString31() & Me.PotAmount.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
                 Else
-                    If Me.ParsedValue >= 1000 Then
-                        GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
+                    If Me.PotAmount >= 1000 Then
+                        GetPotLabel().Text = TextResources.GetString31() & Me.PotAmount.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
                     Else
-                        GetPotLabel().Text = TextResources.GetString31() & Me.ParsedValue.ToString(StringTable.ly(-2064303015), CultureInfo.CurrentCulture)
+                        GetPotLabel().Text = TextResources.GetString31() & Me.PotAmount.ToString(StringTable.ly(-2064303015), CultureInfo.CurrentCulture)
                     End If
                 End If
             Else
-                Me.ParsedValue = 0
+                Me.PotAmount = 0
                 GetPotLabel().Text = TextResources.GetString31() & TextResources.GetString13()
                 Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
                     sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
@@ -275,7 +275,7 @@ Partial Public Class FrmPanel1
                 End Using
             End If
         Else
-            Me.ParsedValue = 0
+            Me.PotAmount = 0
             GetPotLabel().Text = TextResources.GetString31() & TextResources.GetString13()
             Using sw As New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
                 sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
@@ -285,23 +285,23 @@ Partial Public Class FrmPanel1
         End If
         ' Whole numbers and values of 1000 or more use one format; fractions below 1000 use the
         ' other.
-        If Me.ScoreB >= 1000 OrElse Me.ScoreB = Math.Truncate(Me.ScoreB) Then
-            GetBetLabel().Text = TextResources.GetString04() & Me.ScoreB.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
+        If Me.CallAmount >= 1000 OrElse Me.CallAmount = Math.Truncate(Me.CallAmount) Then
+            GetBetLabel().Text = TextResources.GetString04() & Me.CallAmount.ToString(StringTable.ly(-2064313169), CultureInfo.CurrentCulture)
         Else
-            GetBetLabel().Text = TextResources.GetString04() & Me.ScoreB.ToString(StringTable.ly(-2064303015), CultureInfo.CurrentCulture)
+            GetBetLabel().Text = TextResources.GetString04() & Me.CallAmount.ToString(StringTable.ly(-2064303015), CultureInfo.CurrentCulture)
         End If
-        If Me.ParsedValue <> 0 Then
-            ' Share of ScoreB in the total: ScoreB 20 and ParsedValue 80 give 20 / 100 = 0.2.
-            GetPercentLabel().Text = (Me.ScoreB / (Me.ParsedValue + Me.ScoreB)).ToString(StringTable.ly(-2064303074), CultureInfo.CurrentCulture)
+        If Me.PotAmount <> 0 Then
+            ' Share of CallAmount in the total: CallAmount 20 and PotAmount 80 give 20 / 100 = 0.2.
+            GetPercentLabel().Text = (Me.CallAmount / (Me.PotAmount + Me.CallAmount)).ToString(StringTable.ly(-2064303074), CultureInfo.CurrentCulture)
         Else
             GetPercentLabel().Text = TextResources.GetString13()
         End If
         Select Case Me.CollectedCodes.Count
             Case 3, 4, 5, 6
-                If Me.ParsedValue <> 0 Then
+                If Me.PotAmount <> 0 Then
                     ' Ratio of the two amounts in percent, 20 / 80 gives 25: UpdateDisplay compares in
                     ' percent. It is only called when CollectedCodes holds 3 to 6 entries.
-                    Me.UpdateDisplay(Me.ScoreB / Me.ParsedValue * 100)
+                    Me.UpdateDisplay(Me.CallAmount / Me.PotAmount * 100)
                 Else
                     Me.UpdateDisplay(9999)
                 End If

@@ -15,14 +15,14 @@ Partial Public Class FrmPanel1
     Private SeatThree As Integer
 
     Private AlertRaised As Boolean
-    Private _potAmount As Double
-    Private _panelState As AppStateModule.IntBounds
+    Private _tableScale As Double
+    Private _tableBounds As AppStateModule.IntBounds
     Private _originalWindowStyle As IntPtr
-    Private StoppedFlag As Boolean
+    Private IsClosingHandled As Boolean
 
 
     Private Sub HandleFormClosing(sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        If StoppedFlag Then Return
+        If IsClosingHandled Then Return
         Try
             Visible = False
 
@@ -46,11 +46,11 @@ Partial Public Class FrmPanel1
             End Using
             Return
         Finally
-            StoppedFlag = True
+            IsClosingHandled = True
         End Try
     End Sub
 
-    Private Sub HandleTick(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmPanel_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Opacity = 0
         LookupTables.Level += 1
         My.Forms.FrmMain.NotifyIcon1.Text = TextResources.GetString32() & StringTable.ly(-2064311699) & TextResources.GetString27() & LookupTables.Level.ToString(CultureInfo.CurrentCulture)
@@ -90,9 +90,9 @@ Partial Public Class FrmPanel1
 
         GetHandLabel().Text = ResourceHolder.GetStatusText()
 
-        If Not NativeMethods.GetClientRect(WindowHandle, _panelState) Then
+        If Not NativeMethods.GetClientRect(WindowHandle, _tableBounds) Then
             Thread.Sleep(10)
-            If Not NativeMethods.GetClientRect(WindowHandle, _panelState) Then
+            If Not NativeMethods.GetClientRect(WindowHandle, _tableBounds) Then
                 NativeMethods.SetWindowLong(Handle, -8, _originalWindowStyle)
                 Close()
                 Return
@@ -100,7 +100,7 @@ Partial Public Class FrmPanel1
         End If
 
         UpdateOddsFromText(False)
-        _potAmount = (_panelState.Right - _panelState.Left) / 800
+        _tableScale = (_tableBounds.Right - _tableBounds.Left) / 800
         UpdateWindowSize()
         If LookupTables.Level > LookupTables.MostOpenPanels Then LookupTables.MostOpenPanels = LookupTables.Level
         StartSeat = 1
@@ -149,7 +149,7 @@ Partial Public Class FrmPanel1
         Thread.Sleep(200)
     End Sub
 
-    Private Sub CheckOddsAndShow(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FrmPanel_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
         If Not AppStateModule.VerifyWindowHandle(WindowHandle) Then AppStateModule.VerifyWindowHandle(WindowHandle)
 

@@ -68,7 +68,7 @@ Partial Public Class FrmPanel1
                         If LookupTables.IsOddsLoaded Then CaptureRegion(0)
                     End If
                 Case "CALL"
-                    ScoreB = Double.Parse(fields(1), NumberStyles.Any, CultureInfo.InvariantCulture)
+                    CallAmount = Double.Parse(fields(1), NumberStyles.Any, CultureInfo.InvariantCulture)
             End Select
         Next
     End Sub
@@ -78,12 +78,12 @@ Partial Public Class FrmPanel1
     ''' </summary>
     Private Sub StartHand()
         AppStateModule.HandCount += 1
-        PendingFlag = True
+        IsBuzzStopped = True
         ArmedFlag = False
         If AlertRaised Then AppStateModule.RaisedAlertCount -= 1
         AlertRaised = False
         CollectedCodes.Clear()
-        ScoreB = 0
+        CallAmount = 0
         GetCard1Picture().Image = Nothing
         GetCard2Picture().Image = Nothing
         GetGroupLabel().Text = String.Empty
@@ -200,10 +200,10 @@ Partial Public Class FrmPanel1
     End Function
 
     ''' <summary>
-    ''' Scales the panel with its table: _potAmount is the table's width over 800.
+    ''' Scales the panel with its table: _tableScale is the table's width over 800.
     ''' </summary>
     Private Sub UpdateWindowSize()
-        If _potAmount > 0 Then Scale(New SizeF(CSng(_potAmount), CSng(_potAmount)))
+        If _tableScale > 0 Then Scale(New SizeF(CSng(_tableScale), CSng(_tableScale)))
     End Sub
 
     ''' <summary>
@@ -243,7 +243,7 @@ Partial Public Class FrmPanel1
         If AlertRaised OrElse Not (ArmedFlag OrElse LookupTables.IsMonsterDrawPending) OrElse GetSoundWorker().IsBusy Then Return
         AlertRaised = True
         AppStateModule.RaisedAlertCount += 1
-        PendingFlag = False
+        IsBuzzStopped = False
         GetSoundWorker().RunWorkerAsync()
     End Sub
 End Class
