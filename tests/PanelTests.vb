@@ -26,11 +26,11 @@ Public Class PanelTests
         Assert.That(DirectCast(CallMember(panel, "GetCard2Picture"), PictureBox).Image, [Is].Not.Null)
         Assert.That(Label(panel, "GroupLabel").Text, [Is].EqualTo(StringTable.ly(-2064318195)))
         Assert.That(Label(panel, "GroupLabel").BackColor, [Is].EqualTo(Color.LightCyan))
-        Assert.That(Label(panel, "HandLabel").Text, [Is].EqualTo(ResourceHolder.dv()))
+        Assert.That(Label(panel, "HandLabel").Text, [Is].EqualTo(ResourceHolder.NoPairText()))
         Assert.That(GetField(panel, "ArmedFlag"), [Is].True)
 
         Feed(panel, "TABLE 0000ABCD NEWHAND", "TABLE 0000ABCD HOLE 07c 07k")
-        Assert.That(Label(panel, "HandLabel").Text, [Is].EqualTo(ResourceHolder.da() & "7"))
+        Assert.That(Label(panel, "HandLabel").Text, [Is].EqualTo(ResourceHolder.PocketPairText() & "7"))
         Assert.That(AppStateModule.HandCount, [Is].EqualTo(2))
     End Sub
 
@@ -77,7 +77,7 @@ Public Class PanelTests
     <TestCase("14c 09c", "02c 07c 13k", "", "", "cv|14| + |dk")>
     Public Sub BoardDescribesTheMadeHandAndTheDraws(ByVal hole As String, ByVal flop As String, ByVal turn As String, ByVal river As String, ByVal expected As String)
         Dim board = {flop, turn, river}.Where(Function(cards) cards <> String.Empty).ToArray
-        Dim words = expected.Split("|"c).Select(Function(word) If(word.Length = 2 AndAlso Char.IsLetter(word(0)), CStr(CallMember(GetType(ResourceHolder), word)), word))
+        Dim words = expected.Split("|"c).Select(Function(word) If(word.Length = 2 AndAlso Char.IsLetter(word(0)), Messages.ResourceText(word), word))
         Assert.That(Label(Hand(hole, board), "HandLabel").Text, [Is].EqualTo(String.Concat(words)))
     End Sub
 
@@ -85,7 +85,7 @@ Public Class PanelTests
     Public Sub OutsAreCountedAndTheirOddsColouredAgainstPotOdds()
         Dim panel As FrmPanel1 = Hand("14c 09c", "02c 07c 13k")
         CallMember(panel, "UpdateDisplay", 25.0)
-        Assert.That(Label(panel, "OddsCalcLabel").Text, [Is].EqualTo(TextResources.GetString09() & ResourceHolder.cy()))
+        Assert.That(Label(panel, "OddsCalcLabel").Text, [Is].EqualTo(TextResources.GetString09() & ResourceHolder.FlushOutsText()))
         Assert.That(Label(panel, "OddsPercentLabel").BackColor, [Is].EqualTo(Color.GreenYellow))
         Assert.That(Label(panel, "OddsPercentLabel").Text, [Is].EqualTo((LookupTables.TwoCardOdds(9) / 100).ToString(StringTable.ly(-2064303492))))
         CallMember(panel, "UpdateDisplay", 40.0)

@@ -47,7 +47,7 @@ Public Class FrmWelcome
 
             Me.Timer1.Stop()
             Me.Button1.Enabled = True
-            Me.Button1.Text = ResourceHolder.sADD_0
+            Me.Button1.Text = ResourceHolder.WelcomeButtonText
 
         End If
 

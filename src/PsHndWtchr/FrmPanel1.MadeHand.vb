@@ -46,7 +46,7 @@ Partial Public Class FrmPanel1
             Case Is > 3 : GetColorLabel().BackColor = Color.LightSalmon
         End Select
         ' The suit count text is shown only from two upward.
-        If suitCount > 1 Then GetColorLabel().Text = suitCount.ToString(CultureInfo.CurrentCulture) & TextResources.GetString39() & ResourceHolder.dk()
+        If suitCount > 1 Then GetColorLabel().Text = suitCount.ToString(CultureInfo.CurrentCulture) & TextResources.GetString39() & ResourceHolder.FlushDrawText()
 
         Dim boardRanks As Integer() = GetBoardRanks(CollectedCodes)
         Dim flushSuit As String = String.Empty
@@ -95,19 +95,19 @@ Partial Public Class FrmPanel1
         ' trips with a pair both score 10. With seven cards, both quads and trips can be present;
         ' quads win.
         If quadRank > 0 Then
-            GetHandLabel().Text = ResourceHolder.di() & quadRank.ToString(CultureInfo.CurrentCulture)
+            GetHandLabel().Text = ResourceHolder.QuadsText() & quadRank.ToString(CultureInfo.CurrentCulture)
             If Not PanelVisibleFlag Then
                 GetHandLabel().BackColor = Color.Yellow
             End If
             CardCountA = 11
 
         ElseIf firstTrips > 0 AndAlso secondTrips > 0 Then
-            GetHandLabel().Text = ResourceHolder.dd() & firstTrips.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & secondTrips.ToString(CultureInfo.CurrentCulture)
+            GetHandLabel().Text = ResourceHolder.FullHouseText() & firstTrips.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondTrips.ToString(CultureInfo.CurrentCulture)
             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Yellow
             CardCountA = 10
 
         ElseIf firstTrips > 0 AndAlso firstPair > 0 Then
-            GetHandLabel().Text = ResourceHolder.dd() & firstTrips.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & firstPair.ToString(CultureInfo.CurrentCulture)
+            GetHandLabel().Text = ResourceHolder.FullHouseText() & firstTrips.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & firstPair.ToString(CultureInfo.CurrentCulture)
             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Yellow
             CardCountA = 10
         End If
@@ -127,7 +127,7 @@ Partial Public Class FrmPanel1
                 ' The last entry after sorting is shown as the top flush card. The rank field of
                 ' the codes therefore has to sort as text in rank order.
                 MatchingTiles.Sort()
-                GetHandLabel().Text = ResourceHolder.cx() & MatchingTiles(MatchingTiles.Count - 1).Substring(0, 2).Trim
+                GetHandLabel().Text = ResourceHolder.FlushText() & MatchingTiles(MatchingTiles.Count - 1).Substring(0, 2).Trim
                 CardCountA = 9
             End If
         End If
@@ -174,7 +174,7 @@ Partial Public Class FrmPanel1
                     Next
                     If matchCount = 5 Then
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Orange
-                        GetHandLabel().Text = ResourceHolder.dn() & topCard.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.StraightFlushText() & topCard.ToString(CultureInfo.CurrentCulture)
                         CardCountA = 12
                         Exit For
                     End If
@@ -183,7 +183,7 @@ Partial Public Class FrmPanel1
             Else
                 ' TargetValues must hold at least one entry whenever the straight length is five
                 ' or more.
-                GetHandLabel().Text = ResourceHolder.dm() & TargetValues(0).ToString(CultureInfo.CurrentCulture)
+                GetHandLabel().Text = ResourceHolder.StraightText() & TargetValues(0).ToString(CultureInfo.CurrentCulture)
                 CardCountA = 8
 
                 If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Khaki
@@ -216,27 +216,27 @@ Partial Public Class FrmPanel1
                     ' 6. Trips lying wholly on the board score 1, or 2 when a hole card is 14 and
                     ' the panel flag is off.
                     If holeRanks(0) = firstTrips AndAlso holeRanks(1) = firstTrips Then
-                        GetHandLabel().Text = ResourceHolder.ds() & firstTrips.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.SetText() & firstTrips.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Khaki
                         CardCountA = 7
 
                     ElseIf holeRanks(0) = firstTrips Then
-                        GetHandLabel().Text = ResourceHolder.dr() & firstTrips.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.TripsText() & firstTrips.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                         CardCountA = 6
 
                     ElseIf holeRanks(1) = firstTrips Then
-                        GetHandLabel().Text = ResourceHolder.dr() & firstTrips.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.TripsText() & firstTrips.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                         CardCountA = 6
 
                     ElseIf My.Settings.Brackets Then
                         ' With Brackets on, a rank that no hole card holds is wrapped in
                         ' GetString28/GetString07 text, and the label colour is left as it was.
-                        GetHandLabel().Text = ResourceHolder.dq() & TextResources.GetString28() & firstTrips.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
+                        GetHandLabel().Text = ResourceHolder.BoardTripsText() & TextResources.GetString28() & firstTrips.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                         CardCountA = 1
                     Else
-                        GetHandLabel().Text = ResourceHolder.dq() & firstTrips.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.BoardTripsText() & firstTrips.ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                         If Not PanelVisibleFlag Then
                             If holeRanks(0) = 14 OrElse holeRanks(1) = 14 Then
@@ -248,34 +248,34 @@ Partial Public Class FrmPanel1
                 ElseIf firstPair > 0 AndAlso secondPair > 0 Then
                     ' Two pair scores 5 when each pair uses a hole card and 4 when only one does.
                     If (holeRanks(1) = firstPair AndAlso holeRanks(0) = secondPair) OrElse (holeRanks(1) = secondPair AndAlso holeRanks(0) = firstPair) Then
-                        GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                         CardCountA = 5
 
                     ElseIf holeRanks(1) = firstPair OrElse holeRanks(0) = firstPair Then
                         If My.Settings.Brackets Then
-                            GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & TextResources.GetString28() & secondPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
+                            GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & TextResources.GetString28() & secondPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                         Else
-                            GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
+                            GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                         End If
                         CardCountA = 4
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
 
                     ElseIf holeRanks(1) = secondPair OrElse holeRanks(0) = secondPair Then
                         If My.Settings.Brackets Then
-                            GetHandLabel().Text = ResourceHolder.db() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07() & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
+                            GetHandLabel().Text = ResourceHolder.TwoPairText() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07() & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                         Else
-                            GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
+                            GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                         End If
                         CardCountA = 4
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
 
                     ElseIf holeRanks(1) <> firstPair AndAlso holeRanks(1) <> secondPair AndAlso (Not holeRanks(0) = firstPair And Not holeRanks(0) = secondPair) Then
                         If My.Settings.Brackets Then
-                            GetHandLabel().Text = ResourceHolder.db() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07() & ResourceHolder.dc() & TextResources.GetString28() & secondPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
+                            GetHandLabel().Text = ResourceHolder.TwoPairText() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07() & ResourceHolder.AndText() & TextResources.GetString28() & secondPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                             CardCountA = 1
                         Else
-                            GetHandLabel().Text = ResourceHolder.db() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & secondPair.ToString(CultureInfo.CurrentCulture)
+                            GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                             CardCountA = 4
                         End If
@@ -304,16 +304,16 @@ Partial Public Class FrmPanel1
                         HighlightTiles.Add(CollectedCodes(1))
 
                         If holeRanks(0) = 14 Then
-                            GetHandLabel().Text = ResourceHolder.dh() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString34()
+                            GetHandLabel().Text = ResourceHolder.OverpairText() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString34()
                             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                             CardCountA = 3
                         ElseIf holeRanks(0) > boardRanks(0) Then
-                            GetHandLabel().Text = ResourceHolder.dh() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString34()
+                            GetHandLabel().Text = ResourceHolder.OverpairText() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString34()
                             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                             CardCountA = 3
                         Else
                             If holeRanks(0) > 11 AndAlso Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
-                            GetHandLabel().Text = ResourceHolder.cz() & firstPair.ToString(CultureInfo.CurrentCulture)
+                            GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
                             CardCountA = 1
 
                             ' The hint comes from the first board rank, in index order, that the
@@ -334,7 +334,7 @@ Partial Public Class FrmPanel1
                         End If
 
                     ElseIf holeRanks(0) = firstPair Then
-                        GetHandLabel().Text = ResourceHolder.cz() & firstPair.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                         Dim pairHint As String = String.Empty
 
@@ -355,7 +355,7 @@ Partial Public Class FrmPanel1
                         pairHint = Nothing
 
                     ElseIf holeRanks(1) = firstPair Then
-                        GetHandLabel().Text = ResourceHolder.cz() & firstPair.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                         Dim pairHint As String = String.Empty
 
@@ -375,10 +375,10 @@ Partial Public Class FrmPanel1
                         pairHint = Nothing
 
                     ElseIf My.Settings.Brackets Then
-                        GetHandLabel().Text = ResourceHolder.cz() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
+                        GetHandLabel().Text = ResourceHolder.OnePairText() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                         CardCountA = 1
                     Else
-                        GetHandLabel().Text = ResourceHolder.cz() & firstPair.ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                     End If
 
@@ -387,19 +387,19 @@ Partial Public Class FrmPanel1
                     ' Otherwise the first hole card at or above boardRanks(0) is named, and
                     ' failing that, boardRanks(0) itself.
                     If holeRanks(0) > boardRanks(0) AndAlso holeRanks(1) > boardRanks(0) Then
-                        GetHandLabel().Text = ResourceHolder.dg() & holeRanks(1).ToString(CultureInfo.CurrentCulture) & ResourceHolder.dc() & holeRanks(0).ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.OvercardsText() & holeRanks(1).ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & holeRanks(0).ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                     ElseIf holeRanks(1) >= boardRanks(0) Then
-                        GetHandLabel().Text = ResourceHolder.cv() & holeRanks(1).ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.HighCardText() & holeRanks(1).ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                     ElseIf holeRanks(0) >= boardRanks(0) Then
-                        GetHandLabel().Text = ResourceHolder.cv() & holeRanks(0).ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.HighCardText() & holeRanks(0).ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                     ElseIf My.Settings.Brackets Then
-                        GetHandLabel().Text = ResourceHolder.cv() & TextResources.GetString28() & boardRanks(0).ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
+                        GetHandLabel().Text = ResourceHolder.HighCardText() & TextResources.GetString28() & boardRanks(0).ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
                         CardCountA = 0
                     Else
-                        GetHandLabel().Text = ResourceHolder.cv() & boardRanks(0).ToString(CultureInfo.CurrentCulture)
+                        GetHandLabel().Text = ResourceHolder.HighCardText() & boardRanks(0).ToString(CultureInfo.CurrentCulture)
                         CardCountA = 1
                     End If
                 End If
@@ -418,14 +418,14 @@ Partial Public Class FrmPanel1
             Select Case CollectedCodes.Count
                 Case 5, 6
                     If SecondaryTiles.Count = 1 Then
-                        GetHandLabel().Text += TextResources.GetString43() & ResourceHolder.dl()
+                        GetHandLabel().Text += TextResources.GetString43() & ResourceHolder.OneWayStraightDrawText()
                     ElseIf SecondaryTiles.Count > 1 Then
                         GetHandLabel().Text += TextResources.GetString43() & TextResources.GetString02()
                     End If
                     ' Exactly four cards of the flush suit gives the flush-draw note; five or more
                     ' already scored as a flush.
                     If MatchingTiles.Count = 4 Then
-                        GetHandLabel().Text += TextResources.GetString43() & ResourceHolder.dk()
+                        GetHandLabel().Text += TextResources.GetString43() & ResourceHolder.FlushDrawText()
                     End If
             End Select
         End If

@@ -156,7 +156,7 @@ Partial Public Class FrmPanel1
                                         ' The outer Do starts a fresh scan.
                                         If firstItem.Contains(firstPrefix) Then foundFirst = True : hits += 1 : remaining.Remove(firstItem) : Exit For
                                     Next
-                                Loop While foundFirst = True : GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.dt()
+                                Loop While foundFirst = True : GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.SetOutsText()
                         End Select
                     End If
                     If SecondaryTiles.Count > 0 Then
@@ -170,7 +170,7 @@ Partial Public Class FrmPanel1
                         For Each secondaryBase In SecondaryTiles
                             remaining.Remove(secondaryBase & StringTable.ly(-2064315482)) : remaining.Remove(secondaryBase & StringTable.ly(-2064315450)) : remaining.Remove(secondaryBase & StringTable.ly(-2064315442)) : remaining.Remove(secondaryBase & StringTable.ly(-2064315499))
                         Next
-                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.dp()
+                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.StraightOutsText()
                     End If
                     If MatchingTiles.Count = 4 Then
                         ' The suffix after the first two characters is matched, so
@@ -181,7 +181,7 @@ Partial Public Class FrmPanel1
                                 foundMatch = False
                                 If matchItem.Contains(matchSuffix) Then foundMatch = True : hits += 1 : remaining.Remove(matchItem) : Exit For
                             Next
-                        Loop While foundMatch = True : GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.cy()
+                        Loop While foundMatch = True : GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.FlushOutsText()
                     End If
                     If HighlightTiles.Count = 3 Then
                         ' others holds the collected codes minus one copy of each highlight tile.
@@ -196,7 +196,7 @@ Partial Public Class FrmPanel1
                                 Next
                             Loop While foundOther = True
                         Next
-                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.de()
+                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.FullHouseOutsText()
                     ElseIf HighlightTiles.Count = 4 Then
                         headPrefix = HighlightTiles(0).Substring(0, 2)
                         lastPrefix = HighlightTiles(3).Substring(0, 2)
@@ -209,7 +209,7 @@ Partial Public Class FrmPanel1
                                 If edgeItem.Contains(lastPrefix) Then foundEdge = True : hits += 1 : remaining.Remove(edgeItem) : Exit For
                             Next
                         Loop While foundEdge = True
-                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.de()
+                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.FullHouseOutsText()
                     End If
                     ' Runs after the three-tile block above. It removes at most one item, because
                     ' there is no outer Do.
@@ -218,7 +218,7 @@ Partial Public Class FrmPanel1
                         For Each singleItem In remaining
                             If singleItem.Contains(singlePrefix) Then hits += 1 : remaining.Remove(singleItem) : Exit For
                         Next
-                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.dj()
+                        GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.QuadsOutsText()
                     End If
             End Select
             ' The cap keeps hits within 0..24, since it indexes the step tables.

@@ -133,9 +133,9 @@ Namespace PsHndWtchr
                 ' rating. That single-character split needs handStren to stay one character long.
                 Me.GetGroupLabel().Text = e.Result.ToString().Substring(1)
                 If (e.Result.ToString().StartsWith("-", StringComparison.Ordinal)) Then
-                    Me.GetHandLabel().Text = ResourceHolder.dv()
+                    Me.GetHandLabel().Text = ResourceHolder.NoPairText()
                 Else
-                    Me.GetHandLabel().Text = ResourceHolder.da() + e.Result.ToString().Substring(0, 1)
+                    Me.GetHandLabel().Text = ResourceHolder.PocketPairText() + e.Result.ToString().Substring(0, 1)
                 End If
             End If
         End Sub
