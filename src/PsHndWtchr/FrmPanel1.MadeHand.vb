@@ -6,16 +6,16 @@ Partial Public Class FrmPanel1
 
     Private PreviousValue As Integer
     Private StreakLength As Integer
-    Private MatchingTiles As List(Of String)
-    Private SecondaryTiles As List(Of String)
-    Private HighlightTiles As List(Of String)
-    Private TargetValues As List(Of Integer)
+    Private FlushCards As List(Of String)
+    Private StraightDrawRanks As List(Of String)
+    Private MadeHandCards As List(Of String)
+    Private StraightTops As List(Of Integer)
     ''' <summary>
-    ''' CardCountA holds the score RefreshDisplay gives the hand: 12 suited straight, 11 quads, 10
+    ''' HandScore holds the score RefreshDisplay gives the hand: 12 suited straight, 11 quads, 10
     ''' full house, 9 flush, 8 straight, and 0 to 7 for trips, pairs and high cards.
     ''' HighlightMatches switches on this score.
     ''' </summary>
-    Private CardCountA, HighestSuitValue, CurrentRank, LastPick, TopValue As Integer, PanelVisibleFlag As Boolean
+    Private HandScore, HighestSuitValue, CurrentRank, LastPick, TopValue As Integer, PanelVisibleFlag As Boolean
 
     ''' <summary>
     ''' Rebuilds the colour and hand labels from CollectedCodes. Indexes 0 and 1 are the hole cards
@@ -29,7 +29,7 @@ Partial Public Class FrmPanel1
         ' These are reset on every refresh so that values from the previous hand do not reach
         ' HighlightMatches.
         HighestSuitValue = 0 : CurrentRank = 0 : LastPick = 0 : TopValue = 0 : PreviousValue = 0 : StreakLength = 0
-        MatchingTiles.Clear() : SecondaryTiles.Clear() : HighlightTiles.Clear()
+        FlushCards.Clear() : StraightDrawRanks.Clear() : MadeHandCards.Clear()
 
         Dim handSummary As String = GetHandSummary(CollectedCodes)
         Dim summarySuit As String = Mid(handSummary, 7, 1)
@@ -50,7 +50,7 @@ Partial Public Class FrmPanel1
 
         Dim boardRanks As Integer() = GetBoardRanks(CollectedCodes)
         Dim flushSuit As String = String.Empty
-        CardCountA = 0
+        HandScore = 0
 
         ' Only the two hole-card ranks, parsed here, decide which made hands count as the player's
         ' own.
@@ -99,36 +99,36 @@ Partial Public Class FrmPanel1
             If Not PanelVisibleFlag Then
                 GetHandLabel().BackColor = Color.Yellow
             End If
-            CardCountA = 11
+            HandScore = 11
 
         ElseIf firstTrips > 0 AndAlso secondTrips > 0 Then
             GetHandLabel().Text = ResourceHolder.FullHouseText() & firstTrips.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondTrips.ToString(CultureInfo.CurrentCulture)
             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Yellow
-            CardCountA = 10
+            HandScore = 10
 
         ElseIf firstTrips > 0 AndAlso firstPair > 0 Then
             GetHandLabel().Text = ResourceHolder.FullHouseText() & firstTrips.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & firstPair.ToString(CultureInfo.CurrentCulture)
             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Yellow
-            CardCountA = 10
+            HandScore = 10
         End If
 
         flushSuit = Mid(GetFlushSummary(CollectedCodes), 7, 1)
 
-        ' The flush is tested only when no quads or full house set CardCountA. MatchingTiles is
+        ' The flush is tested only when no quads or full house set HandScore. FlushCards is
         ' filled only here, so the four-suited draw note and the alert below never follow those
         ' hands.
-        If CardCountA = 0 Then
+        If HandScore = 0 Then
             For i = 0 To CollectedCodes.Count - 1
-                If CollectedCodes(i).Last() = flushSuit Then MatchingTiles.Add(CollectedCodes(i))
+                If CollectedCodes(i).Last() = flushSuit Then FlushCards.Add(CollectedCodes(i))
             Next
-            Dim flushCount As Integer = MatchingTiles.Count
+            Dim flushCount As Integer = FlushCards.Count
             If flushCount > 4 Then
                 If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Yellow
                 ' The last entry after sorting is shown as the top flush card. The rank field of
                 ' the codes therefore has to sort as text in rank order.
-                MatchingTiles.Sort()
-                GetHandLabel().Text = ResourceHolder.FlushText() & MatchingTiles(MatchingTiles.Count - 1).Substring(0, 2).Trim
-                CardCountA = 9
+                FlushCards.Sort()
+                GetHandLabel().Text = ResourceHolder.FlushText() & FlushCards(FlushCards.Count - 1).Substring(0, 2).Trim
+                HandScore = 9
             End If
         End If
 
@@ -139,7 +139,7 @@ Partial Public Class FrmPanel1
         Dim straightLength As Integer = CountStraight(allRanks)
 
         If straightLength > 4 Then
-            If CardCountA = 9 Then 'set up for suited straights
+            If HandScore = 9 Then 'set up for suited straights
                 Dim straightCards = New List(Of String)
 
                 For Each card In CollectedCodes
@@ -154,10 +154,10 @@ Partial Public Class FrmPanel1
 
                 ' Each candidate top counts the cards of flushSuit from topCard down to topCard -
                 ' 4. For top 9 and suit s, the cards 9s, 8s, 7s, 6s and 5s must all be present.
-                ' The first top in TargetValues that reaches five wins, so the list order decides
+                ' The first top in StraightTops that reaches five wins, so the list order decides
                 ' which straight is shown. If no top reaches five, the flush score of 9 and its
                 ' label stay.
-                For Each topCard In TargetValues
+                For Each topCard In StraightTops
                     matchCount = 0 'num straight cards
                     Dim lastIndex = straightCards.Count - 1
 
@@ -175,40 +175,40 @@ Partial Public Class FrmPanel1
                     If matchCount = 5 Then
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Orange
                         GetHandLabel().Text = ResourceHolder.StraightFlushText() & topCard.ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 12
+                        HandScore = 12
                         Exit For
                     End If
                 Next
 
             Else
-                ' TargetValues must hold at least one entry whenever the straight length is five
+                ' StraightTops must hold at least one entry whenever the straight length is five
                 ' or more.
-                GetHandLabel().Text = ResourceHolder.StraightText() & TargetValues(0).ToString(CultureInfo.CurrentCulture)
-                CardCountA = 8
+                GetHandLabel().Text = ResourceHolder.StraightText() & StraightTops(0).ToString(CultureInfo.CurrentCulture)
+                HandScore = 8
 
                 If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Khaki
             End If
 
         ElseIf straightLength = 4 AndAlso CollectedCodes.Count < 7 Then
-            If CardCountA < 9 Then Me.FindStraightDraws(allRanks)
+            If HandScore < 9 Then Me.FindStraightDraws(allRanks)
 
-            For j = 0 To SecondaryTiles.Count - 1
-                If SecondaryTiles(j).Length = 1 Then SecondaryTiles.Item(j) = StringTable.ly(-2064313169) & SecondaryTiles(j)
-                If SecondaryTiles(j).StartsWith(StringTable.ly(-2064318222), StringComparison.Ordinal) Then SecondaryTiles(j) = SecondaryTiles(j).Replace(StringTable.ly(-2064318222), StringTable.ly(-2064317153))
+            For j = 0 To StraightDrawRanks.Count - 1
+                If StraightDrawRanks(j).Length = 1 Then StraightDrawRanks.Item(j) = StringTable.ly(-2064313169) & StraightDrawRanks(j)
+                If StraightDrawRanks(j).StartsWith(StringTable.ly(-2064318222), StringComparison.Ordinal) Then StraightDrawRanks(j) = StraightDrawRanks(j).Replace(StringTable.ly(-2064318222), StringTable.ly(-2064317153))
             Next
 
         End If
 
-        ' At this point CardCountA is 0 or at least 8. Pairs and trips are therefore described
+        ' At this point HandScore is 0 or at least 8. Pairs and trips are therefore described
         ' only when no straight, flush or stronger hand was found.
-        Select Case CardCountA
+        Select Case HandScore
             Case Is <= 7
                 If firstTrips > 0 Then
                     Dim rankText As String = Strings.Right(StringTable.ly(-2064313169) & firstTrips.ToString(CultureInfo.InvariantCulture), 2)
 
                     For Each card In CollectedCodes
                         If card.Contains(rankText) Then
-                            HighlightTiles.Add(card)
+                            MadeHandCards.Add(card)
                         End If
                     Next
 
@@ -218,29 +218,29 @@ Partial Public Class FrmPanel1
                     If holeRanks(0) = firstTrips AndAlso holeRanks(1) = firstTrips Then
                         GetHandLabel().Text = ResourceHolder.SetText() & firstTrips.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.Khaki
-                        CardCountA = 7
+                        HandScore = 7
 
                     ElseIf holeRanks(0) = firstTrips Then
                         GetHandLabel().Text = ResourceHolder.TripsText() & firstTrips.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
-                        CardCountA = 6
+                        HandScore = 6
 
                     ElseIf holeRanks(1) = firstTrips Then
                         GetHandLabel().Text = ResourceHolder.TripsText() & firstTrips.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
-                        CardCountA = 6
+                        HandScore = 6
 
                     ElseIf My.Settings.Brackets Then
                         ' With Brackets on, a rank that no hole card holds is wrapped in
                         ' GetString28/GetString07 text, and the label colour is left as it was.
                         GetHandLabel().Text = ResourceHolder.BoardTripsText() & TextResources.GetString28() & firstTrips.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
-                        CardCountA = 1
+                        HandScore = 1
                     Else
                         GetHandLabel().Text = ResourceHolder.BoardTripsText() & firstTrips.ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                         If Not PanelVisibleFlag Then
                             If holeRanks(0) = 14 OrElse holeRanks(1) = 14 Then
-                                GetHandLabel().BackColor = Color.LightYellow : CardCountA = 2
+                                GetHandLabel().BackColor = Color.LightYellow : HandScore = 2
                             End If
                         End If
                     End If
@@ -250,7 +250,7 @@ Partial Public Class FrmPanel1
                     If (holeRanks(1) = firstPair AndAlso holeRanks(0) = secondPair) OrElse (holeRanks(1) = secondPair AndAlso holeRanks(0) = firstPair) Then
                         GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
-                        CardCountA = 5
+                        HandScore = 5
 
                     ElseIf holeRanks(1) = firstPair OrElse holeRanks(0) = firstPair Then
                         If My.Settings.Brackets Then
@@ -258,7 +258,7 @@ Partial Public Class FrmPanel1
                         Else
                             GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                         End If
-                        CardCountA = 4
+                        HandScore = 4
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
 
                     ElseIf holeRanks(1) = secondPair OrElse holeRanks(0) = secondPair Then
@@ -267,54 +267,54 @@ Partial Public Class FrmPanel1
                         Else
                             GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                         End If
-                        CardCountA = 4
+                        HandScore = 4
                         If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
 
                     ElseIf holeRanks(1) <> firstPair AndAlso holeRanks(1) <> secondPair AndAlso (Not holeRanks(0) = firstPair And Not holeRanks(0) = secondPair) Then
                         If My.Settings.Brackets Then
                             GetHandLabel().Text = ResourceHolder.TwoPairText() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07() & ResourceHolder.AndText() & TextResources.GetString28() & secondPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
-                            CardCountA = 1
+                            HandScore = 1
                         Else
                             GetHandLabel().Text = ResourceHolder.TwoPairText() & firstPair.ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & secondPair.ToString(CultureInfo.CurrentCulture)
                             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
-                            CardCountA = 4
+                            HandScore = 4
                         End If
                     End If
 
                     ' Pair cards are highlighted only for the scores 4 and 5.
-                    If CardCountA = 4 OrElse CardCountA = 5 Then
+                    If HandScore = 4 OrElse HandScore = 5 Then
                         Dim rankText As String = Strings.Right(StringTable.ly(-2064313169) & firstPair.ToString(CultureInfo.InvariantCulture), 2)
                         For Each card In CollectedCodes
                             If card.Contains(rankText) Then
-                                HighlightTiles.Add(card)
+                                MadeHandCards.Add(card)
                             End If
                         Next
 
                         rankText = Strings.Right(StringTable.ly(-2064313169) & secondPair.ToString(CultureInfo.InvariantCulture), 2)
                         For Each card In CollectedCodes
                             If card.Contains(rankText) Then
-                                HighlightTiles.Add(card)
+                                MadeHandCards.Add(card)
                             End If
                         Next
                     End If
 
                 ElseIf firstPair > 0 Then 'single pair prompts
                     If holeRanks(0) = firstPair AndAlso holeRanks(1) = firstPair Then
-                        HighlightTiles.Add(CollectedCodes(0))
-                        HighlightTiles.Add(CollectedCodes(1))
+                        MadeHandCards.Add(CollectedCodes(0))
+                        MadeHandCards.Add(CollectedCodes(1))
 
                         If holeRanks(0) = 14 Then
                             GetHandLabel().Text = ResourceHolder.OverpairText() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString34()
                             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
-                            CardCountA = 3
+                            HandScore = 3
                         ElseIf holeRanks(0) > boardRanks(0) Then
                             GetHandLabel().Text = ResourceHolder.OverpairText() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString34()
                             If Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
-                            CardCountA = 3
+                            HandScore = 3
                         Else
                             If holeRanks(0) > 11 AndAlso Not PanelVisibleFlag Then GetHandLabel().BackColor = Color.LightYellow
                             GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
-                            CardCountA = 1
+                            HandScore = 1
 
                             ' The hint comes from the first board rank, in index order, that the
                             ' pocket pair meets or beats. Indexes 0 to 2 are read without a length
@@ -335,13 +335,13 @@ Partial Public Class FrmPanel1
 
                     ElseIf holeRanks(0) = firstPair Then
                         GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                         Dim pairHint As String = String.Empty
 
                         ' Meeting or beating boardRanks(0) also lifts the score from 1 to 2.
                         If holeRanks(0) >= boardRanks(0) Then
                             pairHint = TextResources.GetString34()
-                            CardCountA = 2
+                            HandScore = 2
                         ElseIf holeRanks(0) >= boardRanks(1) Then
                             pairHint = TextResources.GetString35()
                         ElseIf holeRanks(0) >= boardRanks(2) Then
@@ -356,12 +356,12 @@ Partial Public Class FrmPanel1
 
                     ElseIf holeRanks(1) = firstPair Then
                         GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                         Dim pairHint As String = String.Empty
 
                         If holeRanks(1) >= boardRanks(0) Then
                             pairHint = TextResources.GetString34()
-                            CardCountA = 2
+                            HandScore = 2
                         ElseIf holeRanks(1) >= boardRanks(1) Then
                             pairHint = TextResources.GetString35()
                         ElseIf holeRanks(1) >= boardRanks(2) Then
@@ -376,10 +376,10 @@ Partial Public Class FrmPanel1
 
                     ElseIf My.Settings.Brackets Then
                         GetHandLabel().Text = ResourceHolder.OnePairText() & TextResources.GetString28() & firstPair.ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
-                        CardCountA = 1
+                        HandScore = 1
                     Else
                         GetHandLabel().Text = ResourceHolder.OnePairText() & firstPair.ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                     End If
 
                 ElseIf firstPair = 0 Then
@@ -388,19 +388,19 @@ Partial Public Class FrmPanel1
                     ' failing that, boardRanks(0) itself.
                     If holeRanks(0) > boardRanks(0) AndAlso holeRanks(1) > boardRanks(0) Then
                         GetHandLabel().Text = ResourceHolder.OvercardsText() & holeRanks(1).ToString(CultureInfo.CurrentCulture) & ResourceHolder.AndText() & holeRanks(0).ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                     ElseIf holeRanks(1) >= boardRanks(0) Then
                         GetHandLabel().Text = ResourceHolder.HighCardText() & holeRanks(1).ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                     ElseIf holeRanks(0) >= boardRanks(0) Then
                         GetHandLabel().Text = ResourceHolder.HighCardText() & holeRanks(0).ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                     ElseIf My.Settings.Brackets Then
                         GetHandLabel().Text = ResourceHolder.HighCardText() & TextResources.GetString28() & boardRanks(0).ToString(CultureInfo.CurrentCulture) & TextResources.GetString07()
-                        CardCountA = 0
+                        HandScore = 0
                     Else
                         GetHandLabel().Text = ResourceHolder.HighCardText() & boardRanks(0).ToString(CultureInfo.CurrentCulture)
-                        CardCountA = 1
+                        HandScore = 1
                     End If
                 End If
         End Select
@@ -417,14 +417,14 @@ Partial Public Class FrmPanel1
             ' to draw.
             Select Case CollectedCodes.Count
                 Case 5, 6
-                    If SecondaryTiles.Count = 1 Then
+                    If StraightDrawRanks.Count = 1 Then
                         GetHandLabel().Text += TextResources.GetString43() & ResourceHolder.OneWayStraightDrawText()
-                    ElseIf SecondaryTiles.Count > 1 Then
+                    ElseIf StraightDrawRanks.Count > 1 Then
                         GetHandLabel().Text += TextResources.GetString43() & TextResources.GetString02()
                     End If
                     ' Exactly four cards of the flush suit gives the flush-draw note; five or more
                     ' already scored as a flush.
-                    If MatchingTiles.Count = 4 Then
+                    If FlushCards.Count = 4 Then
                         GetHandLabel().Text += TextResources.GetString43() & ResourceHolder.FlushDrawText()
                     End If
             End Select
@@ -439,7 +439,7 @@ Partial Public Class FrmPanel1
         ' The alert is raised only when the SoundIfMonster option is on, but it is cleared
         ' whenever the condition fails. So when the condition holds and the option is off,
         ' IsMonsterDrawPending keeps whatever value it already had.
-        If MatchingTiles.Count > 3 AndAlso SecondaryTiles.Count > 1 Then
+        If FlushCards.Count > 3 AndAlso StraightDrawRanks.Count > 1 Then
             If My.Settings.SoundIfMonster Then
                 LookupTables.IsMonsterDrawPending = True
             End If
@@ -451,7 +451,7 @@ Partial Public Class FrmPanel1
 
     ''' <summary>
     ''' Appends a river hint to the hand label and colours it Yellow, depending on the score in
-    ''' CardCountA, the plate label and the hole ranks. The hint text depends on the count returned
+    ''' HandScore, the plate label and the hole ranks. The hint text depends on the count returned
     ''' for the board cards of the given suit.
     ''' </summary>
     Private Sub HighlightMatches(holeRanks As List(Of Integer), boardRanks As Integer(), suit As String, flushSuit As String)
@@ -460,7 +460,7 @@ Partial Public Class FrmPanel1
 
         Dim hint As String
 
-        If CardCountA >= 12 Then Exit Sub
+        If HandScore >= 12 Then Exit Sub
 
         Dim suitRanks As New List(Of Integer)
         For i = 2 To 6
@@ -488,7 +488,7 @@ Partial Public Class FrmPanel1
 
         ' RefreshDisplay calls this only when PanelVisibleFlag is False, so the Yellow colours
         ' below are set without checking the flag again.
-        Select Case CardCountA
+        Select Case HandScore
             Case 7
                 ' Both the straight and colour labels must still be PaleGreen; otherwise no hint
                 ' is given.
@@ -513,7 +513,7 @@ Partial Public Class FrmPanel1
                 ' When 14 tops a candidate straight, the hint needs a 14 in the hole. Failing
                 ' that, it needs a 13 with 14 on the board, or a 12 with both 14 and 13 on the
                 ' board.
-                If TargetValues.Contains(14) Then
+                If StraightTops.Contains(14) Then
                     If holeRanks(0) = 14 OrElse holeRanks(1) = 14 Then
                         GetHandLabel().Text += hint
                         GetHandLabel().BackColor = Color.Yellow

@@ -138,16 +138,16 @@ Partial Public Class FrmPanel1
             Dim secondaryBase, matchItem, highlight, other, otherPrefix, otherItem, lastPrefix, headPrefix As String
             Dim others As List(Of String)
             Dim edgeItem, singlePrefix, singleItem, captionPrefix As String
-            Select Case CardCountA
-                ' A CardCountA above 8 forces zero hits, which leads to the GetString18 message
+            Select Case HandScore
+                ' A HandScore above 8 forces zero hits, which leads to the GetString18 message
                 ' below.
                 Case Is > 8
                     hits = 0
                 Case Else
-                    If HighlightTiles.Count = 2 Then
-                        Select Case CardCountA
+                    If MadeHandCards.Count = 2 Then
+                        Select Case HandScore
                             ' Substring(0, 2) needs at least two characters in the tile.
-                            Case 3 : firstPrefix = HighlightTiles(0).Substring(0, 2)
+                            Case 3 : firstPrefix = MadeHandCards(0).Substring(0, 2)
                                 Do
                                     For Each firstItem As String In remaining
                                         foundFirst = False
@@ -159,23 +159,23 @@ Partial Public Class FrmPanel1
                                 Loop While foundFirst = True : GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.SetOutsText()
                         End Select
                     End If
-                    If SecondaryTiles.Count > 0 Then
-                        For Each secondary In SecondaryTiles
+                    If StraightDrawRanks.Count > 0 Then
+                        For Each secondary In StraightDrawRanks
                             For Each candidate In remaining
                                 ' Candidates are counted here before they are removed below.
                                 ' Reversing the two loops would count nothing.
                                 If candidate.Contains(secondary) Then hits += 1
                             Next
                         Next
-                        For Each secondaryBase In SecondaryTiles
+                        For Each secondaryBase In StraightDrawRanks
                             remaining.Remove(secondaryBase & StringTable.ly(-2064315482)) : remaining.Remove(secondaryBase & StringTable.ly(-2064315450)) : remaining.Remove(secondaryBase & StringTable.ly(-2064315442)) : remaining.Remove(secondaryBase & StringTable.ly(-2064315499))
                         Next
                         GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.StraightOutsText()
                     End If
-                    If MatchingTiles.Count = 4 Then
+                    If FlushCards.Count = 4 Then
                         ' The suffix after the first two characters is matched, so
-                        ' MatchingTiles(0) needs at least two characters.
-                        matchSuffix = MatchingTiles(0).Substring(2)
+                        ' FlushCards(0) needs at least two characters.
+                        matchSuffix = FlushCards(0).Substring(2)
                         Do
                             For Each matchItem In remaining
                                 foundMatch = False
@@ -183,10 +183,10 @@ Partial Public Class FrmPanel1
                             Next
                         Loop While foundMatch = True : GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.FlushOutsText()
                     End If
-                    If HighlightTiles.Count = 3 Then
+                    If MadeHandCards.Count = 3 Then
                         ' others holds the collected codes minus one copy of each highlight tile.
                         others = New List(Of String)(CollectedCodes)
-                        For Each highlight In HighlightTiles : others.Remove(highlight) : Next
+                        For Each highlight In MadeHandCards : others.Remove(highlight) : Next
                         For Each other In others
                             otherPrefix = other.Substring(0, 2)
                             Do
@@ -197,9 +197,9 @@ Partial Public Class FrmPanel1
                             Loop While foundOther = True
                         Next
                         GetOddsCalcLabel.Text += TextResources.GetString30() & ResourceHolder.FullHouseOutsText()
-                    ElseIf HighlightTiles.Count = 4 Then
-                        headPrefix = HighlightTiles(0).Substring(0, 2)
-                        lastPrefix = HighlightTiles(3).Substring(0, 2)
+                    ElseIf MadeHandCards.Count = 4 Then
+                        headPrefix = MadeHandCards(0).Substring(0, 2)
+                        lastPrefix = MadeHandCards(3).Substring(0, 2)
                         Do
                             For Each edgeItem In remaining
                                 foundEdge = False
@@ -213,8 +213,8 @@ Partial Public Class FrmPanel1
                     End If
                     ' Runs after the three-tile block above. It removes at most one item, because
                     ' there is no outer Do.
-                    If HighlightTiles.Count = 3 Then
-                        singlePrefix = HighlightTiles(0).Substring(0, 2)
+                    If MadeHandCards.Count = 3 Then
+                        singlePrefix = MadeHandCards(0).Substring(0, 2)
                         For Each singleItem In remaining
                             If singleItem.Contains(singlePrefix) Then hits += 1 : remaining.Remove(singleItem) : Exit For
                         Next

@@ -16,10 +16,10 @@ Partial Public Class FrmPanel1
         LogSuffix = Numero()
         _buzzSoundPath = Application.StartupPath & PathSeparator & "Sounds" & PathSeparator & "buzz.wav"
         CollectedCodes = New List(Of String)
-        MatchingTiles = New List(Of String)
-        SecondaryTiles = New List(Of String)
-        HighlightTiles = New List(Of String)
-        TargetValues = New List(Of Integer)
+        FlushCards = New List(Of String)
+        StraightDrawRanks = New List(Of String)
+        MadeHandCards = New List(Of String)
+        StraightTops = New List(Of Integer)
     End Sub
 
     ''' <summary>
@@ -132,44 +132,44 @@ Partial Public Class FrmPanel1
 
     ''' <summary>
     ''' The longest run of consecutive ranks (ascending, repeats allowed); an ace also counts as 1.
-    ''' Unless told not to, it puts the top of every five in a row into TargetValues, highest first.
+    ''' Unless told not to, it puts the top of every five in a row into StraightTops, highest first.
     ''' </summary>
     Private Function CountStraight(ByVal ranks As List(Of Integer), Optional ByVal recordTops As Boolean = True) As Integer
         Dim held As New SortedSet(Of Integer)(ranks)
         If held.Contains(14) Then held.Add(1)
-        If recordTops Then TargetValues.Clear()
+        If recordTops Then StraightTops.Clear()
         Dim longest, run As Integer
         Dim previous As Integer = -1
         For Each rank As Integer In held
             If rank = previous + 1 Then run += 1 Else run = 1
             If run > longest Then longest = run
-            If recordTops AndAlso run >= 5 Then TargetValues.Insert(0, rank)
+            If recordTops AndAlso run >= 5 Then StraightTops.Insert(0, rank)
             previous = rank
         Next
         Return longest
     End Function
 
     ''' <summary>
-    ''' For four to a straight: each rank that completes five in a row goes into SecondaryTiles (1
-    ''' for the ace below the 2), the tops of the straights they make into TargetValues, the rank
-    ''' below the first of them into PreviousValue and their number into StreakLength.
+    ''' For four to a straight: each rank that completes five in a row goes into StraightDrawRanks
+    ''' (1 for the ace below the 2), the tops of the straights they make into StraightTops, the
+    ''' rank below the first of them into PreviousValue and their number into StreakLength.
     ''' </summary>
     Private Sub FindStraightDraws(ByVal ranks As List(Of Integer))
         Dim held As New SortedSet(Of Integer)(ranks)
         If held.Contains(14) Then held.Add(1)
-        TargetValues.Clear()
+        StraightTops.Clear()
         For candidate = 1 To 14
-            If held.Contains(candidate) OrElse (candidate = 14 AndAlso SecondaryTiles.Contains("1")) Then Continue For
+            If held.Contains(candidate) OrElse (candidate = 14 AndAlso StraightDrawRanks.Contains("1")) Then Continue For
             held.Add(candidate)
             Dim tops = Enumerable.Range(Math.Max(candidate, 5), Math.Min(candidate + 4, 14) - Math.Max(candidate, 5) + 1).Where(Function(top) Enumerable.Range(top - 4, 5).All(AddressOf held.Contains)).ToList
             held.Remove(candidate)
             If tops.Count > 0 Then
-                SecondaryTiles.Add(candidate.ToString(CultureInfo.InvariantCulture))
-                TargetValues.AddRange(tops)
+                StraightDrawRanks.Add(candidate.ToString(CultureInfo.InvariantCulture))
+                StraightTops.AddRange(tops)
             End If
         Next
-        StreakLength = SecondaryTiles.Count
-        If StreakLength > 0 Then PreviousValue = CInt(SecondaryTiles(0)) - 1
+        StreakLength = StraightDrawRanks.Count
+        If StreakLength > 0 Then PreviousValue = CInt(StraightDrawRanks(0)) - 1
     End Sub
 
     ''' <summary>
