@@ -56,7 +56,7 @@ Public Class FrmMain
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")
                     LogFile.WriteLine("Add Exit Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message)
                     LogFile.WriteLine("Bye Bye ;-)")
                     LogFile.WriteLine("**********")
                 End Using
@@ -185,7 +185,7 @@ Public Class FrmMain
                     LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & OsLabel)
                     LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & ProcessLabel)
                     LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message)
                 End Using
             Else
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
@@ -193,7 +193,7 @@ Public Class FrmMain
                     LogFile.WriteLine("Windows Version = " & My.Computer.Info.OSFullName & OsLabel)
                     LogFile.WriteLine("PsHndWtchr Version = " & My.Application.Info.Version.ToString & ProcessLabel)
                     LogFile.WriteLine("Program Starting at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log File Creation & Revision Control with code = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message)
                 End Using
             End If
 
@@ -367,7 +367,7 @@ Public Class FrmMain
             Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                 LogFile.WriteLine("")
                 LogFile.WriteLine("Add Connection Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                LogFile.WriteLine("On Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                LogFile.WriteLine("On Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message)
             End Using
 
         Finally
@@ -739,14 +739,14 @@ Public Class FrmMain
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")
                     LogFile.WriteLine("Add Log Read Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message)
                 End Using
                 Exit Sub
             Catch ex As Exception
                 Using LogFile As New IO.StreamWriter(AppStateModule.ApplicationDataPath & PathLogFile, True)
                     LogFile.WriteLine("")
                     LogFile.WriteLine("Add Log Read Error at " & Now.ToString(CultureInfo.CurrentCulture))
-                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message.ToString)
+                    LogFile.WriteLine("On Log Read Sub Number = " & AppStateModule.LastStep & " - On Routine = " & AppStateModule.LastRoutine & " - SubSystem State = " & AppStateModule.SubSystemState & " - Execution Number = " & LookupTables.Level & " - Error = " & ex.Message)
                 End Using
                 Exit Sub
             End Try

@@ -75,9 +75,9 @@ Public Class FrmOpzioni
             Me.optIta.Checked = True
         ElseIf My.Settings.Lang = "FRA" Then
             Me.optFra.Checked = True
-        ElseIf My.Settings.Lang = CStr(HW.Dizionario.Esp) Then
+        ElseIf My.Settings.Lang = HW.Dizionario.Esp Then
             Me.optEsp.Checked = True
-        ElseIf My.Settings.Lang = CStr(HW.Dizionario.Rus) Then
+        ElseIf My.Settings.Lang = HW.Dizionario.Rus Then
             Me.optRus.Checked = True
         Else 'Use English for default
             Me.optEng.Checked = True
@@ -186,9 +186,9 @@ Public Class FrmOpzioni
         ElseIf Me.optFra.Checked Then
             My.Settings.Lang = "FRA"
         ElseIf Me.optEsp.Checked Then
-            My.Settings.Lang = CStr(HW.Dizionario.Esp)
+            My.Settings.Lang = HW.Dizionario.Esp
         ElseIf Me.optRus.Checked Then
-            My.Settings.Lang = CStr(HW.Dizionario.Rus)
+            My.Settings.Lang = HW.Dizionario.Rus
         Else
             My.Settings.Lang = "ENG"
         End If
@@ -359,13 +359,13 @@ Public Class FrmOpzioni
 
     Private Sub optEsp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optEsp.CheckedChanged
         If Me.optEsp.Checked Then
-            LookupTables.Traduci(CStr(HW.Dizionario.Esp))
+            LookupTables.Traduci(HW.Dizionario.Esp)
         End If
     End Sub
 
     Private Sub optRus_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optRus.CheckedChanged
         If Me.optRus.Checked Then
-            LookupTables.Traduci(CStr(HW.Dizionario.Rus))
+            LookupTables.Traduci(HW.Dizionario.Rus)
         End If
     End Sub
 

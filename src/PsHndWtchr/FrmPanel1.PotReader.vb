@@ -189,7 +189,7 @@ Partial Public Class FrmPanel1
                 sw.WriteLine(StringTable.ly(-2064314684) & Me.LogSuffix)
                 sw.WriteLine(StringTable.ly(-2064302960) & My.Application.Info.Version.ToString)
                 sw.WriteLine(StringTable.ly(-2064311656) & Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.ly(-2064302961) & AppStateModule.LastStep & StringTable.ly(-2064311688) & AppStateModule.LastRoutine & StringTable.ly(-2064311688) & AppStateModule.SubSystemState & StringTable.ly(-2064311699) & ex.Message.ToString)
+                sw.WriteLine(StringTable.ly(-2064302961) & AppStateModule.LastStep & StringTable.ly(-2064311688) & AppStateModule.LastRoutine & StringTable.ly(-2064311688) & AppStateModule.SubSystemState & StringTable.ly(-2064311699) & ex.Message)
             End Using
             Return False
         End Try

@@ -117,7 +117,7 @@ Namespace PsHndWtchr
                 Using sw As StreamWriter = New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
                     sw.WriteLine("Error In Starting Hand: " + LogSuffix)
                     sw.WriteLine("Date : " & Now.ToString(CultureInfo.CurrentCulture))
-                    sw.WriteLine("hand=" & CStr(AppStateModule.LastStep) & StringTable.ly(-2064311688) & CStr(AppStateModule.LastRoutine) & StringTable.ly(-2064311688) & CStr(AppStateModule.SubSystemState) & StringTable.ly(-2064311688) & CStr(num) & "; self=" & CStr(LookupTables.Level) & "; Message: " & exception2.Message.ToString())
+                    sw.WriteLine("hand=" & AppStateModule.LastStep & StringTable.ly(-2064311688) & AppStateModule.LastRoutine & StringTable.ly(-2064311688) & AppStateModule.SubSystemState & StringTable.ly(-2064311688) & num & "; self=" & LookupTables.Level & "; Message: " & exception2.Message)
 
                     sw.WriteLine("Actual Hole Cards from Img: ")
                     sw.WriteLine("Name from Site: " & Me.CollectedCodes.ElementAtOrDefault(0) & " ; Name expected: " & Me.CollectedCodes.ElementAtOrDefault(1) & " ; Lenght = " & Me.CollectedCodes.Count.ToString(CultureInfo.CurrentCulture) & _

@@ -42,7 +42,7 @@ Partial Public Class FrmPanel1
             Using sw As StreamWriter = New StreamWriter(AppStateModule.ApplicationDataPath & StringTable.ly(-2064311377), True)
                 sw.WriteLine(StringTable.ly(-2064314684) & LogSuffix)
                 sw.WriteLine(StringTable.ly(-2064311656) & DateAndTime.Now.ToString(CultureInfo.CurrentCulture))
-                sw.WriteLine(StringTable.ly(-2064314732) & AppStateModule.LastStep & StringTable.ly(-2064311688) & AppStateModule.LastRoutine & StringTable.ly(-2064311688) & AppStateModule.SubSystemState & StringTable.ly(-2064311696) & LookupTables.Level & StringTable.ly(-2064311699) & ex.Message.ToString())
+                sw.WriteLine(StringTable.ly(-2064314732) & AppStateModule.LastStep & StringTable.ly(-2064311688) & AppStateModule.LastRoutine & StringTable.ly(-2064311688) & AppStateModule.SubSystemState & StringTable.ly(-2064311696) & LookupTables.Level & StringTable.ly(-2064311699) & ex.Message)
             End Using
             Return
         Finally
