@@ -9,7 +9,7 @@ Public Class FrmWelcome
 
     End Sub
 
-    Private Sub FormClosed1(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmWelcome_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
         My.Forms.FrmMain.InfoToolStripMenuItem.Enabled = True
         My.Forms.FrmMain.RegisterToolStripMenuItem.Enabled = True

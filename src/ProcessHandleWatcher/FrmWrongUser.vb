@@ -1,8 +1,8 @@
 Namespace ProcessHandleWatcher
 Public Class FrmWrongUser
 
-    Friend Sub ShowMessage(ByVal s1 As String)
-        Me.lblUser2.Text = s1
+    Friend Sub ShowMessage(ByVal userName As String)
+        Me.lblUser2.Text = userName
     End Sub
 
     Private Sub FrmWrongUser_Load(sender As Object, e As EventArgs) Handles MyBase.Load

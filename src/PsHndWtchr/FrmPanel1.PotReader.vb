@@ -13,7 +13,7 @@ Partial Public Class FrmPanel1
 
     Private CollectedCodes As List(Of String)
     Private PotAmount, CallAmount As Double
-    Private Sub CaptureRegion(ByVal e As Integer)
+    Private Sub CaptureRegion(ByVal retry As Integer)
         Try
             Dim bounds As AppStateModule.IntBounds
             If Not NativeMethods.GetClientRect(Me.WindowHandle, bounds) Then Return
@@ -76,11 +76,11 @@ Partial Public Class FrmPanel1
                 ' ends the call without any log entry.
                 Using bmp2 As Bitmap = bmp.Clone(New System.Drawing.RectangleF(CType(LookupTables.PotFieldLocation.X * scaleX, Integer), CType(LookupTables.PotFieldLocation.Y * scaleY, Integer), cutWidth, cutHeight), System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                     If bmp2 IsNot Nothing Then
-                        Me.WriteAsciiFrame(bmp2, e)
+                        Me.WriteAsciiFrame(bmp2, retry)
                         Return
                     Else
                         Thread.Sleep(500)
-                        If e <> 1 Then Me.CaptureRegion(1)
+                        If retry <> 1 Then Me.CaptureRegion(1)
                         Return
                     End If
                 End Using
@@ -195,15 +195,15 @@ Partial Public Class FrmPanel1
         End Try
         Return True
     End Function
-    Private Sub ProcessLines(ByVal e As String())
+    Private Sub ProcessLines(ByVal columns As String())
         Dim strPriceArea() As String = Nothing
         ' The same bands are used in the next Select. A width outside 615 to 865 returns here, so
         ' the log in the second Case Else is reached only if the two Selects' bands differ.
         Select Case Me.CaptureWidth
             Case 615 To 728
-                strPriceArea = FindFieldRowsAlt(e)
+                strPriceArea = FindFieldRowsAlt(columns)
             Case 729 To 865
-                strPriceArea = FindFieldRows(e)
+                strPriceArea = FindFieldRows(columns)
             Case Else
                 Return
         End Select
