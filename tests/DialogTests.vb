@@ -30,8 +30,8 @@ Public Class DialogTests
         options.BtnOk.PerformClick()
         Assert.That({My.Settings.MainSound, My.Settings.SuperBuzzs, My.Settings.SuperBB, My.Settings.AlertCards}, [Is].EqualTo({6, 3, 12, 13}))
         Assert.That(My.Settings.Lang, [Is].EqualTo("ENG"))
-        Assert.That(My.Forms.FrmMain.TemporaryTimer.Enabled, [Is].True)
-        My.Forms.FrmMain.TemporaryTimer.Stop()
+        Assert.That(My.Forms.FrmMain.OddsFileTimer.Enabled, [Is].True)
+        My.Forms.FrmMain.OddsFileTimer.Stop()
     End Sub
 
     <Test>

@@ -41,11 +41,11 @@ Partial Class FrmMain
         Me.UpdateWorker = New System.ComponentModel.BackgroundWorker()
         Me.LogTimer = New System.Timers.Timer()
         Me.HelpButton = New System.Windows.Forms.Button()
-        Me.TemporaryTimer = New System.Timers.Timer()
+        Me.OddsFileTimer = New System.Timers.Timer()
         Me.ContextMenuStrip1.SuspendLayout()
         CType(Me.SyncTimer, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LogTimer, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.TemporaryTimer, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.OddsFileTimer, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'NotifyIcon1
@@ -131,10 +131,10 @@ Partial Class FrmMain
         Me.HelpButton.Name = "Button1"
         Me.HelpButton.UseVisualStyleBackColor = True
         '
-        'TemporaryTimer
+        'OddsFileTimer
         '
-        Me.TemporaryTimer.Interval = 15000.0R
-        Me.TemporaryTimer.SynchronizingObject = Me
+        Me.OddsFileTimer.Interval = 15000.0R
+        Me.OddsFileTimer.SynchronizingObject = Me
         '
         'FrmMain
         '
@@ -150,7 +150,7 @@ Partial Class FrmMain
         Me.ContextMenuStrip1.ResumeLayout(False)
         CType(Me.SyncTimer, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LogTimer, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.TemporaryTimer, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.OddsFileTimer, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub
@@ -170,7 +170,7 @@ Partial Class FrmMain
     Friend WithEvents LogFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents HelpButton As System.Windows.Forms.Button
-    Friend WithEvents TemporaryTimer As System.Timers.Timer
+    Friend WithEvents OddsFileTimer As System.Timers.Timer
 
 End Class
 End Namespace

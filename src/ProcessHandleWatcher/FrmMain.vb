@@ -202,7 +202,7 @@ Public Class FrmMain
         SyncTimer.Start()
         LogTimer.Start()
 
-        ' The odds file is loaded once now. TemporaryTimer then reloads it every 15 s when its
+        ' The odds file is loaded once now. OddsFileTimer then reloads it every 15 s when its
         ' write time changes.
         If My.Settings.ShowOdds Then
             If GetMyOddsFromFile() Then
@@ -210,7 +210,7 @@ Public Class FrmMain
             Else
                 LookupTables.IsOddsLoaded = False
             End If
-            TemporaryTimer.Start()
+            OddsFileTimer.Start()
         End If
 
     End Sub
@@ -220,7 +220,7 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' SyncTimer, LogTimer and TemporaryTimer all have SynchronizingObject set to this form, so
+    ''' SyncTimer, LogTimer and OddsFileTimer all have SynchronizingObject set to this form, so
     ''' their Elapsed handlers run on the UI thread and can touch forms directly. Any Sleep in them
     ''' blocks the UI.
     ''' </summary>
@@ -572,10 +572,10 @@ Public Class FrmMain
                                     "en-US.dll", _
                                     "en.dll", _
                                     "es.dll"}
-        For IcoNum As Integer = 0 To MyFiles.Length - 1
-            If My.Computer.FileSystem.FileExists(Application.StartupPath & PathSeparator & MyFiles(IcoNum)) = False Then
+        For FileIndex As Integer = 0 To MyFiles.Length - 1
+            If My.Computer.FileSystem.FileExists(Application.StartupPath & PathSeparator & MyFiles(FileIndex)) = False Then
                 FrmTxtError.Error_List_Figure.Image = SystemIcons.Exclamation.ToBitmap
-                FrmTxtError.Error_List_Txt.Text = Messages.GetText08() & MyFiles(IcoNum)
+                FrmTxtError.Error_List_Txt.Text = Messages.GetText08() & MyFiles(FileIndex)
                 FrmTxtError.ShowDialog()
                 Return False
             End If
@@ -585,19 +585,19 @@ Public Class FrmMain
 
     Private Sub HelpToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HelpToolStripMenuItem.Click
 
-        Dim Hlpx As String
+        Dim HelpLanguage As String
         Select Case My.Settings.Lang
             Case ItalianLanguage
-                Hlpx = ItalianLanguage
+                HelpLanguage = ItalianLanguage
             Case FrenchLanguage
-                Hlpx = FrenchLanguage
+                HelpLanguage = FrenchLanguage
             Case Else
-                Hlpx = EnglishLanguage
+                HelpLanguage = EnglishLanguage
         End Select
 
         ' The help file is at StartupPath\<lang>\<lang>.chm. Languages other than the two matched
         ' fall back to EnglishLanguage.
-        Help.ShowHelp(Me, Application.StartupPath & PathSeparator & Hlpx & PathSeparator & Hlpx & ".chm", HelpNavigator.Topic, "HowToUse.htm")
+        Help.ShowHelp(Me, Application.StartupPath & PathSeparator & HelpLanguage & PathSeparator & HelpLanguage & ".chm", HelpNavigator.Topic, "HowToUse.htm")
 
     End Sub
 
@@ -697,12 +697,12 @@ Public Class FrmMain
                                 ArcStream = New IO.FileStream(RotatedClientLog, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                                 If ArcStream.Length > ForwardedLength Then
                                     ArcStream.Seek(ForwardedLength, IO.SeekOrigin.Begin)
-                                    Using mySR As New IO.StreamReader(ArcStream)
+                                    Using ArcReader As New IO.StreamReader(ArcStream)
                                         ' The reader now owns and disposes the stream, so the
                                         ' local is cleared to keep the Finally from disposing it a
                                         ' second time.
                                         ArcStream = Nothing
-                                        sb.Append(mySR.ReadToEnd())
+                                        sb.Append(ArcReader.ReadToEnd())
                                     End Using
                                 End If
                             Finally
@@ -721,10 +721,10 @@ Public Class FrmMain
                         End If
                     End If
                     AppStateModule.LastStep = 435
-                    Using HlpIO As New IO.StreamReader(myFileStream)
-                        ' Ownership passes to HlpIO here, for the same reason as ArcStream above.
+                    Using LogReader As New IO.StreamReader(myFileStream)
+                        ' Ownership passes to LogReader here, for the same reason as ArcStream above.
                         myFileStream = Nothing
-                        sb.Append(HlpIO.ReadToEnd())
+                        sb.Append(LogReader.ReadToEnd())
                     End Using
                 Finally
                     If myFileStream IsNot Nothing Then
@@ -919,15 +919,15 @@ Public Class FrmMain
         Next
     End Sub
 
-    Private Sub TemporaryTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles TemporaryTimer.Elapsed
+    Private Sub TemporaryTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles OddsFileTimer.Elapsed
         ' Static, and set 10 minutes in the past, so on the first tick the file's write time
         ' almost surely differs and the file is loaded.
-        Static FileData As Date = Now.AddMinutes(-10)
+        Static OddsWriteTime As Date = Now.AddMinutes(-10)
         Dim myFileInfo As IO.FileInfo = New IO.FileInfo(AppStateModule.LocalDataPath & PathMyOdds)
-        If myFileInfo.LastWriteTime = FileData Then
+        If myFileInfo.LastWriteTime = OddsWriteTime Then
             Exit Sub
         Else
-            FileData = myFileInfo.LastWriteTime
+            OddsWriteTime = myFileInfo.LastWriteTime
             If GetMyOddsFromFile() Then
                 LookupTables.IsOddsLoaded = True
             Else

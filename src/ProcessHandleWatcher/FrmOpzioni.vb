@@ -172,13 +172,13 @@ Public Class FrmOpzioni
         ' Ho compiuto il check? false|true
         If Me.ChkShowOdds.Checked Then
             ' Il timer delle odds è attivo? false|True
-            If Not My.Forms.FrmMain.TemporaryTimer.Enabled Then
+            If Not My.Forms.FrmMain.OddsFileTimer.Enabled Then
                 ' Ora non è attivo ma deve essere attivo
-                My.Forms.FrmMain.TemporaryTimer.Start()
+                My.Forms.FrmMain.OddsFileTimer.Start()
             End If
         Else
             ' Non ho compiuto il check
-            My.Forms.FrmMain.TemporaryTimer.Stop()
+            My.Forms.FrmMain.OddsFileTimer.Stop()
         End If
 
         If Me.optIta.Checked Then

@@ -197,7 +197,7 @@ Partial Public Class FrmPanel1
         GetPositionTimer().Start()
     End Sub
 
-    Private Sub UpdateOddsFromText(e As Boolean)
+    Private Sub UpdateOddsFromText(useDefault As Boolean)
         If ContainsErrorMarker() Then
             ThresholdLevel = 99000
         Else
@@ -218,7 +218,7 @@ Partial Public Class FrmPanel1
             End If
         End If
         If ThresholdLevel = 0 Then
-            If e Then ThresholdLevel = 90000
+            If useDefault Then ThresholdLevel = 90000
         End If
     End Sub
 
