@@ -722,7 +722,8 @@ Public Class FrmMain
                     End If
                     AppStateModule.LastStep = 435
                     Using LogReader As New IO.StreamReader(myFileStream)
-                        ' Ownership passes to LogReader here, for the same reason as ArcStream above.
+                        ' Ownership passes to LogReader here, for the same reason as ArcStream
+                        ' above.
                         myFileStream = Nothing
                         sb.Append(LogReader.ReadToEnd())
                     End Using
