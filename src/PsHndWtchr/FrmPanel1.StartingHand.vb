@@ -11,76 +11,76 @@ Namespace PsHndWtchr
 
         Private Sub BuildResult(sender As Object, e As DoWorkEventArgs)
             Dim num As Integer = 740
-            Dim asA As String = StringTable.ly(-2064315515)
-            Dim asB As String = StringTable.ly(-2064315515)
-            Dim asC As String = StringTable.ly(-2064315515)
-            Dim asD As String = StringTable.ly(-2064315515)
+            Dim firstRank As String = StringTable.ly(-2064315515)
+            Dim secondRank As String = StringTable.ly(-2064315515)
+            Dim firstSuit As String = StringTable.ly(-2064315515)
+            Dim secondSuit As String = StringTable.ly(-2064315515)
             Try
                 num = 750
 
                 ' Each code needs at least two characters, and the list needs at least two
                 ' entries. Otherwise an exception is thrown and goes to the log.
-                asA = Me.CollectedCodes(0).Substring(0, 2)
-                asB = Me.CollectedCodes(1).Substring(0, 2)
+                firstRank = Me.CollectedCodes(0).Substring(0, 2)
+                secondRank = Me.CollectedCodes(1).Substring(0, 2)
 
                 ' Drop one leading zero, so "05" becomes "5". The stripped text is what builds the
                 ' image names and hand keys.
-                If asA.StartsWith("0", StringComparison.Ordinal) Then
-                    asA = asA.Remove(0, 1)
+                If firstRank.StartsWith("0", StringComparison.Ordinal) Then
+                    firstRank = firstRank.Remove(0, 1)
                 End If
 
-                If asB.StartsWith("0", StringComparison.Ordinal) Then
-                    asB = asB.Remove(0, 1)
+                If secondRank.StartsWith("0", StringComparison.Ordinal) Then
+                    secondRank = secondRank.Remove(0, 1)
                 End If
 
                 ' The suit is the last character of each code.
-                asC = CStr(Me.CollectedCodes(0).Last())
-                asD = CStr(Me.CollectedCodes(1).Last())
+                firstSuit = CStr(Me.CollectedCodes(0).Last())
+                secondSuit = CStr(Me.CollectedCodes(1).Last())
 
                 num = 751
                 ' Swap so the higher rank comes first and each suit stays with its rank, e.g.
                 ' "5"/"12" becomes "12"/"5". CInt throws on a non-numeric rank, and the catch logs
                 ' it.
-                If CInt(asB) > CInt(asA) Then
-                    Dim tmp As String = asB
-                    asB = asA
-                    asA = tmp
-                    tmp = asD
-                    asD = asC
-                    asC = tmp
+                If CInt(secondRank) > CInt(firstRank) Then
+                    Dim tmp As String = secondRank
+                    secondRank = firstRank
+                    firstRank = tmp
+                    tmp = secondSuit
+                    secondSuit = firstSuit
+                    firstSuit = tmp
                 End If
 
-                asA = asA.Replace(StringTable.ly(-2064317112), StringTable.ly(-2064317119)).Replace("C", "c").Replace("S", StringTable.ly(-2064317145)).Replace("L", "l")
-                asB = asB.Replace(StringTable.ly(-2064317112), StringTable.ly(-2064317119)).Replace("C", "c").Replace("S", StringTable.ly(-2064317145)).Replace("L", "l")
+                firstRank = firstRank.Replace(StringTable.ly(-2064317112), StringTable.ly(-2064317119)).Replace("C", "c").Replace("S", StringTable.ly(-2064317145)).Replace("L", "l")
+                secondRank = secondRank.Replace(StringTable.ly(-2064317112), StringTable.ly(-2064317119)).Replace("C", "c").Replace("S", StringTable.ly(-2064317145)).Replace("L", "l")
                 num = 752
-                Dim howManyTimes As Boolean
+                Dim imagesLoaded As Boolean
                 Dim failures As Integer
                 ' Repeats until both assignments run without throwing, waiting 100 ms after each
                 ' failure. The tenth failure goes on to the log below.
                 Do
                     Try
-                        Me.GetCard1Picture().Image = FrmPanel1.LoadCardImage(asA, asC)
-                        Me.GetCard2Picture().Image = FrmPanel1.LoadCardImage(asB, asD)
-                        howManyTimes = True
+                        Me.GetCard1Picture().Image = FrmPanel1.LoadCardImage(firstRank, firstSuit)
+                        Me.GetCard2Picture().Image = FrmPanel1.LoadCardImage(secondRank, secondSuit)
+                        imagesLoaded = True
                     Catch exception1 As Exception When failures < 9
                         failures += 1
-                        howManyTimes = False
+                        imagesLoaded = False
                         Application.DoEvents()
                         Thread.Sleep(100)
                     End Try
-                Loop While Not (howManyTimes = True)
+                Loop While Not (imagesLoaded = True)
                 num = 756
                 ' Built before "s" or "o" is added, so the alert checks below compare bare ranks
                 ' only.
-                Dim xContraction As String = asA + asB
+                Dim handKey As String = firstRank + secondRank
                 ' Alerts are armed only below 80000 and with SuperBuzzs above zero. Any AlertCards
                 ' value other than 14 or 13 clears the flag.
                 If (Me.ThresholdLevel < 80000 AndAlso My.Settings.SuperBuzzs > 0) Then
                     Select Case My.Settings.AlertCards
                         Case 14
-                            Me.ArmedFlag = Not (xContraction = StringTable.ly(-2064317172))
+                            Me.ArmedFlag = Not (handKey = StringTable.ly(-2064317172))
                         Case 13
-                            Me.ArmedFlag = Not (xContraction = StringTable.ly(-2064317172) OrElse xContraction = StringTable.ly(-2064317179) OrElse xContraction = StringTable.ly(-2064317198))
+                            Me.ArmedFlag = Not (handKey = StringTable.ly(-2064317172) OrElse handKey = StringTable.ly(-2064317179) OrElse handKey = StringTable.ly(-2064317198))
                         Case Else
                             Me.ArmedFlag = False
                     End Select
@@ -88,27 +88,27 @@ Namespace PsHndWtchr
                     Me.ArmedFlag = False
                 End If
                 num = 757
-                Dim handStren As String = "-"
+                Dim pairPrefix As String = "-"
                 ' A pair keeps the bare key and sets the prefix to its rank. Otherwise "s" is
                 ' added for equal suits, "o" for different ones, and the prefix stays "-".
-                If (asA <> asB) Then
-                    If (asC = asD) Then
-                        xContraction += "s"
+                If (firstRank <> secondRank) Then
+                    If (firstSuit = secondSuit) Then
+                        handKey += "s"
                     Else
-                        xContraction += "o"
+                        handKey += "o"
                     End If
                 Else
-                    handStren = asA
+                    pairPrefix = firstRank
                 End If
                 ' HandStrength picks the method; values other than 1 or 2 fall back to
                 ' ToCardLabel.
                 Select Case My.Settings.HandStrength
                     Case 1
-                        e.Result = handStren + Me.ConvertToPercent(xContraction)
+                        e.Result = pairPrefix + Me.ConvertToPercent(handKey)
                     Case 2
-                        e.Result = handStren + Me.GetPercentText(xContraction)
+                        e.Result = pairPrefix + Me.GetPercentText(handKey)
                     Case Else
-                        e.Result = handStren + Me.ToCardLabel(xContraction)
+                        e.Result = pairPrefix + Me.ToCardLabel(handKey)
                 End Select
                 ' num records the last step reached, so the log shows where a failure happened.
                 num = 755
@@ -121,7 +121,7 @@ Namespace PsHndWtchr
 
                     sw.WriteLine("Actual Hole Cards from Img: ")
                     sw.WriteLine("Name from Site: " & Me.CollectedCodes.ElementAtOrDefault(0) & " ; Name expected: " & Me.CollectedCodes.ElementAtOrDefault(1) & " ; Lenght = " & Me.CollectedCodes.Count.ToString(CultureInfo.CurrentCulture) & _
-                                 "ShortCard5-7: " & asA & asC & " ; ShortCard8Bb: " & asB & asD)
+                                 "ShortCard5-7: " & firstRank & firstSuit & " ; ShortCard8Bb: " & secondRank & secondSuit)
                 End Using
             End Try
         End Sub
@@ -130,7 +130,7 @@ Namespace PsHndWtchr
             ' Updates the labels only when a result was built and both card images loaded.
             If Not (e.Result Is Nothing OrElse Me.GetCard1Picture().Image Is Nothing OrElse Me.GetCard2Picture().Image Is Nothing) Then
                 ' The first character of the result is the pair rank or "-", and the rest is the
-                ' rating. That single-character split needs handStren to stay one character long.
+                ' rating. That single-character split needs pairPrefix to stay one character long.
                 Me.GetGroupLabel().Text = e.Result.ToString().Substring(1)
                 If (e.Result.ToString().StartsWith("-", StringComparison.Ordinal)) Then
                     Me.GetHandLabel().Text = ResourceHolder.NoPairText()
