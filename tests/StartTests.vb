@@ -77,19 +77,19 @@ Public Class StartTests
         Dim oddsFile As String = AppStateModule.LocalDataPath & PathMyOdds
         Try
             File.WriteAllText(oddsFile, "# outs two-cards one-card" & vbCrLf & "9 5000 2500" & vbCrLf)
-            CallMember(main, "TemporaryTimer_Elapsed", Nothing, Nothing)
+            CallMember(main, "OddsFileTimer_Elapsed", Nothing, Nothing)
             Assert.That(LookupTables.IsOddsLoaded, [Is].True)
             Assert.That(LookupTables.TwoCardOdds(9), [Is].EqualTo(5000))
             Assert.That(LookupTables.TwoCardOdds(8), [Is].EqualTo(defaults(8)))
 
             File.WriteAllText(oddsFile, "9 4100 2000" & vbCrLf)
             File.SetLastWriteTime(oddsFile, Now.AddMinutes(1))
-            CallMember(main, "TemporaryTimer_Elapsed", Nothing, Nothing)
+            CallMember(main, "OddsFileTimer_Elapsed", Nothing, Nothing)
             Assert.That(LookupTables.TwoCardOdds(9), [Is].EqualTo(4100))
 
             File.WriteAllText(oddsFile, "9 lots" & vbCrLf)
             File.SetLastWriteTime(oddsFile, Now.AddMinutes(2))
-            CallMember(main, "TemporaryTimer_Elapsed", Nothing, Nothing)
+            CallMember(main, "OddsFileTimer_Elapsed", Nothing, Nothing)
             Assert.That(LookupTables.IsOddsLoaded, [Is].False)
             Assert.That(LookupTables.TwoCardOdds(9), [Is].EqualTo(4100))
         Finally

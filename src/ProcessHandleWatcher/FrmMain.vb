@@ -920,7 +920,7 @@ Public Class FrmMain
         Next
     End Sub
 
-    Private Sub TemporaryTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles OddsFileTimer.Elapsed
+    Private Sub OddsFileTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles OddsFileTimer.Elapsed
         ' Static, and set 10 minutes in the past, so on the first tick the file's write time
         ' almost surely differs and the file is loaded.
         Static OddsWriteTime As Date = Now.AddMinutes(-10)
