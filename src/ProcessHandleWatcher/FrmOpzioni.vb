@@ -71,9 +71,9 @@ Public Class FrmOpzioni
         End Select
 
         ' Any unknown code shows English, and OK saves it as "ENG".
-        If My.Settings.Lang = "ITA" Then
+        If My.Settings.Lang = ItalianLanguage Then
             Me.optIta.Checked = True
-        ElseIf My.Settings.Lang = "FRA" Then
+        ElseIf My.Settings.Lang = FrenchLanguage Then
             Me.optFra.Checked = True
         ElseIf My.Settings.Lang = HW.Dizionario.Esp Then
             Me.optEsp.Checked = True
@@ -182,15 +182,15 @@ Public Class FrmOpzioni
         End If
 
         If Me.optIta.Checked Then
-            My.Settings.Lang = "ITA"
+            My.Settings.Lang = ItalianLanguage
         ElseIf Me.optFra.Checked Then
-            My.Settings.Lang = "FRA"
+            My.Settings.Lang = FrenchLanguage
         ElseIf Me.optEsp.Checked Then
             My.Settings.Lang = HW.Dizionario.Esp
         ElseIf Me.optRus.Checked Then
             My.Settings.Lang = HW.Dizionario.Rus
         Else
-            My.Settings.Lang = "ENG"
+            My.Settings.Lang = EnglishLanguage
         End If
 
         If Me.optLetters.Checked Then
@@ -328,12 +328,12 @@ Public Class FrmOpzioni
         ' Help files exist here only for ITA, FRA and ENG, so Spanish and Russian open the English
         ' file. The choice uses the saved language, not the radio checked now. For example, ITA
         ' opens StartupPath\Help\ITA\ITAPSHandWatcher.chm.
-        If My.Settings.Lang = "ITA" Then
-            LangDir = "ITA"
-        ElseIf My.Settings.Lang = "FRA" Then
-            LangDir = "FRA"
+        If My.Settings.Lang = ItalianLanguage Then
+            LangDir = ItalianLanguage
+        ElseIf My.Settings.Lang = FrenchLanguage Then
+            LangDir = FrenchLanguage
         Else
-            LangDir = "ENG"
+            LangDir = EnglishLanguage
         End If
 
         Help.ShowHelp(Me, Windows.Forms.Application.StartupPath & "\Help\" & LangDir & "\" & LangDir & "PSHandWatcher.chm", Windows.Forms.HelpNavigator.Topic, HelpTopics.FrmOpzioni)
@@ -347,13 +347,13 @@ Public Class FrmOpzioni
     ''' </summary>
     Private Sub optFra_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optFra.CheckedChanged
         If Me.optFra.Checked Then
-            LookupTables.Traduci("FRA")
+            LookupTables.Traduci(FrenchLanguage)
         End If
     End Sub
 
     Private Sub optIta_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optIta.CheckedChanged
         If Me.optIta.Checked Then
-            LookupTables.Traduci("ITA")
+            LookupTables.Traduci(ItalianLanguage)
         End If
     End Sub
 
@@ -412,7 +412,7 @@ Public Class FrmOpzioni
 
     Private Sub optEng_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles optEng.CheckedChanged
         If Me.optEng.Checked Then
-            LookupTables.Traduci("ENG")
+            LookupTables.Traduci(EnglishLanguage)
         End If
     End Sub
 End Class
